@@ -1,0 +1,4 @@
+Partial Class MaxByteLengthTextBox
+    Inherits System.Windows.Forms.TextBox
+
+End Class
