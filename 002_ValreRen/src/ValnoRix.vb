@@ -3,7 +3,7 @@ Imports System.IO
 Imports System.Xml
 
 
-Partial Public Class ValnoRix
+Partial Public Class PTSClass
 
     Inherits System.ComponentModel.Component
     ''' <summary>
@@ -1913,6 +1913,37 @@ PG_Update:
         Public ctrl As Control
         Public Settei As String
     End Structure
+
+    ''' <summary>
+    ''' XmlFile をキャッシュに読み込む。同じファイルの項目があれば置き換え、無ければ追加する。
+    ''' ファイルが無いときも空の項目を置くので、GetPARAM は必ず項目を見つける。
+    ''' </summary>
+    Private Sub NewXmlData(ByVal XmlFile As String)
+        Dim wData As XmlData
+        Dim i As Integer
+
+        If System.IO.File.Exists(XmlFile) Then
+            wData = New XmlData(XmlFile)
+        Else
+            wData.XmlFileName = XmlFile
+            wData.DT = New DataTable("PARAM")
+            wData.DT.Columns.Add("OYA")
+            wData.DT.Columns.Add("KO")
+            wData.DT.Columns.Add("DATA")
+        End If
+
+        For i = 0 To XmlDatas.Length - 1
+            If XmlDatas(i).XmlFileName = XmlFile Then
+                XmlDatas(i) = wData
+                Exit Sub
+            End If
+        Next
+
+        xmlCnt = XmlDatas.Length
+        ReDim Preserve XmlDatas(xmlCnt)
+        XmlDatas(xmlCnt) = wData
+
+    End Sub
 
     ''' <summary>
     ''' Cached rows of one XML settings file, in the same layout as DT.

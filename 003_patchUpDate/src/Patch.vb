@@ -9,6 +9,17 @@ Public Class Patch
         InitializeComponent()
     End Sub
 
+    ''' <summary>
+    ''' 起動。Mono では Load の中で閉じたフォームに対して Application.Run が例外を出すが、
+    ''' 終了コードは Patch_Closing で設定済みなのでそのまま終わる。
+    ''' </summary>
+    Public Shared Sub Main()
+        Try
+            Application.Run(New Patch())
+        Catch ex As ObjectDisposedException
+        End Try
+    End Sub
+
     Private Enum CompCode
         WAIT
         OK
@@ -91,6 +102,8 @@ Public Class Patch
         '20100621 MS 30のCP No.38-40対応
         strCommand = Environment.CommandLine
         Files = Split(strCommand, Chr(34) & " ", 0)
+        'パスが引用符で囲まれていない起動（Mono など）は引数をタブでつなぐ
+        If Files.Length < 2 Then Files = {"", Join(Environment.GetCommandLineArgs().Skip(1).ToArray(), vbTab)}
 
         execParamsStr = Files(1).Split(vbTab)
         'parametorがある場合  表示ファイル名と実行ファイル名を含む
