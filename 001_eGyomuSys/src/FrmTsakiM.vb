@@ -157,7 +157,7 @@ Public Class FrmTsakiM
                          strCols, _
                          True, False, True)
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.Err, ex.ToString, "得意先データ取得エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, "得意先データ取得エラー", "", "")
             PTS.SaveLog(ex.ToString)
         End Try
 
@@ -224,16 +224,16 @@ Public Class FrmTsakiM
                     ' columns changes what the delete prompt shows.
                     strKENMEIID = DataGridView1.Rows(e.RowIndex).Cells(1).Value
 
-                    If PTS.ShowMsg(PTSClass.MsgType.Delete, "", "", "システムID：" & strAUTONO, strKENMEIID) = Windows.Forms.DialogResult.Yes Then
+                    If PTS.ShowMsg(PTSClass.MsgType.DELETE確認, "", "", "システムID：" & strAUTONO, strKENMEIID) = Windows.Forms.DialogResult.Yes Then
                         strSQL = "DELETE TSAKIM WHERE AUTONO=" & strAUTONO 'CSQL V11.0
                         dt = QueryDTData(strSQL, strMsg)
 
                         If strMsg = "OK" Then
-                            PTS.ShowMsg(PTSClass.MsgType.Success, "削除しました。", Application.ProductName, "", "")
+                            PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "削除しました。", Application.ProductName, "", "")
                             ' The list is reloaded without a filter after a delete.
                             BindData("")
                         Else
-                            PTS.ShowMsg(PTSClass.MsgType.Err, "エラーが発生しました！ " & strMsg, Application.ProductName, "", "")
+                            PTS.ShowMsg(PTSClass.MsgType.FreeError, "エラーが発生しました！ " & strMsg, Application.ProductName, "", "")
                         End If
                     Else
                         '何もしない
@@ -260,7 +260,7 @@ Public Class FrmTsakiM
                 ' The count is of the rows loaded by the last BindData, so a kana filter also
                 ' narrows it. When three or more rows are loaded, the save is refused.
                 If _dtTSAKIM.Rows.Count > 2 Then
-                    PTS.ShowMsg(PTSClass.MsgType.Err, "試用版ご利用の場合、得意先登録数は２件までになります。", "試用版制限", "", "")
+                    PTS.ShowMsg(PTSClass.MsgType.FreeError, "試用版ご利用の場合、得意先登録数は２件までになります。", "試用版制限", "", "")
                     Exit Sub
                 End If
             Case Else
@@ -269,7 +269,7 @@ Public Class FrmTsakiM
 
         Call CallExec()
 
-        PTS.ShowMsg(PTSClass.MsgType.Success, "データ登録完了です。", "得意先データ登録", "", "")
+        PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "データ登録完了です。", "得意先データ登録", "", "")
 
     End Sub
 
@@ -344,7 +344,7 @@ Public Class FrmTsakiM
             If strNO <> "" Then
                 ' An update runs only if the user confirms it; any answer but Yes leaves the
                 ' record unchanged.
-                If PTS.ShowMsg(PTSClass.MsgType.Question, "", "", "システムID:" & strNO, strNAME).ToString <> "Yes" Then
+                If PTS.ShowMsg(PTSClass.MsgType.UPDATE確認, "", "", "システムID:" & strNO, strNAME).ToString <> "Yes" Then
                     Exit Sub
                 End If
                 strMode = "UPDATE"
@@ -389,7 +389,7 @@ Public Class FrmTsakiM
             ' QueryDTData reports success by putting "OK" in strMsg; anything else is shown as an
             ' error message.
             If strMsg <> "OK" Then
-                PTS.ShowMsg(PTSClass.MsgType.Err, strMsg, Me.Text, "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, strMsg, Me.Text, "", "")
                 'SQLエラー
             End If
 
@@ -397,7 +397,7 @@ Public Class FrmTsakiM
             lblAUTONO.Text = ""
 
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.Err, ex.ToString, Me.Text, "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, Me.Text, "", "")
             PTS.SaveLog(ex.ToString)
 
         End Try

@@ -150,7 +150,7 @@ Public Class MDIMain
         Try
             pubNew(Me, Nothing)
         Catch ex As Exception
-            PTS.ShowMsg(PtsClass.MsgType.iERR, "初期化エラーです。設定の内容をご確認ください。" & vbCrLf & _
+            PTS.ShowMsg(PtsClass.MsgType.FreeError, "初期化エラーです。設定の内容をご確認ください。" & vbCrLf & _
                                                 "ｼｽﾃﾑﾒｯｾｰｼﾞ：" & ex.Message, "処理エラー", "", "")
             Me.Close()
             Exit Sub
@@ -159,19 +159,19 @@ Public Class MDIMain
         ' Which buttons are enabled depends on _Run_mode. eTEST also turns off the server,
         ' refresh, data and list buttons. A mode not listed here gets the same buttons as eHONSHA.
         Select Case _Run_mode
-            Case RunMode.eCUSTOMER
+            Case RunMode.MITUMORI
                 ToolStripButton4.Enabled = False
                 ToolBtnNippou.Enabled = False
                 tsmGAICHU_MITU.Enabled = True
-            Case RunMode.eGENBA
+            Case RunMode.GENBA
                 ToolStripButton4.Enabled = False
                 ToolBtnNippou.Enabled = False
                 tsmGAICHU_MITU.Enabled = False
-            Case RunMode.eHONSHA
+            Case RunMode.FULL
                 ToolStripButton4.Enabled = True
                 ToolBtnNippou.Enabled = True
                 tsmGAICHU_MITU.Enabled = True
-            Case RunMode.eTEST
+            Case RunMode.TEST
                 ToolStripButton4.Enabled = True
                 ToolBtnNippou.Enabled = True
                 tsmGAICHU_MITU.Enabled = True
@@ -216,7 +216,7 @@ Public Class MDIMain
             cSQL = "SELECT " & _Bunrui_DB & " WHERE AUTONO>0"
             _dtBUNRUI = QueryDTData(cSQL, jSQL)
         Catch ex As Exception
-            PTS.ShowMsg(PtsClass.MsgType.iERR, ex.ToString, "", "", "")
+            PTS.ShowMsg(PtsClass.MsgType.FreeError, ex.ToString, "", "", "")
             PTS.SaveLog(ex.ToString)
         Finally
             ' This runs on both success and failure, so the wait dialog never stays open after the

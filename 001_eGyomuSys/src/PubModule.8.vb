@@ -102,6 +102,7 @@ Partial Module pubModule
         MITUMORI
         FULL
         KANCHO
+        GENBA    '現場（ランクからは設定されない）
     End Enum
     '明細行処理モード
     Public Enum sMode

@@ -155,11 +155,11 @@ Public Class eDataWeb
         Dim WORD As String = txtWORD.Text
 
         If IID = "" And BUNRUICD = "" And ROOTNO = "" And sNAME = "" And KIKAKU = "" And WORD = "" Then
-            PTS.ShowMsg(PTSClass.MsgType.ERR, "最低１つは検索条件が必要です。検索する内容をいずれかに入力してください。", "処理エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "最低１つは検索条件が必要です。検索する内容をいずれかに入力してください。", "処理エラー", "", "")
             Exit Sub
         End If
 
-        PTS.ShowMsg(PTSClass.MsgType.INFO, "eデータWebから補助項目を取得します。" & vbCrLf & "※50件以上のデータは取得できません。" & vbCrLf & "件数が50件を超える場合は、検索条件をさらに追加してください。", "eデータWeb取得処理", "", "")
+        PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "eデータWebから補助項目を取得します。" & vbCrLf & "※50件以上のデータは取得できません。" & vbCrLf & "件数が50件を超える場合は、検索条件をさらに追加してください。", "eデータWeb取得処理", "", "")
 
 
         Dim dt As New DataTable()
@@ -381,7 +381,7 @@ Public Class eDataWeb
         'マスタ更新
         rtn = SubmitHojoTBL(_retDT)
         If rtn = False Then
-            PTS.ShowMsg(PTSClass.MsgType.ERR, "登録エラーです！" & vbCrLf, "エラー発生", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "登録エラーです！" & vbCrLf, "エラー発生", "", "")
         End If
 
         d1.Close()

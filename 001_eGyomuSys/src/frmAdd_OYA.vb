@@ -67,12 +67,12 @@ Public Class frmAdd_OYA
     Private Sub btnROOTADD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnROOTADD.Click
 
         If txtROOTNO.Text = "" Then
-            PTS.ShowMsg(PTSClass.MsgType.Warning, "IDを3桁で入力してください。", "入力エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "IDを3桁で入力してください。", "入力エラー", "", "")
             txtROOTNO.Focus()
             Exit Sub
         Else
             If txtROOTNAME.Text = "" Then
-                PTS.ShowMsg(PTSClass.MsgType.Warning, "名称を入力してください。", "入力エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "名称を入力してください。", "入力エラー", "", "")
                 txtROOTNAME.Focus()
                 Exit Sub
             End If
@@ -219,12 +219,12 @@ Public Class frmAdd_OYA
     Private Sub btnBUNRUIADD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBUNRUIADD.Click
 
         If txtBUNRUIID.Text = "" Then
-            PTS.ShowMsg(PTSClass.MsgType.Warning, "分類IDを3桁で入力してください。", "入力エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "分類IDを3桁で入力してください。", "入力エラー", "", "")
             txtBUNRUIID.Focus()
             Exit Sub
         Else
             If txtBUNRUINAME.Text = "" Then
-                PTS.ShowMsg(PTSClass.MsgType.Warning, "分類の名称を入力してください。", "入力エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "分類の名称を入力してください。", "入力エラー", "", "")
                 txtBUNRUINAME.Focus()
                 Exit Sub
             End If
@@ -391,18 +391,18 @@ Public Class frmAdd_OYA
     Private Sub btnSADD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSADD.Click
 
         If txtSHOSAIID.Text = "" Then
-            PTS.ShowMsg(PTSClass.MsgType.Warning, "固有の詳細データを7桁以上で入力してください。重複の場合は上書きします。", "入力エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "固有の詳細データを7桁以上で入力してください。重複の場合は上書きします。", "入力エラー", "", "")
             txtSHOSAIID.Focus()
             Exit Sub
         Else
             If txtSHOSAIID.Text.Length < 7 Then
-                PTS.ShowMsg(PTSClass.MsgType.Warning, "詳細データIDを7桁以上で入力してください。", "入力エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "詳細データIDを7桁以上で入力してください。", "入力エラー", "", "")
                 txtSHOSAIID.Focus()
                 Exit Sub
             End If
 
             If txtSNAME.Text = "" Then
-                PTS.ShowMsg(PTSClass.MsgType.Warning, "詳細データの名称を入力してください。", "入力エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "詳細データの名称を入力してください。", "入力エラー", "", "")
                 txtSNAME.Focus()
                 Exit Sub
             End If
@@ -497,7 +497,7 @@ Public Class frmAdd_OYA
         If sSQL <> "" Then
             dt = QueryDTData(sSQL, ERRMsg)
             If ERRMsg <> "OK" Then
-                PTS.ShowMsg(PTSClass.MsgType.Error, ERRMsg, "", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, ERRMsg, "", "", "")
             End If
 
             '詳細リスト更新
@@ -524,18 +524,18 @@ Public Class frmAdd_OYA
     Private Sub btnDEL_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnDEL.Click
 
         If txtSHOSAIID.Text = "" Then
-            PTS.ShowMsg(PTSClass.MsgType.Warning, "固有の詳細データを7桁以上で入力してください。重複の場合は上書きします。", "入力エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "固有の詳細データを7桁以上で入力してください。重複の場合は上書きします。", "入力エラー", "", "")
             txtSHOSAIID.Focus()
             Exit Sub
         Else
             If txtSHOSAIID.Text.Length < 7 Then
-                PTS.ShowMsg(PTSClass.MsgType.Warning, "詳細データIDを7桁以上で入力してください。", "入力エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "詳細データIDを7桁以上で入力してください。", "入力エラー", "", "")
                 txtSHOSAIID.Focus()
                 Exit Sub
             End If
 
             If txtSNAME.Text = "" Then
-                PTS.ShowMsg(PTSClass.MsgType.Warning, "詳細データの名称を入力してください。", "入力エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "詳細データの名称を入力してください。", "入力エラー", "", "")
                 txtSNAME.Focus()
                 Exit Sub
             End If
@@ -597,7 +597,7 @@ Public Class frmAdd_OYA
 
             Dim Crypt As New System.Text.StringBuilder
             If System.IO.File.Exists(mstfilename) = False Then
-                PTS.ShowMsg(PTSClass.MsgType.Warning, mstfilename + "が見つかりません！", "ファイル読み込みエラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, mstfilename + "が見つかりません！", "ファイル読み込みエラー", "", "")
                 Exit Try
             Else
                 'ファイルオープン
@@ -623,7 +623,7 @@ Public Class frmAdd_OYA
                     strUni = PTS.RetCrypt(rBytes, False)
                     If i = 0 Then
                         If strUni <> "ZMASTER" Then
-                            PTS.ShowMsg(PTSClass.MsgType.Warning, "ファイルが追加データのファイルではありません。", "ファイルチェックエラー", "", "")
+                            PTS.ShowMsg(PTSClass.MsgType.FreeError, "ファイルが追加データのファイルではありません。", "ファイルチェックエラー", "", "")
                             Exit Try
                         End If
                     Else
@@ -648,7 +648,7 @@ Public Class frmAdd_OYA
                     TextBox1.AppendText(dt.Rows(jj).Item(0).ToString + vbNewLine)
                     Dim sList() As String = dt.Rows(jj).Item(0).ToString.Split(vbTab)
                     If sList.Length <> 3 Then
-                        PTS.ShowMsg(PTSClass.MsgType.Warning, "ファイルデータが破損しています。", "ファイルチェックエラー", "", "")
+                        PTS.ShowMsg(PTSClass.MsgType.FreeError, "ファイルデータが破損しています。", "ファイルチェックエラー", "", "")
                         Exit Try
                     Else
                         sSQL = "SELECT " & sList(0) & " WHERE " & sList(2)
@@ -666,7 +666,7 @@ Public Class frmAdd_OYA
                         End If
                         idt = QueryDTData(sData, ERRMsg)
                         If ERRMsg <> "OK" Then
-                            PTS.ShowMsg(PTSClass.MsgType.Error, ERRMsg, "", "", "")
+                            PTS.ShowMsg(PTSClass.MsgType.FreeError, ERRMsg, "", "", "")
                         End If
 
                     End If
@@ -675,7 +675,7 @@ Public Class frmAdd_OYA
             End If
 
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.Warning, "処理でエラーが発生しました！" + vbNewLine + ex.Message, "ファイル取り込みエラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "処理でエラーが発生しました！" + vbNewLine + ex.Message, "ファイル取り込みエラー", "", "")
             PTS.SaveLog("*追加データ登録処理" + vbNewLine + ex.ToString)
         Finally
             If fs Is Nothing = False Then

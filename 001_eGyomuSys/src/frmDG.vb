@@ -126,7 +126,7 @@ Public Class frmDG
     Sub CallRefresh()
         ' KENMEIID, KENMEIEDA, KID, DT and the mode and rounding properties must be set before
         ' this is called.
-        pubModule.SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, dtMain, _KID, Me.dgMITU, , , _sMode, _hMode, _SURYOKETA, _TANKAKETA, , _AllView)
+        pubModule.SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, dtMain, _KID, Me.dgMITU, Nothing, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, , _AllView)
     End Sub
 
     Dim isValueChg As Boolean = True

@@ -210,7 +210,7 @@ Partial Public Class frmEXCEL
         '工事名
         '''2011.02.18追加
         Font_making("名　　　　　　　　　　称", "ＭＳ Ｐ明朝", 14, 15, 2, True, Excel.Constants.xlCenter, XlUnderlineStyle.xlUnderlineStyleNone)
-        Font_making(Kenmei, "ＭＳ Ｐ明朝", 18, 15, 1, True, Excel.Constants.xlLeft, XlUnderlineStyle.xlUnderlineStyleNone)
+        Font_making(MITU.KENMEI, "ＭＳ Ｐ明朝", 18, 15, 1, True, Excel.Constants.xlLeft, XlUnderlineStyle.xlUnderlineStyleNone)
         j1 = 16
         Font_making("別　紙　内　訳　書　通　り　", "ＭＳ Ｐ明朝", 12, j1, 4, False, Excel.Constants.xlLeft, XlUnderlineStyle.xlUnderlineStyleNone)
         ' A leading space is added before each amount in the table.

@@ -342,16 +342,16 @@ Partial Public Class frmEXCEL
                     naiyou = dr(currentRowShosai).Item("KIKAKU").ToString.Replace("<>", vbCrLf)      '内容
                     tani = dr(currentRowShosai).Item("TANI").ToString                       '単位
                     If IsNumeric(dr(currentRowShosai).Item("SURYOR").ToString) Then
-                        wSuryo = PTS.CKanmaDEC(dr(currentRowShosai).Item("SURYOR").ToString, "", PTSClass.MARUMEKETA._4, PTSClass.MARUME.TOP)
+                        wSuryo = PTS.CKanmaDEC(dr(currentRowShosai).Item("SURYOR").ToString, "", PTSClass.MARUMEKETA.S3, PTSClass.MARUME.UP)
                     End If
                     If IsNumeric(dr(currentRowShosai).Item("URINER").ToString) Then
-                        wTanka = PTS.CKanmaDEC(dr(currentRowShosai).Item("URINER").ToString, "", PTSClass.MARUMEKETA._4, PTSClass.MARUME.TOP)
+                        wTanka = PTS.CKanmaDEC(dr(currentRowShosai).Item("URINER").ToString, "", PTSClass.MARUMEKETA.S3, PTSClass.MARUME.UP)
                     End If
 
                     suryos = PTS.CKanmaDEC(dr(currentRowShosai).Item("SURYO").ToString,
-                                       wSuryo, PTSClass.MARUMEKETA._2, PTSClass.MARUME.TOP)                         '数量
+                                       wSuryo, PTSClass.MARUMEKETA.S1, PTSClass.MARUME.UP)                         '数量
                     tanka = PTS.CKanmaDEC(dr(currentRowShosai).Item("VIEWTANKA").ToString,
-                                       wTanka, _KETA, PTSClass.MARUME.TOP)              '単価
+                                       wTanka, _KETA, PTSClass.MARUME.UP)              '単価
 
                     Call Font_making(kanmei & naiyou, "ＭＳ Ｐ明朝", 14, currentRowShosai_S, 2, False, -4131, excel.XlUnderlineStyle.xlUnderlineStyleNone)
                     Call Font_making(suryos, "ＭＳ Ｐゴシック", 14, currentRowShosai_S, 3, False, -4108, excel.XlUnderlineStyle.xlUnderlineStyleNone)
@@ -361,13 +361,13 @@ Partial Public Class frmEXCEL
                     ' An amount is only printed when both quantity and unit price are numeric.
                     ' Otherwise dashes are shown and nothing is added to the subtotal.
                     If IsNumeric(suryos) And IsNumeric(tanka) Then
-                        Call Font_making(PTS.CKanmaDEC(suryos, tanka, PTSClass.MARUMEKETA._1, PTSClass.MARUME.TOP),
+                        Call Font_making(PTS.CKanmaDEC(suryos, tanka, PTSClass.MARUMEKETA.NORMAL, PTSClass.MARUME.UP),
                                         "ＭＳ Ｐゴシック", 14, currentRowShosai_S, 6, False, -4152, excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
                         ' CInt rounds each amount to a whole number before adding it. 1234.5
                         ' becomes 1234 and 1235.5 becomes 1236. A sum beyond the Integer range
                         ' throws an OverflowException.
-                        sumKingaku = CInt(sumKingaku) + CInt(PTS.CKanmaDEC(suryos, tanka, PTSClass.MARUMEKETA._1, PTSClass.MARUME.TOP))
+                        sumKingaku = CInt(sumKingaku) + CInt(PTS.CKanmaDEC(suryos, tanka, PTSClass.MARUMEKETA.NORMAL, PTSClass.MARUME.UP))
                     Else
                         Call Font_making("-----", "ＭＳ Ｐゴシック", 14, currentRowShosai_S, 6, False, -4152, excel.XlUnderlineStyle.xlUnderlineStyleNone)
                     End If

@@ -63,7 +63,7 @@ Microsoft.Office.Interop.Excel.XlUnderlineStyle = -4142)
                 .Cells(RY, CX).font.underline = intLine
             End With
         Catch ex As System.Runtime.InteropServices.COMException
-            PTS.ShowMsg(MsgType.MsgERR, ex.ErrorCode & ex.ToString, "", "", "")
+            PTS.ShowMsg(MsgType.FreeError, ex.ErrorCode & ex.ToString, "", "", "")
         End Try
     End Sub
 
@@ -287,7 +287,7 @@ ByVal Senshu As XlLineStyle, ByVal Futosa As XlBorderWeight)
 
         Catch ex As Exception
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(MsgType.MsgERR, ex.ToString, "表紙データ取得エラー", "", "")
+            PTS.ShowMsg(MsgType.FreeError, ex.ToString, "表紙データ取得エラー", "", "")
         End Try
     End Sub
 

@@ -118,60 +118,6 @@ Partial Public Class frmEXCEL
 
 
     End Sub
-    ''' <summary>
-    ''' Turns the tab-separated cell-layout file into one MODE/RC/CAL row per value.
-    ''' </summary>
-    Public Function LoadExcelRC(ByVal FileName As String) As DataTable
-        Dim lst As New System.Collections.ArrayList
-        Dim sr As StreamReader = Nothing
-        Dim line As String = ""
-        Dim MMM, RCRC As String
-        Dim Cel As String()
-        Dim dr As DataRow
-        Dim rowIndex As Integer = 0
-        Dim colIndex As Integer
-
-        Try
-            ' Encoding.Default is the system ANSI code page, so the layout file must be saved in
-            ' that encoding for Japanese text to read correctly.
-            sr = New StreamReader(FileName, System.Text.Encoding.Default)
-
-            line = sr.ReadLine()
-            While Not line Is Nothing
-                lst.Add(line)
-                line = sr.ReadLine()
-            End While
-        Catch ex As Exception
-        Finally
-            If sr IsNot Nothing Then sr.Close()
-        End Try
-
-        Dim row As New DataTable
-        ' When the file is missing, unreadable or empty, the read error is swallowed and the
-        ' returned table has no columns at all, so callers cannot assume MODE, RC or CAL exist.
-        If lst.Count > 0 Then
-            row.Columns.Add("MODE")
-            row.Columns.Add("RC")
-            row.Columns.Add("CAL")
-            For rowIndex = 0 To lst.Count - 1
-                ' Each line is MODE, RC, then any number of CAL values, split on tabs. Every CAL
-                ' value becomes its own row, so "A<TAB>B3<TAB>x<TAB>y" yields (A,B3,x) and
-                ' (A,B3,y), and a line with only two fields adds no rows.
-                Cel = lst(rowIndex).split(ControlChars.Tab)
-                MMM = Cel(0)
-                RCRC = Cel(1)
-                For colIndex = 2 To Cel.Length - 1
-                    dr = row.NewRow
-                    dr.Item("MODE") = MMM
-                    dr.Item("RC") = RCRC
-                    dr.Item("CAL") = Cel(colIndex)
-                    row.Rows.Add(dr)
-                Next
-            Next
-
-        End If
-        Return row
-    End Function
 
     ''' <summary>
     ''' EXEC　Event

@@ -114,7 +114,7 @@ Partial Public Class frmGENKA_JIKKO
             ' all the loads above. Any failure in those loads skips it.
             btnSTART.PerformClick()
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.ERR, ex.Message, "データ取得エラーです", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.Message, "データ取得エラーです", "", "")
             PTS.SaveLog(ex.ToString)
         End Try
     End Sub
@@ -504,7 +504,7 @@ Partial Public Class frmGENKA_JIKKO
             PTS.GridBind(dt, Me.DataGridView1, cT, True, False, eT, False, False, True)
 
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.ERR, ex.ToString, "データ取得エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, "データ取得エラー", "", "")
             PTS.SaveLog(ex.ToString)
         End Try
 

@@ -324,10 +324,10 @@ Partial Public Class frmGENKA_JIKKO
                 currentRowB.Item("KIKAKU") = Wresult.Rows(i).Item("KIKAKU").ToString
                 currentRowB.Item("TANI") = Wresult.Rows(i).Item("TANI").ToString
             End If
-            currentRowB.Item("SURYO") = PTS.CKanmaDEC(Wresult.Rows(i).Item("SURYO").ToString, "", PTSClass.MARUMEKETA.KETA2, PTSClass.MARUME.SHISHAGONYU)
-            currentRowB.Item("VIEWSURYO") = PTS.CKanmaDEC(Wresult.Rows(i).Item("SURYO").ToString, "", PTSClass.MARUMEKETA.KETA2, PTSClass.MARUME.SHISHAGONYU)
-            currentRowB.Item("VIEWTANKA") = PTS.CKanmaDEC(Wresult.Rows(i).Item("TANKA").ToString, "", PTSClass.MARUMEKETA.KETA2, PTSClass.MARUME.SHISHAGONYU)
-            currentRowB.Item("TANKA") = PTS.CKanmaDEC(Wresult.Rows(i).Item("TANKA").ToString, "", PTSClass.MARUMEKETA.KETA2, PTSClass.MARUME.SHISHAGONYU)
+            currentRowB.Item("SURYO") = PTS.CKanmaDEC(Wresult.Rows(i).Item("SURYO").ToString, "", PTSClass.MARUMEKETA.S1, PTSClass.MARUME.HALF)
+            currentRowB.Item("VIEWSURYO") = PTS.CKanmaDEC(Wresult.Rows(i).Item("SURYO").ToString, "", PTSClass.MARUMEKETA.S1, PTSClass.MARUME.HALF)
+            currentRowB.Item("VIEWTANKA") = PTS.CKanmaDEC(Wresult.Rows(i).Item("TANKA").ToString, "", PTSClass.MARUMEKETA.S1, PTSClass.MARUME.HALF)
+            currentRowB.Item("TANKA") = PTS.CKanmaDEC(Wresult.Rows(i).Item("TANKA").ToString, "", PTSClass.MARUMEKETA.S1, PTSClass.MARUME.HALF)
             _dtMain.Rows.Add(currentRowB)
         Next
 
@@ -450,12 +450,12 @@ Partial Public Class frmGENKA_JIKKO
         End If
         _ViewDT = Me.DataGridView1.DataSource
         If _ViewDT Is Nothing Then
-            PTS.ShowMsg(PTSClass.MsgType.Err, "集計データを取得後実行してください。", "印刷プレビュー処理エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "集計データを取得後実行してください。", "印刷プレビュー処理エラー", "", "")
             Exit Sub
         Else
             If _ViewDT.Rows.Count > 0 Then
             Else
-                PTS.ShowMsg(PTSClass.MsgType.Err, "集計内容がありません。", "印刷プレビュー処理エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "集計内容がありません。", "印刷プレビュー処理エラー", "", "")
                 Exit Sub
             End If
         End If

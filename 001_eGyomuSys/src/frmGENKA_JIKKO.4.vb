@@ -14,6 +14,53 @@ Partial Public Class frmGENKA_JIKKO
         HEAD_LINE = 3       '先頭行下線
         DATA_LINE = 5       'データ下線
     End Enum
+
+    ''' <summary>
+    ''' 比較データの取得元。MITU は MITUMORI と同じ値。
+    ''' </summary>
+    Private Enum GETMODES
+        MITUMORI = 0        '見積り
+        MITU = 0
+        NIPPO = 1           '日報
+        GAICHU = 2          '外注
+    End Enum
+
+    Private Enum MODES
+        DAI_VIEW = 0        '大分類
+        SMALL_VIEW = 1      '小分類
+        ALL_VIEW = 2        '全明細
+    End Enum
+
+    ''' <summary>
+    ''' Excel の定数と同じ値（frmEXCEL と同じ）。
+    ''' </summary>
+    Enum XlBordersIndex
+        xlDiagonalDown = 5
+        xlDiagonalUp = 6
+        xlEdgeBottom = 9
+        xlEdgeLeft = 7
+        xlEdgeRight = 10
+        xlEdgeTop = 8
+        xlInsideHorizontal = 12
+        xlInsideVertical = 11
+    End Enum
+
+    Enum XlLineStyle
+        xlContinuous = 1
+        xlDash = -4115
+        xlDashDot = 4
+        xlDashDotDot = 5
+        xlDot = -4118
+        xlDouble = -4119
+        xlLineStyleNone = -4142
+        xlSlantDashDot = 13
+    End Enum
+    Enum XlBorderWeight
+        xlHairline = 1
+        xlMedium = -4138
+        xlThick = 4
+        xlThin = 2
+    End Enum
 #End Region
 
 #Region "実行予算完成工事原価の印刷用情報読込とプリント処理"
@@ -45,7 +92,7 @@ Partial Public Class frmGENKA_JIKKO
         wsFILENAME = File_M_T
 
         If Not System.IO.File.Exists(wsFILENAME) Then
-            Call PTS.ShowMsg(MsgType.Err, "印刷用情報ファイルが見つかりません。", "印刷エラー", "", "")
+            Call PTS.ShowMsg(MsgType.FreeError, "印刷用情報ファイルが見つかりません。", "印刷エラー", "", "")
             Exit Sub
         End If
 
@@ -55,7 +102,7 @@ Partial Public Class frmGENKA_JIKKO
         dtKIJOU = LoadFile(wsFILENAME)
 
         If dtKIJOU.Rows.Count = 0 Then
-            Call PTS.ShowMsg(MsgType.Err, "印刷用情報ファイルがこわれています。", "印刷エラー", "", "")
+            Call PTS.ShowMsg(MsgType.FreeError, "印刷用情報ファイルがこわれています。", "印刷エラー", "", "")
             Exit Sub
         End If
 
@@ -409,7 +456,7 @@ Partial Public Class frmGENKA_JIKKO
             dtTemp = QueryDTData(SQL, ERRMSG)
             ' QueryDTData reports success as ERRMSG "OK"; any other text is shown as the error.
             If ERRMSG <> "OK" Then
-                Call PTS.ShowMsg(MsgType.Err, ERRMSG, Me.Text, "", "")
+                Call PTS.ShowMsg(MsgType.FreeError, ERRMSG, Me.Text, "", "")
                 ADD_Data = False
                 Exit Function
             End If
@@ -427,7 +474,7 @@ Partial Public Class frmGENKA_JIKKO
 
         Catch ex As Exception
             Call PTS.SaveLog(ex.ToString)
-            Call PTS.ShowMsg(MsgType.Err, ex.Message, Me.Text, "", "")
+            Call PTS.ShowMsg(MsgType.FreeError, ex.Message, Me.Text, "", "")
         End Try
 
     End Function
@@ -461,11 +508,11 @@ Partial Public Class frmGENKA_JIKKO
                 ' BIKOU gets the "<>" form so the cell matches what ADD_Data stored.
                 DataGridView1.Rows(IDX).Cells("BIKOU").Value = txtKIJI.Text.Replace(vbNewLine, "<>")
                 isValueChg = False
-                Call PTS.ShowMsg(MsgType.Msg, "登録しました。", "データ処理", "", "")
+                Call PTS.ShowMsg(MsgType.FreeInfomation, "登録しました。", "データ処理", "", "")
             End If
 
         Else
-            Call PTS.ShowMsg(MsgType.Err, "登録する分類を選択してください。", "登録処理エラー", "", "")
+            Call PTS.ShowMsg(MsgType.FreeError, "登録する分類を選択してください。", "登録処理エラー", "", "")
         End If
 
     End Sub
@@ -599,7 +646,7 @@ Partial Public Class frmGENKA_JIKKO
 
     Private Sub DataGridView1_DataError(ByVal sender As Object, ByVal e As System.Windows.Forms.DataGridViewDataErrorEventArgs) Handles DataGridView1.DataError
         ' Handling DataError replaces the grid's default error dialog with this message.
-        Call PTS.ShowMsg(MsgType.Err, "入力データエラーです。登録できない形式での入力の可能性があります。", "登録エラー", "", "")
+        Call PTS.ShowMsg(MsgType.FreeError, "入力データエラーです。登録できない形式での入力の可能性があります。", "登録エラー", "", "")
     End Sub
 
 #Region "EXCELへの出力"

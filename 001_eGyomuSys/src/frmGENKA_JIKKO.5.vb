@@ -39,7 +39,7 @@ Partial Public Class frmGENKA_JIKKO
                     'エクセルファイルを生成し、データを書き込む
                     .Workbooks.Add().SaveAs(fileName)
                 Catch ex As Exception
-                    PTS.ShowMsg(MsgType.Err, "EXCELが正常に終了していない可能性があります。" & vbNewLine &
+                    PTS.ShowMsg(MsgType.FreeError, "EXCELが正常に終了していない可能性があります。" & vbNewLine &
                         "タスクマネージャーで残っているEXCELのプロセスを終了してください。", "EXCEL出力エラー", "", "")
                     Try
                         CloseExcel()
@@ -75,12 +75,12 @@ Partial Public Class frmGENKA_JIKKO
 
             wd.Close()
             wd = Nothing
-            PTS.ShowMsg(MsgType.Inform, "出力完了です ！", "", "エクスポート処理", "")
+            PTS.ShowMsg(MsgType.FreeInfomation, "出力完了です ！", "", "エクスポート処理", "")
 
         Catch ex As Exception
             wd.Close()
             wd = Nothing
-            PTS.ShowMsg(MsgType.Err, "エラーが発生しました。" & vbNewLine & ex.Message, "エクスポート処理", "", "")
+            PTS.ShowMsg(MsgType.FreeError, "エラーが発生しました。" & vbNewLine & ex.Message, "エクスポート処理", "", "")
         Finally
             ' Both the success path and the Catch path clear wd. Only the early Exit Sub after a
             ' save failure reaches here with the dialog still open.
@@ -146,7 +146,7 @@ Partial Public Class frmGENKA_JIKKO
                 .Cells(RY, CX).font.underline = intLine 'アンダーライン
             End With
         Catch ex As System.Runtime.InteropServices.COMException
-            PTS.ShowMsg(MsgType.Err, ex.ErrorCode & ex.Message, "", "", "")
+            PTS.ShowMsg(MsgType.FreeError, ex.ErrorCode & ex.Message, "", "", "")
         End Try
     End Sub
     Public Sub Draw_line(ByVal Range_select As String, ByVal Cell_line As XlBordersIndex,

@@ -35,7 +35,7 @@ Partial Public Class frmGENKA_JIKKO
         Dim strSHIRESAKI(4) As String
         Dim w As Integer
 
-        _ExcelApp = _ExcelBook.Application()
+        _ExcelApp = _Book.Application()
 
         _ExcelApp.Cells(1, 1).select()
 

@@ -83,7 +83,7 @@ Public Class frmIPdialog
             txtAdminPass.Text = _AdminData.Split(CType(vbTab, Char)).GetValue(2)
 
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.MsgErr, ex.ToString, "", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, "", "", "")
         End Try
 
     End Sub
@@ -100,7 +100,7 @@ Public Class frmIPdialog
         Try
             'パスワードチェック
             If txtAdminPass.Text = "" Then
-                PTS.ShowMsg(PTSClass.MsgType.MsgErr, "管理者パスワードを入力してください。", "入力エラーです", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "管理者パスワードを入力してください。", "入力エラーです", "", "")
                 Exit Sub
             End If
 
@@ -169,10 +169,10 @@ Public Class frmIPdialog
             End If
 
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.MsgErr, ex.Message, "登録エラー発生です", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.Message, "登録エラー発生です", "", "")
             PTS.SaveLog(ex.ToString)
         Finally
-            If ErrF And Not NewDialog Then PTS.ShowMsg(PTSClass.MsgType.MsgErr, "データベース登録エラーです。" & RetJSH, "登録エラーです", "", "")
+            If ErrF And Not NewDialog Then PTS.ShowMsg(PTSClass.MsgType.FreeError, "データベース登録エラーです。" & RetJSH, "登録エラーです", "", "")
             Try : regAppKey.Close() : Catch ex As Exception : End Try
 
         End Try
@@ -207,11 +207,11 @@ Public Class frmIPdialog
             Dim _userpass As String = txtPASS.Text
 
             If _userid = "" Then
-                PTS.ShowMsg(PTSClass.MsgType.MsgErr, "ユーザーID（メールアドレス）を入力してください。", "入力エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "ユーザーID（メールアドレス）を入力してください。", "入力エラー", "", "")
                 Exit Sub
             End If
             If _userpass = "" Then
-                PTS.ShowMsg(PTSClass.MsgType.MsgErr, "ユーザーID（メールアドレス）を入力してください。", "入力エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "ユーザーID（メールアドレス）を入力してください。", "入力エラー", "", "")
                 Exit Sub
             End If
             regAppKey = Nothing
@@ -261,11 +261,11 @@ Public Class frmIPdialog
             End If
 
             If RetJSH <> "OK" Then
-                PTS.ShowMsg(PTSClass.MsgType.MsgErr, "Err:" & RetJSH & "  登録情報を取得できませんでした。試用版で動作します。", "認証エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "Err:" & RetJSH & "  登録情報を取得できませんでした。試用版で動作します。", "認証エラー", "", "")
                 _Run_mode = RunMode.TEST
                 Exit Sub
             End If
-            PTS.ShowMsg(PTSClass.MsgType.MsgInfo, "自社情報を更新しました。", "DB更新処理", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "自社情報を更新しました。", "DB更新処理", "", "")
 
         Else
             '取消は何もしない

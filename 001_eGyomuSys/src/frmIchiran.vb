@@ -60,7 +60,7 @@ Public Class frmIchiran
         ' Every PrintPage handler reads Rows(rowCnt) without a bounds test, so an empty list must
         ' stop here before any print job starts.
         If Me._viewDT.Rows.Count = 0 Then
-            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.Exclamation, "データがありません。", "印刷内容無し", "", "")
+            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "データがありません。", "印刷内容無し", "", "")
             Exit Sub
         End If
         Dim table As New DataTable
@@ -146,7 +146,7 @@ Public Class frmIchiran
         ' The layout file is read again on every page, so it must still exist and be readable
         ' until the last page is done.
         If Not System.IO.File.Exists(FilePath) Then
-            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.Exclamation, "印刷用情報ファイル(社員情報一覧表分)が見つかりません。", "印刷エラー", "", "")
+            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "印刷用情報ファイル(社員情報一覧表分)が見つかりません。", "印刷エラー", "", "")
             Exit Sub
         End If
         '印刷レイアウトテーブルファイルを読み込み
@@ -155,7 +155,7 @@ Public Class frmIchiran
         ' An empty layout table ends the page without setting HasMorePages, which ends the job
         ' after this page.
         If DT.Rows.Count = 0 Then
-            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.Exclamation, "印刷用情報ファイル(社員情報一覧表分)がこわれています。", "印刷エラー", "", "")
+            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "印刷用情報ファイル(社員情報一覧表分)がこわれています。", "印刷エラー", "", "")
             Exit Sub
         End If
         Dim colX As Integer
@@ -313,14 +313,14 @@ Public Class frmIchiran
         '表の１ページ明細行数(固定)
         Dim FilePath As String = File_TSAKI
         If Not System.IO.File.Exists(FilePath) Then
-            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.Exclamation, "印刷用情報ファイル(得意先情報一覧表分)が見つかりません。", "印刷エラー", "", "")
+            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "印刷用情報ファイル(得意先情報一覧表分)が見つかりません。", "印刷エラー", "", "")
             Exit Sub
         End If
         '印刷レイアウトテーブルファイルを読み込み
         Dim DT As New DataTable
         DT = LoadFile(FilePath)
         If DT.Rows.Count = 0 Then
-            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.Exclamation, "印刷用情報ファイル(得意先情報一覧表分)がこわれています。", "印刷エラー", "", "")
+            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "印刷用情報ファイル(得意先情報一覧表分)がこわれています。", "印刷エラー", "", "")
             Exit Sub
         End If
         Dim colX As Integer
@@ -447,14 +447,14 @@ Public Class frmIchiran
         '表の１ページ明細行数(固定)
         Dim FilePath As String = File_KENMEI
         If Not System.IO.File.Exists(FilePath) Then
-            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.Exclamation, "印刷用情報ファイル(件名一覧表分)が見つかりません。", "印刷エラー", "", "")
+            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "印刷用情報ファイル(件名一覧表分)が見つかりません。", "印刷エラー", "", "")
             Exit Sub
         End If
         '印刷レイアウトテーブルファイルを読み込み
         Dim DT As New DataTable
         DT = LoadFile(FilePath)
         If DT.Rows.Count = 0 Then
-            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.Exclamation, "印刷用情報ファイル(件名一覧表分)がこわれています。", "印刷エラー", "", "")
+            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "印刷用情報ファイル(件名一覧表分)がこわれています。", "印刷エラー", "", "")
             Exit Sub
         End If
         Dim colX As Integer
@@ -664,7 +664,7 @@ Public Class frmIchiran
         ' With no cover sheets in the range nothing is printed, and _viewDT keeps its earlier
         ' content.
         If _dtHYOSHI.Rows.Count = 0 Then
-            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.Exclamation, "指定の日付範囲には件名提出情報（表紙情報）がありません。", "表示データなし", "", "")
+            pubModule.PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "指定の日付範囲には件名提出情報（表紙情報）がありません。", "表示データなし", "", "")
             Exit Sub
         End If
 

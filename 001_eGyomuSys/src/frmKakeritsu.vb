@@ -98,7 +98,7 @@ Public Class frmKakeritsu
 
                     KENMEI = DataGridView1.Rows(e.RowIndex).Cells(1).Value
 
-                    If PTS.ShowMsg(PTSClass.MsgType.Yes_No, "", "", "システムID：" & AUTONO, KENMEI) = _
+                    If PTS.ShowMsg(PTSClass.MsgType.DELETE確認, "", "", "システムID：" & AUTONO, KENMEI) = _
                         System.Windows.Forms.DialogResult.Yes Then
 
                         If AUTONO = "-1" Then
@@ -110,9 +110,9 @@ Public Class frmKakeritsu
                         dt = QueryDTData(SqlstrCommand, ErrMsg)
                         If ErrMsg = "OK" Then
                             DataGridView1.Rows.RemoveAt(e.RowIndex)
-                            PTS.ShowMsg(PTSClass.MsgType.OK_Only, "削除しました。", Application.ProductName, "", "")
+                            PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "削除しました。", Application.ProductName, "", "")
                         Else
-                            PTS.ShowMsg(PTSClass.MsgType.OK_Error, "削除エラーが発生しました！ " & ErrMsg, Application.ProductName, "", "")
+                            PTS.ShowMsg(PTSClass.MsgType.FreeError, "削除エラーが発生しました！ " & ErrMsg, Application.ProductName, "", "")
                         End If
 
                     End If
@@ -132,7 +132,7 @@ Public Class frmKakeritsu
 
     Private Sub btnADD_Click(ByVal sender As Object, ByVal e As EventArgs) Handles btnADD.Click
 
-        PTS.ShowMsg(PTSClass.MsgType.OK_Only, "掛率データをサーバーへ登録します。" & vbCrLf & _
+        PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "掛率データをサーバーへ登録します。" & vbCrLf & _
                     "件数が多い場合は、処理が終わるまで時間がかかります。",
                     "掛け率登録処理", "", "")
 
@@ -160,7 +160,7 @@ Public Class frmKakeritsu
             dt = QueryDTData(SqlstrCommand, ErrMsg)
 
             If ErrMsg = "OK" Then
-                PTS.ShowMsg(PTSClass.MsgType.OK_Only, "最適化終了です。", "最適化処理実行", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "最適化終了です。", "最適化処理実行", "", "")
             End If
 
         End If
@@ -191,10 +191,10 @@ Public Class frmKakeritsu
             _dtMITU = BindMitumori(_KENMEIID, _KENMEIEDA, Nothing, Nothing, Nothing, False)
 
             _dtKOUJIKOUMOKU = _
-                        BindKK(_dtMITU, _KENMEIID, _KENMEIEDA, Nothing, Nothing, HOJOMODE.MOTONE, MARUMEKETA.MARU_1KETA, MARUMEKETA.MARU_1KETA)
+                        BindKK(_dtMITU, _KENMEIID, _KENMEIEDA, Nothing, Nothing, HOJOMODE.MOTONE, MARUMEKETA.NORMAL, MARUMEKETA.NORMAL)
 
             _dtView =
-                retViewDT(_dtMITU, _dtKOUJIKOUMOKU, HOJOMODE.MOTONE, True, MARUMEKETA.MARU_4KETA, MARUMEKETA.MARU_4KETA, Nothing)
+                retViewDT(_dtMITU, _dtKOUJIKOUMOKU, HOJOMODE.MOTONE, True, MARUMEKETA.S3, MARUMEKETA.S3, Nothing)
 
             Dim drMain() As DataRow
             drMain = _dtView.Select("", "KID,VIEWNO")
@@ -209,7 +209,7 @@ Public Class frmKakeritsu
             cmbCals.SelectedIndex = 0
 
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.OK_Error, ex.Message, "データ取得エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.Message, "データ取得エラー", "", "")
             Return
 
         End Try
@@ -419,7 +419,7 @@ Public Class frmKakeritsu
                     dtmp = QueryDTData(SqlstrCommand, ErrMsg)
 
                     If ErrMsg <> "OK" Then
-                        PTS.ShowMsg(PTSClass.MsgType.OK_Error, ErrMsg, Me.Text, "", "")
+                        PTS.ShowMsg(PTSClass.MsgType.FreeError, ErrMsg, Me.Text, "", "")
                         Return
                     Else
                         _dtView.Rows(i).Item("CHG") = ""
@@ -435,7 +435,7 @@ Public Class frmKakeritsu
 
                         dtmp = QueryDTData(SqlstrCommand, ErrMsg)
                         If ErrMsg <> "OK" Then
-                            PTS.ShowMsg(PTSClass.MsgType.OK_Error, ErrMsg, Me.Text, "", "")
+                            PTS.ShowMsg(PTSClass.MsgType.FreeError, ErrMsg, Me.Text, "", "")
                             Return
 
                         Else
@@ -482,7 +482,7 @@ Public Class frmKakeritsu
                     End If
 
                 Catch ex As Exception
-                    PTS.ShowMsg(PTSClass.MsgType.OK_Error, "登録時にエラーが発生しました！" & vbCrLf & ex.ToString, Me.Text, "", "")
+                    PTS.ShowMsg(PTSClass.MsgType.FreeError, "登録時にエラーが発生しました！" & vbCrLf & ex.ToString, Me.Text, "", "")
 
                     PTS.SaveLog(ex.ToString)
                     Return
@@ -576,7 +576,7 @@ Public Class frmKakeritsu
 
         '**掛率もろもろ再計算してやり直し
         _dtView =
-                retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.MOTONE, True, MARUMEKETA.MARU_4KETA, MARUMEKETA.MARU_4KETA, Nothing)
+                retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.MOTONE, True, MARUMEKETA.S3, MARUMEKETA.S3, Nothing)
 
 
         Dim drMain() As DataRow
@@ -749,7 +749,7 @@ Public Class frmKakeritsu
                 dr("TANKA") = drMain(i).Item("VIEWTANKA").ToString
 
                 If IsNumeric(dr("TANKA")) And IsNumeric(dr("SURYO")) Then
-                    dr("KINGAKU") = PTS.CKanmaDEC(dr("SURYO"), dr("TANKA"), MARUMEKETA.MARU_4KETA, MARUME.SISYAGONYU)
+                    dr("KINGAKU") = PTS.CKanmaDEC(dr("SURYO"), dr("TANKA"), MARUMEKETA.S3, MARUME.HALF)
 
                 Else
                     dr("KINGAKU") = drMain(i).Item("KINGAKU").ToString
@@ -782,19 +782,19 @@ Public Class frmKakeritsu
                 Dim currentGENKA As String = "0"
 
                 If IsNumeric(dr("URINER").ToString) And IsNumeric(dr("TANKA").ToString) And Not isGokei Then
-                    currentTANKA = PTS.CKanmaDEC(dr("TANKA").ToString, dr("URINER").ToString, MARUMEKETA.MARU_4KETA, MARUME.SISYAGONYU)
+                    currentTANKA = PTS.CKanmaDEC(dr("TANKA").ToString, dr("URINER").ToString, MARUMEKETA.S3, MARUME.HALF)
                 End If
                 dr("URINE") = currentTANKA
 
 
                 If IsNumeric(currentTANKA) And IsNumeric(currentSURYO) Then
-                    currentKINGAKU = PTS.CKanmaDEC(currentTANKA, currentSURYO, MARUMEKETA.MARU_4KETA, MARUME.SISYAGONYU)
+                    currentKINGAKU = PTS.CKanmaDEC(currentTANKA, currentSURYO, MARUMEKETA.S3, MARUME.HALF)
 
                 End If
                 dr("URINEKINGAKU") = currentKINGAKU
 
                 If IsNumeric(dr("GENKAR").ToString) And IsNumeric(dr("TANKA").ToString) And Not isGokei Then
-                    sumTANKA = PTS.CKanmaDEC(dr("TANKA").ToString, dr("GENKAR").ToString, MARUMEKETA.MARU_4KETA, MARUME.SISYAGONYU)
+                    sumTANKA = PTS.CKanmaDEC(dr("TANKA").ToString, dr("GENKAR").ToString, MARUMEKETA.S3, MARUME.HALF)
 
                 End If
 
@@ -802,7 +802,7 @@ Public Class frmKakeritsu
 
 
                 If IsNumeric(sumTANKA) And IsNumeric(dr("SURYO").ToString) Then
-                    sumKINGAKU = PTS.CKanmaDEC(sumTANKA, dr("SURYO").ToString, MARUMEKETA.MARU_4KETA, MARUME.SISYAGONYU)
+                    sumKINGAKU = PTS.CKanmaDEC(sumTANKA, dr("SURYO").ToString, MARUMEKETA.S3, MARUME.HALF)
                 End If
                 dr("GENKAKINGAKU") = sumKINGAKU
 
@@ -900,21 +900,21 @@ Public Class frmKakeritsu
                 drtmp.Item("NAMAE") = oyaNM
 
                 If IsNumeric(S_KINGAKUTOUROKU) Then
-                    drtmp.Item("KINGAKU") = PTS.CKanmaDEC(CStr(r_kingaku + CDec(S_KINGAKUTOUROKU)), "", MARUMEKETA.MARU_2KETA, MARUME.SISYAGONYU)
+                    drtmp.Item("KINGAKU") = PTS.CKanmaDEC(CStr(r_kingaku + CDec(S_KINGAKUTOUROKU)), "", MARUMEKETA.S1, MARUME.HALF)
                 Else
-                    drtmp.Item("KINGAKU") = PTS.CKanmaDEC(CStr(r_kingaku), "", MARUMEKETA.MARU_2KETA, MARUME.SISYAGONYU)
+                    drtmp.Item("KINGAKU") = PTS.CKanmaDEC(CStr(r_kingaku), "", MARUMEKETA.S1, MARUME.HALF)
                 End If
 
                 If IsNumeric(S_KINGAKUURINE) Then
-                    drtmp.Item("URINEKINGAKU") = PTS.CKanmaDEC(CStr(r_urine + CDec(S_KINGAKUURINE)), "", MARUMEKETA.MARU_2KETA, MARUME.SISYAGONYU)
+                    drtmp.Item("URINEKINGAKU") = PTS.CKanmaDEC(CStr(r_urine + CDec(S_KINGAKUURINE)), "", MARUMEKETA.S1, MARUME.HALF)
                 Else
-                    drtmp.Item("URINEKINGAKU") = PTS.CKanmaDEC(CStr(r_urine), "", MARUMEKETA.MARU_2KETA, MARUME.SISYAGONYU)
+                    drtmp.Item("URINEKINGAKU") = PTS.CKanmaDEC(CStr(r_urine), "", MARUMEKETA.S1, MARUME.HALF)
                 End If
 
                 If IsNumeric(S_KINGAKUGEN) Then
-                    drtmp.Item("GENKAKINGAKU") = PTS.CKanmaDEC(CStr(r_gen + CDec(S_KINGAKUGEN)), "", MARUMEKETA.MARU_2KETA, MARUME.SISYAGONYU)
+                    drtmp.Item("GENKAKINGAKU") = PTS.CKanmaDEC(CStr(r_gen + CDec(S_KINGAKUGEN)), "", MARUMEKETA.S1, MARUME.HALF)
                 Else
-                    drtmp.Item("GENKAKINGAKU") = PTS.CKanmaDEC(CStr(r_gen), "", MARUMEKETA.MARU_2KETA, MARUME.SISYAGONYU)
+                    drtmp.Item("GENKAKINGAKU") = PTS.CKanmaDEC(CStr(r_gen), "", MARUMEKETA.S1, MARUME.HALF)
                 End If
 
                 If drs.Length > 0 Then
@@ -1009,7 +1009,7 @@ Public Class frmKakeritsu
             Call PTS.GridBind(dtT, dgBUNRUI, ColText1, False, False, ColName1, False, False, True)
 
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.OK_Error, ex.Message, "見積りデータ取得エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.Message, "見積りデータ取得エラー", "", "")
             PTS.SaveLog(ex.ToString)
             Return
         End Try
@@ -1069,7 +1069,7 @@ Public Class frmKakeritsu
 
         If cmbKOJIKOUMOKU.Items.Count > 0 Then
             If cmbKOJIKOUMOKU.SelectedIndex < 0 Then
-                PTS.ShowMsg(PTSClass.MsgType.OK_Error, "工事項目を選択してください。", "データ取得エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "工事項目を選択してください。", "データ取得エラー", "", "")
                 Exit Sub
             End If
             KOJIKOUMOKU = cmbKOJIKOUMOKU.SelectedItem.ToString.Split(":").GetValue(0)
@@ -1112,7 +1112,7 @@ Public Class frmKakeritsu
 
             If cmbBUNRUI.Items.Count > 0 Then
                 If cmbBUNRUI.SelectedIndex < 0 Then
-                    PTS.ShowMsg(PTSClass.MsgType.OK_Error, "大分類項目を選択してください。", "データ取得エラー", "", "")
+                    PTS.ShowMsg(PTSClass.MsgType.FreeError, "大分類項目を選択してください。", "データ取得エラー", "", "")
                     Exit Sub
                 End If
                 BUNRUI = cmbBUNRUI.SelectedItem.ToString.Split(":").GetValue(0)
@@ -1126,7 +1126,7 @@ Public Class frmKakeritsu
         Else
             If cmbSBUNRUI.Items.Count > 0 Then
                 If cmbSBUNRUI.SelectedIndex < 0 Then
-                    PTS.ShowMsg(PTSClass.MsgType.OK_Error, "小分類項目を選択してください。", "データ取得エラー", "", "")
+                    PTS.ShowMsg(PTSClass.MsgType.FreeError, "小分類項目を選択してください。", "データ取得エラー", "", "")
                     Exit Sub
                 End If
                 SBUNRUI = cmbSBUNRUI.SelectedItem.ToString.Split(":").GetValue(0)
@@ -1390,7 +1390,7 @@ Public Class frmKakeritsu
 
         Next
         _dtView =
-            retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.MOTONE, True, MARUMEKETA.MARU_4KETA, MARUMEKETA.MARU_4KETA, Nothing)
+            retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.MOTONE, True, MARUMEKETA.S3, MARUMEKETA.S3, Nothing)
 
 
         Dim drView() As DataRow
@@ -1479,15 +1479,15 @@ Public Class frmKakeritsu
 
     Private Sub btnReCal_Click(sender As System.Object, e As System.EventArgs) Handles btnReCal.Click
         Dim dr, drSyukei(), drK As DataRow
-        Dim Marume As MARUMEKETA = MARUMEKETA.MARU_1KETA
+        Dim wKeta As MARUMEKETA = MARUMEKETA.NORMAL
 
         Select Case cmbCals.SelectedIndex
             Case 0
-                Marume = MARUMEKETA.MARU_3KETA
+                wKeta = MARUMEKETA.S2
             Case 1
-                Marume = MARUMEKETA.MARU_5KETA
+                wKeta = MARUMEKETA.D1
             Case 2
-                Marume = MARUMEKETA.MARU_6KETA
+                wKeta = MARUMEKETA.D2
 
         End Select
 
@@ -1501,13 +1501,13 @@ Public Class frmKakeritsu
             Dim target As String = ""
             Select Case j
                 Case 0
-                    Me._dtView = pubModule.retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.MOTONE, True, MARUMEKETA.MARU_4KETA, MARUMEKETA.MARU_4KETA, Nothing)
+                    Me._dtView = pubModule.retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.MOTONE, True, MARUMEKETA.S3, MARUMEKETA.S3, Nothing)
                     target = "TOTALKINGAKU"
                 Case 1
-                    Me._dtView = pubModule.retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.GENKA, True, MARUMEKETA.MARU_4KETA, MARUMEKETA.MARU_4KETA, Nothing)
+                    Me._dtView = pubModule.retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.GENKA, True, MARUMEKETA.S3, MARUMEKETA.S3, Nothing)
                     target = "TOTALGENKA"
                 Case 2
-                    Me._dtView = pubModule.retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.URINE, True, MARUMEKETA.MARU_4KETA, MARUMEKETA.MARU_4KETA, Nothing)
+                    Me._dtView = pubModule.retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.URINE, True, MARUMEKETA.S3, MARUMEKETA.S3, Nothing)
                     target = "TOTALURINE"
             End Select
 
@@ -1517,7 +1517,7 @@ Public Class frmKakeritsu
                 Dim s_ZID, s_KID As String
 
                 If IsNumeric(_dtView.Rows(i).Item("VIEWTANKA").ToString) Then
-                    v_KINGAKU = PTS.CKanmaDEC(_dtView.Rows(i).Item("VIEWTANKA").ToString, _dtView.Rows(i).Item("SURYO").ToString, MARUMEKETA.MARU_4KETA, MARUME.SISYAGONYU)
+                    v_KINGAKU = PTS.CKanmaDEC(_dtView.Rows(i).Item("VIEWTANKA").ToString, _dtView.Rows(i).Item("SURYO").ToString, MARUMEKETA.S3, MARUME.HALF)
 
                 End If
 
@@ -1581,9 +1581,9 @@ Public Class frmKakeritsu
                         drK1 = _dtView.Select("KID='" & KOJIID & "' AND ZID='" & CStr(iKoumoku) & "' AND (DELMARK IS NULL OR DELMARK='')")
                         If drK1.Length > 0 Then
 
-                            drK1(0).Item("TANKA") = PTS.CKanmaDEC(s_KINGAKU, drK1(0).Item("GENKAR").ToString(), Marume, MARUME.SISYAGONYU)
-                            drK1(0).Item("GENKA") = PTS.CKanmaDEC(s_GENKA, drK1(0).Item("GENKAR").ToString(), Marume, MARUME.SISYAGONYU)
-                            drK1(0).Item("URINE") = PTS.CKanmaDEC(s_URINE, drK1(0).Item("URINER").ToString(), Marume, MARUME.SISYAGONYU)
+                            drK1(0).Item("TANKA") = PTS.CKanmaDEC(s_KINGAKU, drK1(0).Item("GENKAR").ToString(), wKeta, MARUME.HALF)
+                            drK1(0).Item("GENKA") = PTS.CKanmaDEC(s_GENKA, drK1(0).Item("GENKAR").ToString(), wKeta, MARUME.HALF)
+                            drK1(0).Item("URINE") = PTS.CKanmaDEC(s_URINE, drK1(0).Item("URINER").ToString(), wKeta, MARUME.HALF)
                             drK1(0).Item("KINGAKU") = drK1(0).Item("TANKA").ToString
                             drK1(0).Item("CHG") = "1"
 
@@ -1604,9 +1604,9 @@ Public Class frmKakeritsu
 
             If drK1.Length > 0 Then
 
-                drK1(0).Item("TANKA") = PTS.CKanmaDEC(geninn, drK1(0).Item("GENKAR").ToString(), Marume, MARUME.SISYAGONYU)
-                drK1(0).Item("GENKA") = PTS.CKanmaDEC(urinnekin, drK1(0).Item("GENKAR").ToString(), Marume, MARUME.SISYAGONYU)
-                drK1(0).Item("URINE") = PTS.CKanmaDEC(k_total, drK1(0).Item("URINER").ToString(), Marume, MARUME.SISYAGONYU)
+                drK1(0).Item("TANKA") = PTS.CKanmaDEC(geninn, drK1(0).Item("GENKAR").ToString(), wKeta, MARUME.HALF)
+                drK1(0).Item("GENKA") = PTS.CKanmaDEC(urinnekin, drK1(0).Item("GENKAR").ToString(), wKeta, MARUME.HALF)
+                drK1(0).Item("URINE") = PTS.CKanmaDEC(k_total, drK1(0).Item("URINER").ToString(), wKeta, MARUME.HALF)
                 drK1(0).Item("KINGAKU") = drK1(0).Item("TANKA")
 
                 geninn = geninn + CDec(drK1(0).Item("TANKA"))
@@ -1619,13 +1619,13 @@ Public Class frmKakeritsu
             End If
         Next
 
-        Me._dtView = pubModule.retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.MOTONE, True, MARUMEKETA.MARU_4KETA, MARUMEKETA.MARU_4KETA, Nothing)
+        Me._dtView = pubModule.retViewDT(_dtView, _dtKOUJIKOUMOKU, HOJOMODE.MOTONE, True, MARUMEKETA.S3, MARUMEKETA.S3, Nothing)
         Dim drMain() As DataRow
         drMain = _dtView.Select("", "KID,VIEWNO")
 
         Call BindKoujiKoumoku()
         Call BindDataMITU(drMain, True)
-        PTS.ShowMsg(PTSClass.MsgType.OK_Only, "計算処理が終了しました。", "再計算処理", "", "")
+        PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "計算処理が終了しました。", "再計算処理", "", "")
     End Sub
     Private Sub BindKoujiKoumoku()
 
@@ -1718,7 +1718,7 @@ Public Class frmKakeritsu
             strCol = DataGridView1.Columns(e.ColumnIndex).Name
 
             If strCol = "ROWNO" Or strCol = "AUTONO" Then
-                PTS.ShowMsg(PTSClass.MsgType.OK_Error, "掛率以外は編集できません。", "編集エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "掛率以外は編集できません。", "編集エラー", "", "")
                 Return
             End If
 

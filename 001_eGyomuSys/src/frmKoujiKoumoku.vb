@@ -29,8 +29,8 @@ Public Class frmKoujiKoumoku
     End Property
 
     Private _hMode As HOJOMODE = HOJOMODE.MOTONE
-    Private _SURYOKETA As MARUMEKETA = MARUMEKETA.SYOSU1
-    Private _TANKAKETA As MARUMEKETA = MARUMEKETA.SYOSU1
+    Private _SURYOKETA As MARUMEKETA = MARUMEKETA.S1
+    Private _TANKAKETA As MARUMEKETA = MARUMEKETA.S1
 
     Private Sub btnBack_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBack.Click
 
@@ -194,7 +194,7 @@ Public Class frmKoujiKoumoku
 
         '新規追加のみ
         If _dtKoumoku.Rows.Count > 99 Then
-            PTS.ShowMsg(MsgType.OKOnly, "99項目以上の登録はできません。", Me.Text, "", "")
+            PTS.ShowMsg(MsgType.FreeError, "99項目以上の登録はできません。", Me.Text, "", "")
             RetBool = False
             Exit Function
         End If
@@ -208,11 +208,11 @@ Public Class frmKoujiKoumoku
         ' Exactly one name box must be filled: txtKOUMOKU1 for a major heading, txtKOUMOKU2 for a
         ' middle one. Which box is filled decides whether a major or middle ID is issued.
         If STR_LEVEL1 = "" And STR_LEVEL2 = "" Then
-            PTS.ShowMsg(MsgType.OKOnly, "工事名称を入力してください。", Me.Text, "", "")
+            PTS.ShowMsg(MsgType.FreeError, "工事名称を入力してください。", Me.Text, "", "")
             RetBool = False
             Exit Function
         ElseIf STR_LEVEL1 <> "" And STR_LEVEL2 <> "" Then
-            PTS.ShowMsg(MsgType.OKOnly, "工事名称をどちらか一方に入力してください。", Me.Text, "", "")
+            PTS.ShowMsg(MsgType.FreeError, "工事名称をどちらか一方に入力してください。", Me.Text, "", "")
             RetBool = False
             Exit Function
         End If
@@ -247,7 +247,7 @@ Public Class frmKoujiKoumoku
             '追加モード時の設定
             If DataGridView1.SelectedRows(0).Index < DataGridView1.Rows.Count - 1 Then
                 If _dtKoumoku.Rows(DataGridView1.SelectedRows(0).Index + 1)("OYAID").ToString <> "" Then
-                    PTS.ShowMsg(MsgType.OKOnly, "すでに作成されている2段階目の前に1段階目を登録することはできません。", Me.Text, "", "")
+                    PTS.ShowMsg(MsgType.FreeError, "すでに作成されている2段階目の前に1段階目を登録することはできません。", Me.Text, "", "")
                     RetBool = False
                     Exit Function
                 End If
@@ -290,7 +290,7 @@ Public Class frmKoujiKoumoku
                 If DataGridView1.Rows.Count = 0 Or DataGridView1.SelectedRows.Count = 0 Then
 
 
-                    PTS.ShowMsg(MsgType.OKOnly, "登録先が未選択です。登録先を選択してください。", Me.Text, "", "")
+                    PTS.ShowMsg(MsgType.FreeError, "登録先が未選択です。登録先を選択してください。", Me.Text, "", "")
                     RetBool = False
                     Exit Function
                 End If
@@ -373,7 +373,7 @@ Public Class frmKoujiKoumoku
 
         If retmsg <> "OK" Then
             'エラーが発生しました！
-            PTS.ShowMsg(MsgType.OKOnly, retmsg, Me.Text, "", "")
+            PTS.ShowMsg(MsgType.FreeError, retmsg, Me.Text, "", "")
             Exit Function
         End If
 
@@ -445,7 +445,7 @@ Public Class frmKoujiKoumoku
         Dim RetBool As Boolean
 
         If _dtKoumoku.Rows.Count > 99 Then
-            PTS.ShowMsg(MsgType.OKOnly, "99項目以上の登録はできません。", Me.Text, "", "")
+            PTS.ShowMsg(MsgType.FreeError, "99項目以上の登録はできません。", Me.Text, "", "")
             Exit Function
         End If
 
@@ -887,15 +887,15 @@ Public Class frmKoujiKoumoku
 
                     DMY = DataGridView1.Rows(e.RowIndex).Cells(1).Value
                     Dim ANS As System.Windows.Forms.DialogResult
-                    ANS = PTS.ShowMsg(MsgType.YesNo, "", "", "工事項目ID：" & IID, DMY)
+                    ANS = PTS.ShowMsg(MsgType.DELETE確認, "", "", "工事項目ID：" & IID, DMY)
                     If ANS = Windows.Forms.DialogResult.Yes Then
 
                         Dim _MdATA As String = pubModule.DelMainData(_KENMEIID, _KENMEIEDA, AUTONO)
                         If _MdATA = "OK" Then
-                            PTS.ShowMsg(MsgType.Information, "削除しました。", Application.ProductName, "", "")
+                            PTS.ShowMsg(MsgType.FreeInfomation, "削除しました。", Application.ProductName, "", "")
                             Call InitOriginal()
                         Else
-                            PTS.ShowMsg(MsgType.OKOnly, "エラーが発生しました！ " & _MdATA, Application.ProductName, "", "")
+                            PTS.ShowMsg(MsgType.FreeError, "エラーが発生しました！ " & _MdATA, Application.ProductName, "", "")
                         End If
 
                     End If
@@ -921,7 +921,7 @@ Public Class frmKoujiKoumoku
             IID = DataGridView1.SelectedRows(0).Cells("IID").Value
             DMY = DataGridView1.SelectedRows(0).Cells(1).Value
             Dim ANS As System.Windows.Forms.DialogResult
-            ANS = PTS.ShowMsg(MsgType.YesNo, "", "", "工事項目ID：" & IID, DMY)
+            ANS = PTS.ShowMsg(MsgType.DELETE確認, "", "", "工事項目ID：" & IID, DMY)
             If ANS = Windows.Forms.DialogResult.Yes Then
                 Dim sql As String = ""
                 sql = "UPDATE KOUJIK (DELMARK) VALUES ('1')"
@@ -931,10 +931,10 @@ Public Class frmKoujiKoumoku
                 dt = QueryDTData(sql, msg)
 
                 If msg = "OK" Then
-                    PTS.ShowMsg(MsgType.Information, "削除しました。", Application.ProductName, "", "")
+                    PTS.ShowMsg(MsgType.FreeInfomation, "削除しました。", Application.ProductName, "", "")
                     Call InitOriginal()
                 Else
-                    PTS.ShowMsg(MsgType.OKOnly, "エラーが発生しました！ " & msg, Application.ProductName, "", "")
+                    PTS.ShowMsg(MsgType.FreeError, "エラーが発生しました！ " & msg, Application.ProductName, "", "")
                 End If
 
             End If

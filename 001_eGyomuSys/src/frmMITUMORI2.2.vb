@@ -3,6 +3,13 @@ Partial Public Class frmMITUMORI2
     Inherits System.Windows.Forms.Form
 
     Public Property dtKOUJIKOUMOKU As DataTable
+        Get
+            Return _dtKOUJIKOUMOKU
+        End Get
+        Set(ByVal value As DataTable)
+            _dtKOUJIKOUMOKU = value
+        End Set
+    End Property
 
     Private Sub Init()
         Me.DoubleBuffered = True
@@ -153,7 +160,7 @@ Partial Public Class frmMITUMORI2
             ' This check comes before the SEL/DEL split, so lines whose HOJOMODE is not "M" can be
             ' neither opened nor deleted here.
             If Not (dr(0).Item("HOJOMODE").ToString = "M") Then
-                PTS.ShowMsg(PTSClass.MsgType.INF, "追加された補助項目は編集できません。" & vbNewLine & "削除する場合は、明細を選択後チェックを外してください。", "補助項目は選択できません", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "追加された補助項目は編集できません。" & vbNewLine & "削除する場合は、明細を選択後チェックを外してください。", "補助項目は選択できません", "", "")
                 Exit Sub
             End If
             ' The button column's name picks the action. SEL loads the line into the editor, DEL
@@ -280,7 +287,7 @@ Partial Public Class frmMITUMORI2
             If CallExec() Then
                 w.Close()
                 w.Dispose()
-                PTS.ShowMsg(PTSClass.MsgType.INF, "データ登録完了です。", "見積り登録", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "データ登録完了です。", "見積り登録", "", "")
                 _DataUpdate = True
             Else
                 w.Close()
@@ -368,7 +375,7 @@ Partial Public Class frmMITUMORI2
             _dtMain = bindMitumori(_KENMEIID, _KENMEIEDA, Nothing, Nothing, Nothing, _isViewChg)
             SetKK(False)
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.ERR, ex.ToString, Me.Text, "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, Me.Text, "", "")
             PTS.SaveLog(ex.ToString)
 
         End Try

@@ -156,12 +156,12 @@ Partial Public Class frmMITUMORI2
                     ' row.
                     iRet = SetMainData(md, prevAUTONO)
                     If Not iRet = "OK" Then
-                        PTS.ShowMsg(MsgType.Critical, iRet, Me.Text)
+                        PTS.ShowMsg(MsgType.FreeError, iRet, Me.Text)
                     End If
                 Catch ex As Exception
                     ' An exception ends the loop and returns False. Rows saved before it stay
                     ' saved.
-                    PTS.ShowMsg(MsgType.Critical, "登録時にエラーが発生しました！" & vbCrLf & ex.ToString, Me.Text)
+                    PTS.ShowMsg(MsgType.FreeError, "登録時にエラーが発生しました！" & vbCrLf & ex.ToString, Me.Text)
                     PTS.SaveLog(ex.ToString)
                     Return False
                 End Try
@@ -184,7 +184,7 @@ Partial Public Class frmMITUMORI2
         ' before the first colon is the ID.
         If ComboBox1.Items.Count > 0 Then
             If ComboBox1.SelectedIndex < 0 Then
-                PTS.ShowMsg(MsgType.Critical, "工事項目を選択してください。", "データ取得エラー")
+                PTS.ShowMsg(MsgType.FreeError, "工事項目を選択してください。", "データ取得エラー")
                 Exit Sub
             End If
             _KGID = ComboBox1.SelectedItem.ToString().Split(":"c).GetValue(0)
@@ -211,7 +211,7 @@ Partial Public Class frmMITUMORI2
 
         ' The grid is rebuilt from the database for the new category, and totals are recalculated
         ' only after it is bound.
-        _dtMain = BindMitumori(_KENMEIID, _KENMEIEDA, _KGID)
+        _dtMain = BindMitumori(_KENMEIID, _KENMEIEDA, _KGID, Nothing, Nothing)
         SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, _dtMain, _KGID, Me.dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, CheckBox3.Checked)
         calTotal()
     End Sub
@@ -405,15 +405,15 @@ Partial Public Class frmMITUMORI2
         End If
 
         If taniKojiKoumokuID = "" Then
-            PTS.ShowMsg(MsgType.Critical, "工事項目が選択されていません。", "登録エラーです")
+            PTS.ShowMsg(MsgType.FreeError, "工事項目が選択されていません。", "登録エラーです")
             Exit Sub
         End If
         If txtSAGYONAME.Text = "" Then
-            PTS.ShowMsg(MsgType.Critical, "詳細名称が入力されていません。", "登録エラーです")
+            PTS.ShowMsg(MsgType.FreeError, "詳細名称が入力されていません。", "登録エラーです")
             Exit Sub
         End If
         If txtIID.Text = "" Then
-            PTS.ShowMsg(MsgType.Critical, "詳細登録用のデータIDが入力されていません。", "登録エラーです")
+            PTS.ShowMsg(MsgType.FreeError, "詳細登録用のデータIDが入力されていません。", "登録エラーです")
             Exit Sub
         End If
 
@@ -424,7 +424,7 @@ Partial Public Class frmMITUMORI2
         If Not IsNumeric(txtSURYO.Text) Then
             iActReturn = MessageBox.Show("数量の入力がありません。行区切り明細（コメント行）として登録しますか？", "データ登録確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
             If iActReturn <> DialogResult.Yes Then
-                PTS.ShowMsg(MsgType.Critical, "登録をキャンセルします。数量を入力後、再度「追加」を実行してください。", Me.Text)
+                PTS.ShowMsg(MsgType.FreeError, "登録をキャンセルします。数量を入力後、再度「追加」を実行してください。", Me.Text)
                 Exit Sub
             End If
             If iActReturn = DialogResult.Yes Then
@@ -516,7 +516,7 @@ Partial Public Class frmMITUMORI2
                     lblAUTONO.Text = ""
                     TMPNO = taniKojiKoumokuID & txtIID.Text & Now.ToString("yyMMddHHmmss") & HashMake(8)
                 Else
-                    PTS.ShowMsg(MsgType.Normal, "登録をキャンセルします。", "データ登録確認")
+                    PTS.ShowMsg(MsgType.FreeInfomation, "登録をキャンセルします。", "データ登録確認")
                     Exit Sub
                 End If
             End If
@@ -634,7 +634,7 @@ Partial Public Class frmMITUMORI2
         If blnRET Then
             ' The grid is rebuilt from the database and the inputs are cleared. The other form is
             ' refreshed if open, and the view scrolls to the last row.
-            _dtMain = BindMitumori(_KENMEIID, _KENMEIEDA, _KGID)
+            _dtMain = BindMitumori(_KENMEIID, _KENMEIEDA, _KGID, Nothing, Nothing)
             SetDG_MITUMORI_0506(_KENMEIID, _KENMEIEDA, _dtMain, _KGID, Me.dgMITU, DGHLISTALL, Nothing, _sMode, _hMode, _SURYOKETA, _TANKAKETA, True, CheckBox3.Checked)
             calTotal()
             clsCtrl()

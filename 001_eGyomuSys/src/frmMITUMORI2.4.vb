@@ -81,7 +81,7 @@ Partial Public Class frmMITUMORI2
             Select Case MODES
                 ' lRows is required in this mode. If it is Nothing, the Cells access throws and
                 ' goes to the Catch. BUNRUICD stays "", so lblBUNRUICD is cleared.
-                Case SetMode.DG
+                Case SetMode.MITUMORI
                     IID = lRows.Cells("MID").Value
                     NAMAE = lRows.Cells("NAMAE").Value
                     KIKAKU = lRows.Cells("KIKAKU").Value
@@ -328,7 +328,7 @@ Partial Public Class frmMITUMORI2
 
         ' Unlike the other results, which use _TANKAKETA, this total uses a fixed rounding
         ' setting.
-        lblTUIKAT.Text = PTS.CKanmaDEC(CStr(myTuika), "", MARUMEKETA._0ketaMARU, MARUME.ichi1_go)
+        lblTUIKAT.Text = PTS.CKanmaDEC(CStr(myTuika), "", MARUMEKETA.NORMAL, MARUME.HALF)
 
     End Sub
 
@@ -663,7 +663,7 @@ Partial Public Class frmMITUMORI2
         lbl2.Text = PTS.CKanmaDEC(CStr(GetCalTanka2(rKINGAKU, 0, 1, myH1, rINTANKA)), "", _TANKAKETA)
         lbl3.Text = PTS.CKanmaDEC(CStr(GetCalTanka2(rKINGAKU, rTanka, myH3, myH1, rINTANKA)), "", _TANKAKETA)
         ' lbl3's formatted text is rounded again, to one decimal, for the final composite price.
-        lblFUKUGOT.Text = PTS.CKanmaDEC(lbl3.Text, "", MARUMEKETA._1SyouSuuKeta, MARUME.ichi1_go)
+        lblFUKUGOT.Text = PTS.CKanmaDEC(lbl3.Text, "", MARUMEKETA.S1, MARUME.HALF)
         lblFUKUGO.Text = lblFUKUGOT.Text
 
     End Sub

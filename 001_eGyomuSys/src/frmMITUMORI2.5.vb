@@ -17,13 +17,13 @@ Partial Public Class frmMITUMORI2
                 sKID = ComboBox1.SelectedItem.ToString.Split(":").GetValue(0)
             End If
             If sKID = "" Then
-                PTS.ShowMsg(PTSClass.MsgType.Err, "工事項目が選択されていません。", _
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "工事項目が選択されていません。", _
                             "登録エラーです", "", "")
                 Exit Sub
             End If
             sFLD = dgMITU.Columns(e.ColumnIndex).Name
             If sFLD = "ROWNO" Then
-                PTS.ShowMsg(PTSClass.MsgType.Err, "行番号は編集できません。", _
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "行番号は編集できません。", _
                             "編集エラー", "", "")
                 Exit Sub
             End If
@@ -63,7 +63,7 @@ Partial Public Class frmMITUMORI2
             sSQL &= " WHERE AUTONO=" & sAUTONO
             DT = QueryDTData(sSQL, sERRMsg)
             If sERRMsg <> "OK" Then
-                PTS.ShowMsg(PTSClass.MsgType.Err, sERRMsg, Me.Text, "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, sERRMsg, Me.Text, "", "")
                 Exit Sub
             End If
             drS(0).BeginEdit()
@@ -79,7 +79,7 @@ Partial Public Class frmMITUMORI2
                     sSQL &= " WHERE ZID='" & sTMPNO & "'"
                     DT = QueryDTData(sSQL, sERRMsg)
                     If sERRMsg <> "OK" Then
-                        PTS.ShowMsg(PTSClass.MsgType.Err, sERRMsg, Me.Text, "", "")
+                        PTS.ShowMsg(PTSClass.MsgType.FreeError, sERRMsg, Me.Text, "", "")
                         Exit Sub
                     End If
                     _dtMain.Rows(ii)("DELMARK") = "1"
@@ -114,11 +114,11 @@ Partial Public Class frmMITUMORI2
         Dim cROUMUHOSEI As Decimal = 1
 
         If IsNumeric(txtBUGAKARI.Text) = True Then
-            cBugakari = PTS.CKanmaDEC(txtBUGAKARI.Text, "", _TANKAKETA, PTSClass.MARUME.SISYAGONYU)
+            cBugakari = PTS.CKanmaDEC(txtBUGAKARI.Text, "", _TANKAKETA, PTSClass.MARUME.HALF)
         End If
 
         If IsNumeric(txtROUMU.Text) = True Then
-            cROUMUTANKA = PTS.CKanmaDEC(txtROUMU.Text, "", _TANKAKETA, PTSClass.MARUME.SISYAGONYU)
+            cROUMUTANKA = PTS.CKanmaDEC(txtROUMU.Text, "", _TANKAKETA, PTSClass.MARUME.HALF)
         End If
 
         If cmbBugakeHosei.SelectedIndex >= 0 Then
@@ -127,10 +127,10 @@ Partial Public Class frmMITUMORI2
 
 
         If CALMODES = CALMODE.ALL Then
-            cROUMU += CDec(PTS.CKanmaDEC(cBugakari * cROUMUHOSEI, cROUMUTANKA, _TANKAKETA, PTSClass.MARUME.SISYAGONYU)) + _
-                      CDec(PTS.CKanmaDEC(PTS.CKanmaDEC(cBugakari, cROUMUTANKA, _TANKAKETA, PTSClass.MARUME.SISYAGONYU), cROUMUHOSEI, _TANKAKETA, PTSClass.MARUME.SISYAGONYU))
+            cROUMU += CDec(PTS.CKanmaDEC(cBugakari * cROUMUHOSEI, cROUMUTANKA, _TANKAKETA, PTSClass.MARUME.HALF)) + _
+                      CDec(PTS.CKanmaDEC(PTS.CKanmaDEC(cBugakari, cROUMUTANKA, _TANKAKETA, PTSClass.MARUME.HALF), cROUMUHOSEI, _TANKAKETA, PTSClass.MARUME.HALF))
         Else
-            cROUMU += CDec(PTS.CKanmaDEC(cBugakari * cROUMUHOSEI, cROUMUTANKA, _TANKAKETA, PTSClass.MARUME.SISYAGONYU))
+            cROUMU += CDec(PTS.CKanmaDEC(cBugakari * cROUMUHOSEI, cROUMUTANKA, _TANKAKETA, PTSClass.MARUME.HALF))
         End If
         Return cROUMU
     End Function
@@ -339,7 +339,7 @@ Partial Public Class frmMITUMORI2
         Dim skid As String = ""
         If ComboBox1.Items.Count > 0 Then
             If ComboBox1.SelectedIndex < 0 Then
-                PTS.ShowMsg(PTSClass.MsgType.Err, "工事項目を選択してください。", _
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "工事項目を選択してください。", _
                             "データ取得エラー", "", "")
                 Exit Sub
             Else
@@ -414,9 +414,9 @@ Partial Public Class frmMITUMORI2
         End If
 
         If IsNumeric(Me.txtSURYO.Text) Then
-            lblRoumuTotal.Text = PTS.CKanmaDEC(lblROUMUT.Text, txtSURYO.Text, PTSClass.MARUMEKETA.SHOSU, PTSClass.MARUME.SISYAGONYU)
-            lblTuikaTotal.Text = PTS.CKanmaDEC(lblTUIKAT.Text, txtSURYO.Text, PTSClass.MARUMEKETA.SHOSU, PTSClass.MARUME.SISYAGONYU)
-            lblTGOUKEI.Text = PTS.CKanmaDEC(lblTTANKA.Text, txtSURYO.Text, PTSClass.MARUMEKETA.SHOSU, PTSClass.MARUME.SISYAGONYU)
+            lblRoumuTotal.Text = PTS.CKanmaDEC(lblROUMUT.Text, txtSURYO.Text, PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)
+            lblTuikaTotal.Text = PTS.CKanmaDEC(lblTUIKAT.Text, txtSURYO.Text, PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)
+            lblTGOUKEI.Text = PTS.CKanmaDEC(lblTTANKA.Text, txtSURYO.Text, PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)
         End If
 
         _isCalOK = True

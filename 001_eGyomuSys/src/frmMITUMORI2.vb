@@ -91,8 +91,8 @@ Partial Public Class frmMITUMORI2
     ''' without affecting the other. Both start with the same setting.
     ''' </summary>
     Private _hMode As HOJOMODE = HOJOMODE.MOTONE
-    Private _SURYOKETA As MARUMEKETA = MARUMEKETA.ROUNDOFF4
-    Private _TANKAKETA As MARUMEKETA = MARUMEKETA.ROUNDOFF4
+    Private _SURYOKETA As MARUMEKETA = MARUMEKETA.S3
+    Private _TANKAKETA As MARUMEKETA = MARUMEKETA.S3
 
     Private isD As Boolean = False
     ''' <summary>

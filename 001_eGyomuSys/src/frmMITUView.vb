@@ -67,7 +67,7 @@ Public Class frmMITUView
         ComboBox1.Items.Add("-:フィルター無し（全明細表示）")
         _MITU = BindMitumori(_KENMEIID, _KENMEIEDA, Nothing, Nothing, Nothing, False)
 
-        _dtKOUJIKOUMOKU = BindKK(_MITU, _KENMEIID, _KENMEIEDA, Nothing, Nothing, pubModule.HOJOMODE.URINE, MARUMEKETA.ICHI, MARUMEKETA.ICHI)
+        _dtKOUJIKOUMOKU = BindKK(_MITU, _KENMEIID, _KENMEIEDA, Nothing, Nothing, pubModule.HOJOMODE.URINE, MARUMEKETA.NORMAL, MARUMEKETA.NORMAL)
 
         For i = 0 To _dtKOUJIKOUMOKU.Rows.Count - 1
             ' Child items are shown as "IID:parent ／ name". A child whose parent IID is not in the
@@ -219,7 +219,7 @@ Public Class frmMITUView
             PTS.GridBind(dt, DataGridView1, hvallist, True, True, dvallist, False, False, True)
 
         Catch ex As Exception
-            PTS.ShowMsg(MsgType.ERR, ex.ToString, "見積りデータ取得エラー", "", "")
+            PTS.ShowMsg(MsgType.FreeError, ex.ToString, "見積りデータ取得エラー", "", "")
             PTS.SaveLog(ex.ToString)
         End Try
     End Sub
@@ -236,7 +236,7 @@ Public Class frmMITUView
             BindKFilter()
         Catch ex As Exception
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(MsgType.ERR, ex.ToString, "フォーム初期化エラーです", "", "")
+            PTS.ShowMsg(MsgType.FreeError, ex.ToString, "フォーム初期化エラーです", "", "")
         End Try
 
     End Sub

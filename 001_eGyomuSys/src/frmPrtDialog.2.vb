@@ -142,9 +142,9 @@ Partial Public Class frmPrtDialog
     Private Sub frmPrtDialog_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
         ' Button1 is disabled only in the simple run mode. Every other mode enables it.
         Select Case _Run_mode
-            Case RunMode.RunMode_Simple
+            Case RunMode.TEST
                 Button1.Enabled = False
-            Case RunMode.RunMode_Std_Mente
+            Case RunMode.FULL
                 Button1.Enabled = True
             Case Else
                 Button1.Enabled = True
@@ -152,8 +152,8 @@ Partial Public Class frmPrtDialog
 
         ' These are the defaults used when the header table is empty. They replace any value given
         ' through SURYO_KETA or TANKA_KETA before Load.
-        _TANKAKETA = ValreRen.PTSClass.MARUMEKETA.SANYON
-        _SURYOKETA = ValreRen.PTSClass.MARUMEKETA.YONGO
+        _TANKAKETA = ValreRen.PTSClass.MARUMEKETA.S1
+        _SURYOKETA = ValreRen.PTSClass.MARUMEKETA.S3
         Try
             If _View_Mode = "M" Then
                 chkHYOSHI.Checked = False
@@ -184,20 +184,20 @@ Partial Public Class frmPrtDialog
                 ' Only the exact text "NORMAL" gives MARUME. Every other value, including an empty
                 ' one, gives SANYON.
                 If _dtHyoushi.Rows(0)("TANKAKETA").ToString() = "NORMAL" Then
-                    _TANKAKETA = ValreRen.PTSClass.MARUMEKETA.MARUME
+                    _TANKAKETA = ValreRen.PTSClass.MARUMEKETA.NORMAL
                 Else
-                    _TANKAKETA = ValreRen.PTSClass.MARUMEKETA.SANYON
+                    _TANKAKETA = ValreRen.PTSClass.MARUMEKETA.S1
                 End If
                 ' There is no Case Else, so an unknown code keeps the YONGO default set above.
                 Select Case _dtHyoushi.Rows(0)("SURYOKETA").ToString()
                     Case "NORMAL"
-                        _SURYOKETA = ValreRen.PTSClass.MARUMEKETA.MARUME
+                        _SURYOKETA = ValreRen.PTSClass.MARUMEKETA.NORMAL
                     Case "S1"
-                        _SURYOKETA = ValreRen.PTSClass.MARUMEKETA.SANYON
+                        _SURYOKETA = ValreRen.PTSClass.MARUMEKETA.S1
                     Case "S2"
-                        _SURYOKETA = ValreRen.PTSClass.MARUMEKETA.YON
+                        _SURYOKETA = ValreRen.PTSClass.MARUMEKETA.S2
                     Case "S3"
-                        _SURYOKETA = ValreRen.PTSClass.MARUMEKETA.YONGO
+                        _SURYOKETA = ValreRen.PTSClass.MARUMEKETA.S3
                 End Select
 
             End If
@@ -257,7 +257,7 @@ Partial Public Class frmPrtDialog
 
 
         Catch ex As Exception
-            PTS.ShowMsg(ValreRen.PTSClass.MsgType.MSG_ER, "印刷設定読み込みエラーです。初期状態に戻します。", "設定読み込みエラー", "", "")
+            PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "印刷設定読み込みエラーです。初期状態に戻します。", "設定読み込みエラー", "", "")
             Init()
 
         End Try

@@ -62,7 +62,7 @@ Partial Public Class frmPrtDialog
             If _dtHyoushi Is Nothing = True OrElse _dtHyoushi.Rows.Count = 0 Then
             Else
 
-                PTS.ShowMsg(PTSClass.MsgType.INFO, "表紙を印刷プレビューします。", "印刷処理", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "表紙を印刷プレビューします。", "印刷処理", "", "")
 
                 '横向
 
@@ -95,7 +95,7 @@ Partial Public Class frmPrtDialog
 
 
         If Me.CHKKOUJI.Checked = True Then
-            PTS.ShowMsg(PTSClass.MsgType.INFO, "工事項目を印刷プレビューします。", "印刷処理", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "工事項目を印刷プレビューします。", "印刷処理", "", "")
 
 
             '横向
@@ -128,11 +128,11 @@ Partial Public Class frmPrtDialog
             ' Stopping here also skips saving the detail printer. The cover and item previews have
             ' already been shown by this point.
             If _ViewDT.Rows.Count = 0 Then
-                PTS.ShowMsg(PTSClass.MsgType.CAUTION, "見積り明細の入力がありません。", "印刷処理", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "見積り明細の入力がありません。", "印刷処理", "", "")
                 Exit Sub
             End If
 
-            PTS.ShowMsg(PTSClass.MsgType.INFO, "見積り明細を印刷プレビューします。", "印刷処理", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "見積り明細を印刷プレビューします。", "印刷処理", "", "")
 
 
             '横向
@@ -286,7 +286,7 @@ Partial Public Class frmPrtDialog
             ' On a missing or empty template the page ends with HasMorePages left False, so
             ' printing stops after this page.
             If IO.File.Exists(File) = False Then
-                PTS.ShowMsg(PTSClass.MsgType.CAUTION, "印刷用表紙情報ファイルが見つかりません。", "印刷エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "印刷用表紙情報ファイルが見つかりません。", "印刷エラー", "", "")
                 Exit Sub
             End If
 
@@ -294,7 +294,7 @@ Partial Public Class frmPrtDialog
             dt = LoadFile(File)
 
             If dt.Rows.Count = 0 Then
-                PTS.ShowMsg(PTSClass.MsgType.CAUTION, "印刷用表紙情報ファイルががこわれています。", "印刷エラー", "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, "印刷用表紙情報ファイルががこわれています。", "印刷エラー", "", "")
                 Exit Sub
             End If
 
@@ -599,7 +599,7 @@ Partial Public Class frmPrtDialog
 
         Catch ex As Exception
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(PTSClass.MsgType.CAUTION, "印刷エラーです。" & vbCrLf & ex.Message, "エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "印刷エラーです。" & vbCrLf & ex.Message, "エラー", "", "")
         Finally
             ' This runs even after the Exit Sub paths and the Catch, so a page that fails still
             ' counts as the first page. The next page then uses File_HYOUSHI.

@@ -32,7 +32,7 @@ Partial Public Class frmPrtDialog
         strFileName = File_KOUMOKU
 
         If Not System.IO.File.Exists(strFileName) Then
-            PTS.ShowMsg(ValreRen.PTSClass.MsgType.Critical, "印刷用項目内訳情報ファイルが見つかりません。", "印刷エラー", "", "")
+            PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "印刷用項目内訳情報ファイルが見つかりません。", "印刷エラー", "", "")
             Exit Sub
         End If
 
@@ -43,7 +43,7 @@ Partial Public Class frmPrtDialog
 
         'データの整合性
         If MyTBL.Rows.Count = 0 Then
-            PTS.ShowMsg(ValreRen.PTSClass.MsgType.Critical, "印刷用項目内訳情報ファイルががこわれています。", "印刷エラー", "", "")
+            PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "印刷用項目内訳情報ファイルががこわれています。", "印刷エラー", "", "")
             Exit Sub
         End If
 

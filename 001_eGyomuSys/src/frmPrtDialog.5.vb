@@ -42,7 +42,7 @@ Partial Public Class frmPrtDialog
         ' Returning here leaves HasMorePages at its default of False, so the print job ends after
         ' this page.
         If System.IO.File.Exists(strFile) = False Then
-            PTS.ShowMsg(PTSClass.MsgType.ERR_, "印刷用詳細情報ファイルが見つかりません。", "印刷エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "印刷用詳細情報ファイルが見つかりません。", "印刷エラー", "", "")
             Exit Sub
         End If
 
@@ -50,7 +50,7 @@ Partial Public Class frmPrtDialog
         dt_temp = LoadFile(strFile)
 
         If dt_temp.Rows.Count = 0 Then
-            PTS.ShowMsg(PTSClass.MsgType.ERR_, "印刷用詳細情報ファイルががこわれています。", "印刷エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "印刷用詳細情報ファイルががこわれています。", "印刷エラー", "", "")
             Exit Sub
         End If
         For Rc = 0 To dt_temp.Rows.Count - 1
@@ -212,8 +212,8 @@ Partial Public Class frmPrtDialog
                             SetName = _ViewDR(_intK).Item("NAMAE").ToString
                             SetKIKAKU = _ViewDR(_intK).Item("KIKAKU").ToString
                             SetTANI = _ViewDR(_intK).Item("TANI").ToString
-                            SetSURYO = PTS.CKanmaDEC(_ViewDR(_intK).Item("SURYO").ToString, _ViewDR(_intK).Item("SURYOR").ToString, _SURYOKETA, PTSClass.MARUME.ROUND_Down)
-                            SetTANKA = PTS.CKanmaDEC(_ViewDR(_intK).Item("VIEWTANKA").ToString, _ViewDR(_intK).Item("URINER").ToString, _TANKAKETA, PTSClass.MARUME.ROUND_Down)
+                            SetSURYO = PTS.CKanmaDEC(_ViewDR(_intK).Item("SURYO").ToString, _ViewDR(_intK).Item("SURYOR").ToString, _SURYOKETA, PTSClass.MARUME.DOWN)
+                            SetTANKA = PTS.CKanmaDEC(_ViewDR(_intK).Item("VIEWTANKA").ToString, _ViewDR(_intK).Item("URINER").ToString, _TANKAKETA, PTSClass.MARUME.DOWN)
 
                             PrintString(e, SetName, StringAlignment.Near, StringAlignment.Near, 95, Wx - 5, 150, 25, 9, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
                             PrintString(e, SetKIKAKU, StringAlignment.Near, StringAlignment.Near, 235, Wx - 5, 110, 25, 9, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
@@ -402,8 +402,8 @@ Partial Public Class frmPrtDialog
                             Dim setHUKUGen As Decimal = 1
                             Dim setHUKUTan As Decimal = 1
 
-                            SetSURYO2 = PTS.CKanmaDEC(_ViewDR(_intK).Item("SURYO").ToString, setHUKUGen, _SURYOKETA, PTSClass.MARUME.ROUND_Down)
-                            SetTANKA2 = PTS.CKanmaDEC(_ViewDR(_intK).Item("VIEWTANKA").ToString, setHUKUTan, _TANKAKETA, PTSClass.MARUME.ROUND_Down)
+                            SetSURYO2 = PTS.CKanmaDEC(_ViewDR(_intK).Item("SURYO").ToString, setHUKUGen, _SURYOKETA, PTSClass.MARUME.DOWN)
+                            SetTANKA2 = PTS.CKanmaDEC(_ViewDR(_intK).Item("VIEWTANKA").ToString, setHUKUTan, _TANKAKETA, PTSClass.MARUME.DOWN)
 
                             ' Names over 23 characters are raised 4 units so the wrapped second
                             ' line fits the row.
@@ -435,10 +435,10 @@ Partial Public Class frmPrtDialog
                                 ' The printed amount and the value added to the total come from
                                 ' the same call with the same digits and rounding down, so the
                                 ' footer equals the sum of the printed amounts.
-                                PrintString(e, PTS.CKanmaDEC(SetSURYO2, SetTANKA2, _TANKAKETA, PTSClass.MARUME.ROUND_Down) _
+                                PrintString(e, PTS.CKanmaDEC(SetSURYO2, SetTANKA2, _TANKAKETA, PTSClass.MARUME.DOWN) _
                                     , StringAlignment.Center, StringAlignment.Far, 842, Wx, 148, 20, 10, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
 
-                                _TotalTanka += CType(PTS.CKanmaDEC(SetSURYO2, SetTANKA2, _TANKAKETA, PTSClass.MARUME.ROUND_Down), Decimal)
+                                _TotalTanka += CType(PTS.CKanmaDEC(SetSURYO2, SetTANKA2, _TANKAKETA, PTSClass.MARUME.DOWN), Decimal)
 
                             Else
                                 PrintString(e, "-----", StringAlignment.Center, StringAlignment.Far, 842, Wx, 148, 20, 9, FontStyle.Regular, False, "ＭＳ Ｐ明朝")

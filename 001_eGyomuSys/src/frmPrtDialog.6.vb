@@ -209,7 +209,6 @@ Partial Public Class frmPrtDialog
             Dim BIKO As String
             Dim Gokei As Decimal
             Dim GKAKO As Integer
-            Dim dr As dsMeisai.KOUMOKURow
 
             IID = ""
             OYAID = ""

@@ -318,8 +318,8 @@ Partial Public Class frmPrtDialog
                     TmpName = DRS(J)("NAMAE").ToString.Replace("<>", vbNewLine)
                     TmpKikaku = DRS(J)("KIKAKU").ToString.Replace("<>", vbNewLine)
                     TmpTani = DRS(J)("TANI").ToString
-                    SURYO = PTS.CKanmaDEC(DRS(J)("SURYO").ToString, TmpSuryo, _SURYOKETA, ValreRen.PTSClass.MARUME.Kin)
-                    TANKA = PTS.CKanmaDEC(DRS(J)("VIEWTANKA").ToString, TmpTanka, _TANKAKETA, ValreRen.PTSClass.MARUME.Kin)
+                    SURYO = PTS.CKanmaDEC(DRS(J)("SURYO").ToString, TmpSuryo, _SURYOKETA, ValreRen.PTSClass.MARUME.DOWN)
+                    TANKA = PTS.CKanmaDEC(DRS(J)("VIEWTANKA").ToString, TmpTanka, _TANKAKETA, ValreRen.PTSClass.MARUME.DOWN)
 
                     Call Font_making(TmpName & " " & TmpKikaku, "ＭＳ Ｐ明朝", 10, Cnt, 2, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                     FormatWrapText(Cnt, "B")
@@ -330,11 +330,11 @@ Partial Public Class frmPrtDialog
                     ' When quantity or unit price is not numeric, the line shows dashes and adds
                     ' nothing to the subtotal.
                     If IsNumeric(SURYO) And IsNumeric(TANKA) Then
-                        Call Font_making(PTS.CKanmaDEC(SURYO, TANKA, ValreRen.PTSClass.MARUMEKETA.decNothing, ValreRen.PTSClass.MARUME.Kin), "ＭＳ Ｐゴシック", 10, Cnt, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                        Call Font_making(PTS.CKanmaDEC(SURYO, TANKA, ValreRen.PTSClass.MARUMEKETA.NORMAL, ValreRen.PTSClass.MARUME.DOWN), "ＭＳ Ｐゴシック", 10, Cnt, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
                         ' CInt rounds each amount and the running total to a whole Integer, half
                         ' to even, so fractions are lost. A total beyond the Integer range throws
                         ' OverflowException.
-                        kingakuTotal = CInt(kingakuTotal) + CInt(PTS.CKanmaDEC(SURYO, TANKA, ValreRen.PTSClass.MARUMEKETA.decNothing, ValreRen.PTSClass.MARUME.Kin))     '金額(数量単価)
+                        kingakuTotal = CInt(kingakuTotal) + CInt(PTS.CKanmaDEC(SURYO, TANKA, ValreRen.PTSClass.MARUMEKETA.NORMAL, ValreRen.PTSClass.MARUME.DOWN))     '金額(数量単価)
                     Else
                         Call Font_making("-----", "ＭＳ Ｐゴシック", 10, Cnt, 6, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)     '金額(数量単価)
                     End If

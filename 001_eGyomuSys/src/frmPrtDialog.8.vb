@@ -103,7 +103,7 @@ Partial Public Class frmPrtDialog
                 .Cells(RY, CX).font.underline = intLine                 'アンダーライン
             End With
         Catch ex As System.Runtime.InteropServices.COMException
-            PTS.ShowMsg(PTSClass.MsgType.Err, ex.ErrorCode & ex.ToString, "", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ErrorCode & ex.ToString, "", "", "")
             Exit Sub
         End Try
     End Sub
@@ -460,17 +460,17 @@ Partial Public Class frmPrtDialog
                     TANI2 = dra(i).Item("TANI").ToString
                     ' Quantity and unit price are cut down to the configured number of decimals,
                     ' never rounded up.
-                    suryo = PTS.CKanmaDEC(dra(i).Item("SURYO").ToString, VIEWSURYO2, _SURYOKETA, PTSClass.MARUME.ROUND_DOWN)
-                    utikin = PTS.CKanmaDEC(dra(i).Item("VIEWTANKA").ToString, VIEWTANKA2, _TANKAKETA, PTSClass.MARUME.ROUND_DOWN)
+                    suryo = PTS.CKanmaDEC(dra(i).Item("SURYO").ToString, VIEWSURYO2, _SURYOKETA, PTSClass.MARUME.DOWN)
+                    utikin = PTS.CKanmaDEC(dra(i).Item("VIEWTANKA").ToString, VIEWTANKA2, _TANKAKETA, PTSClass.MARUME.DOWN)
 
                     ' If the quantity or unit price is not numeric, the amount prints as "-----"
                     ' and adds nothing to the subtotal.
                     If IsNumeric(suryo) And IsNumeric(utikin) Then
-                        out_a.Add(NAMAE2 & "," & KIKAKU & ",""" & suryo & """,""" & utikin & """,""" & PTS.CKanmaDEC(suryo, utikin, PTSClass.MARUMEKETA.DECI1, PTSClass.MARUME.ROUND_DOWN) & """," & BIKOU)
+                        out_a.Add(NAMAE2 & "," & KIKAKU & ",""" & suryo & """,""" & utikin & """,""" & PTS.CKanmaDEC(suryo, utikin, PTSClass.MARUMEKETA.NORMAL, PTSClass.MARUME.DOWN) & """," & BIKOU)
                         ' CInt rounds each line amount and the running subtotal to whole numbers
                         ' using banker's rounding, so 2.5 becomes 2 and 3.5 becomes 4. The
                         ' subtotal can therefore differ from the sum of the printed line amounts.
-                        shokei = CInt(shokei) + CInt(PTS.CKanmaDEC(suryo, utikin, PTSClass.MARUMEKETA.DECI1, PTSClass.MARUME.ROUND_DOWN))
+                        shokei = CInt(shokei) + CInt(PTS.CKanmaDEC(suryo, utikin, PTSClass.MARUMEKETA.NORMAL, PTSClass.MARUME.DOWN))
                     Else
                         out_a.Add(NAMAE2 & "," & KIKAKU & ",""" & suryo & """,""" & utikin & """,-----," & BIKOU)
                     End If
@@ -513,7 +513,7 @@ Partial Public Class frmPrtDialog
                     fs.WriteLine(out_a(index))
                 Next index
             Catch ex As Exception
-                Call PTS.ShowMsg(PTSClass.MsgType.Err, "ファイル処理エラーです。" & ex.ToString, "エラー", "", "")
+                Call PTS.ShowMsg(PTSClass.MsgType.FreeError, "ファイル処理エラーです。" & ex.ToString, "エラー", "", "")
             Finally
                 If fs Is Nothing Then
                 Else
@@ -526,7 +526,7 @@ Partial Public Class frmPrtDialog
         lblSTATUS.Text = "出力終了しました！"
         ProgressBar1.Value = 100
 
-        Call PTS.ShowMsg(PTSClass.MsgType.Inf, "出力完了です ！", "", "エクスポート処理", "")
+        Call PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "出力完了です ！", "", "エクスポート処理", "")
         Me.Cursor = Cursors.Default
     End Sub
 #End Region

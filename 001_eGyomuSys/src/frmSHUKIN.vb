@@ -189,7 +189,7 @@ Public Class frmSHUKIN
 
         ' Compares the full values, including time of day.
         If dtpSTART.Value > dtpEND.Value Then
-            PTS.ShowMsg(PTSClass.MsgType.Err1, "日付の範囲を確認してください。", "集計エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "日付の範囲を確認してください。", "集計エラー", "", "")
             Exit Sub
         End If
 
@@ -594,14 +594,14 @@ NEXTLINE:
         ' A relative name, resolved against the current working directory.
         Dim FILENAME As String = "SHUKKIN.txt"
         If IO.File.Exists(FILENAME) = False Then
-            PTS.ShowMsg(PTSClass.MsgType.Err1, "出勤リスト印刷用情報ファイルが見つかりません。", "印刷エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "出勤リスト印刷用情報ファイルが見つかりません。", "印刷エラー", "", "")
             Exit Sub
         End If
 
         dtFILE.Clear()
         dtFILE = LoadFile(FILENAME)
         If dtFILE.Rows.Count = 0 Then
-            PTS.ShowMsg(PTSClass.MsgType.Err1, "出勤リスト印刷用情報ファイルががこわれています。", "印刷エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, "出勤リスト印刷用情報ファイルががこわれています。", "印刷エラー", "", "")
             Exit Sub
         End If
 
@@ -955,7 +955,7 @@ NX:
 
 
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.Err1, ex.ToString, "日報データ取得エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, "日報データ取得エラー", "", "")
             PTS.SaveLog(ex.ToString)
         End Try
     End Sub

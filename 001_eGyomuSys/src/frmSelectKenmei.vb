@@ -73,13 +73,13 @@ Public Class frmSelectKenmei
         ' A failed query reports "NG" as the first colon-separated field of errMSG.
         If errMSG.Split(":").GetValue(0) = "NG" Then
             'KENMEIMデータ取得失敗
-            PTS.ShowMsg(ValreRen.PTSClass.MsgType.OK, "サーバーと接続できません。" &
+            PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "サーバーと接続できません。" &
                     "サーバープログラムを確認して再起動してください。", "接続エラー", "", "")
             Close()
             Exit Sub
         ElseIf _dtKenmei.Rows.Count = 0 Then
             'KENMEIM未登録
-            PTS.ShowMsg(ValreRen.PTSClass.MsgType.OK, "登録されている件名がありません。" &
+            PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "登録されている件名がありません。" &
                     "件名登録を行なってください。", "件名０件", "", "")
             btnNext.Enabled = False
             Close()
@@ -90,7 +90,7 @@ Public Class frmSelectKenmei
             strSQL = "SELECT HYOUSHIM WHERE AUTONO>0 AND (DELMARK IS NULL OR DELMARK='')"
             _dtHyoshi = QueryDTData(strSQL, errMSG)
             If errMSG.Split(":").GetValue(0) = "NG" Then
-                PTS.ShowMsg(ValreRen.PTSClass.MsgType.OK, "サーバーと接続できません。" &
+                PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "サーバーと接続できません。" &
                         "サーバープログラムを確認して再起動してください。", "接続エラー", "", "")
                 Close()
                 Exit Sub
@@ -146,7 +146,7 @@ Public Class frmSelectKenmei
             DialogResult = System.Windows.Forms.DialogResult.OK
             Call Close()
         Else
-            PTS.ShowMsg(ValreRen.PTSClass.MsgType.OK, "リストから件名を選択して下さい。", "件名を選択して下さい", "", "")
+            PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "リストから件名を選択して下さい。", "件名を選択して下さい", "", "")
             Exit Sub
         End If
     End Sub

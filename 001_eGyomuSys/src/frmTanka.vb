@@ -128,16 +128,16 @@ Public Class frmTanka
                     NAMAE = DataGridView1.Rows(e.RowIndex).Cells("NAMAE").Value
                     KIKAKU = DataGridView1.Rows(e.RowIndex).Cells("KIKAKU").Value
 
-                    If PTS.ShowMsg(PTSClass.MsgType.DelYesNo, "", "", "システムID：" & SystemID, NAMAE & KIKAKU) = Windows.Forms.DialogResult.Yes Then
+                    If PTS.ShowMsg(PTSClass.MsgType.DELETE確認, "", "", "システムID：" & SystemID, NAMAE & KIKAKU) = Windows.Forms.DialogResult.Yes Then
                         If SystemID = "-1" Then '追加行
                             DataGridView1.Rows.RemoveAt(e.RowIndex)
                         Else
                             SQL = "DELETE TANKATBL WHERE AUTONO=" & SystemID
                             dtWork = QueryDTData(SQL, ErrMsg)
                             If ErrMsg = "OK" Then
-                                PTS.ShowMsg(PTSClass.MsgType.Info, "削除しました。", Application.ProductName, "", "")
+                                PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "削除しました。", Application.ProductName, "", "")
                             Else
-                                PTS.ShowMsg(PTSClass.MsgType.ErrMsg, "エラーが発生しました！ " & ErrMsg, Application.ProductName, "", "")
+                                PTS.ShowMsg(PTSClass.MsgType.FreeError, "エラーが発生しました！ " & ErrMsg, Application.ProductName, "", "")
                             End If
                             BindDataInit()
                             BindData()
@@ -201,7 +201,7 @@ Public Class frmTanka
             Next
             PTS.GridBind(tmpDT, DataGridView1, tmpCol, True, True, tmpOrd, True, False, True)
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.ErrMsg, ex.ToString, "表紙データ取得エラー", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, "表紙データ取得エラー", "", "")
             PTS.SaveLog(ex.ToString)
         End Try
     End Sub
@@ -228,7 +228,7 @@ Public Class frmTanka
             ZID = _ZID
 
             If SystemID > 0 Then '新規でなければ、更新前に確認
-                If PTS.ShowMsg(PTSClass.MsgType.YesNo, "", "", "システムID:" & SystemID, NAMAE) <> Windows.Forms.DialogResult.Yes Then
+                If PTS.ShowMsg(PTSClass.MsgType.UPDATE確認, "", "", "システムID:" & SystemID, NAMAE) <> Windows.Forms.DialogResult.Yes Then
                     Dim Res As DialogResult = MessageBox.Show("新規追加を実行しますか？", "データ処理確認", MessageBoxButtons.YesNo, MessageBoxIcon.Question)
                     If Res = Windows.Forms.DialogResult.Yes Then
                         SystemID = 0
@@ -252,11 +252,11 @@ Public Class frmTanka
             If SystemID > 0 Then SQL &= " WHERE AUTONO=" & SystemID
             dtWork = QueryDTData(SQL, ErrMsg)
             If ErrMsg <> "OK" Then
-                PTS.ShowMsg(PTSClass.MsgType.ErrMsg, ErrMsg, Me.Text, "", "")
+                PTS.ShowMsg(PTSClass.MsgType.FreeError, ErrMsg, Me.Text, "", "")
             End If
             lblAUTONO.Text = ""
         Catch ex As Exception
-            PTS.ShowMsg(PTSClass.MsgType.ErrMsg, ex.ToString, Me.Text, "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, Me.Text, "", "")
             PTS.SaveLog(ex.ToString)
         End Try
 

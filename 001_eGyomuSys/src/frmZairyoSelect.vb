@@ -68,7 +68,7 @@ Public Class frmZairyoSelect
 
         Catch ex As Exception
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(MsgType.ERR, "エラーが発生しています。一旦閉じてください。" & vbCrLf & ex.ToString, Me.Text, "", "")
+            PTS.ShowMsg(MsgType.FreeError, "エラーが発生しています。一旦閉じてください。" & vbCrLf & ex.ToString, Me.Text, "", "")
         End Try
     End Sub
 
@@ -196,7 +196,7 @@ Public Class frmZairyoSelect
 
         Catch ex As Exception
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(MsgType.ERR, ex.ToString, "材料マスターデータ取得エラー", "", "")      '材料マスター取得に失敗しました。
+            PTS.ShowMsg(MsgType.FreeError, ex.ToString, "材料マスターデータ取得エラー", "", "")      '材料マスター取得に失敗しました。
         End Try
     End Sub
     Private Sub dgBUNRUI2_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles dgBUNRUI2.CellContentClick
@@ -280,10 +280,10 @@ Public Class frmZairyoSelect
 
                 Case "DEL"
                     strNAME = DataGridView1.Rows.Item(e.RowIndex).Cells(1).Value
-                    If PTS.ShowMsg(MsgType.YESNO, "", "", "システムID：" & ID, strNAME) = DialogResult.Yes Then
+                    If PTS.ShowMsg(MsgType.DELETE確認, "", "", "システムID：" & ID, strNAME) = DialogResult.Yes Then
                         DataGridView1.Rows.RemoveAt(e.RowIndex)
                         dtRET.Rows.Remove(dtRET.Select("DATANO=" & ID).GetValue(0))  '返りデータテーブルから警告データを削除
-                        PTS.ShowMsg(MsgType.INFO, "削除しました。", Application.ProductName, "", "")
+                        PTS.ShowMsg(MsgType.FreeInfomation, "削除しました。", Application.ProductName, "", "")
                     End If
 
             End Select
@@ -375,7 +375,7 @@ Public Class frmZairyoSelect
     End Sub
     Private Sub btnHOJOADD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         If Me.lblZID.Text = "---" Then
-            PTS.ShowMsg(MsgType.ERR, "補助項目を登録するマスターデータを選択後、「補助項目追加」をクリックしてください。", "補助項目追加エラー", "", "")    '追加時エラー。
+            PTS.ShowMsg(MsgType.FreeError, "補助項目を登録するマスターデータを選択後、「補助項目追加」をクリックしてください。", "補助項目追加エラー", "", "")    '追加時エラー。
             Exit Sub
         End If
         Dim frmHOJO As New frmHOJOGenkaAdd
@@ -414,7 +414,7 @@ Public Class frmZairyoSelect
     Private Sub btnADD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnADD.Click
         ' "---" is the value clsClear writes, meaning no master item has been picked.
         If lblZID.Text = "---" Then
-            PTS.ShowMsg(MsgType.ERR, "未選択時は送信できません。", "選択エラーです。", "", "")     '　マスターデータから選択時に送信を行うことができます。
+            PTS.ShowMsg(MsgType.FreeError, "未選択時は送信できません。", "選択エラーです。", "", "")     '　マスターデータから選択時に送信を行うことができます。
             Exit Sub
         End If
         ' Adding a column name that already exists throws. dtRET must therefore arrive without
@@ -499,7 +499,7 @@ Public Class frmZairyoSelect
 
     Private Sub btnTanka_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTanka.Click
         If Me.lblZID.Text = "---" Then
-            PTS.ShowMsg(MsgType.ERR, "材料マスターデータを選択してから実行してください。", "エラーです！", "", "")
+            PTS.ShowMsg(MsgType.FreeError, "材料マスターデータを選択してから実行してください。", "エラーです！", "", "")
             Exit Sub
         End If
         Dim frmTankaDialog As New frmTanka

@@ -185,14 +185,14 @@ Partial Module pubModule
                         drADD("KINGAKU") = strTmpKingaku
                         dtSYUKEI.Rows.Add(drADD)
                     Else
-                        dr2(0)("KINGAKU") = PTS.CKanmaDEC(CDec(dr2(0)("KINGAKU")) + CDec(strTmpKingaku), "", PTSClass.MARUMEKETA.SYOSU, PTSClass.MARUME.ROUND)
+                        dr2(0)("KINGAKU") = PTS.CKanmaDEC(CDec(dr2(0)("KINGAKU")) + CDec(strTmpKingaku), "", PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)
                     End If
                 Next
 
                 ' The labour cost row is always added last, after the merged rows.
                 drADD = dtSYUKEI.NewRow
                 drADD("NAMAE") = "労務費"
-                drADD("KINGAKU") = PTS.CKanmaDEC(rRoumutokei, "", PTSClass.MARUMEKETA.SYOSU, PTSClass.MARUME.ROUND)
+                drADD("KINGAKU") = PTS.CKanmaDEC(rRoumutokei, "", PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)
                 dtSYUKEI.Rows.Add(drADD)
             End If
             Call PTS.GridBind(dtSYUKEI, sDG, COLS, False, True, COLNAME, False, False, True)
@@ -201,7 +201,7 @@ Partial Module pubModule
             ' Any exception is logged in full and shown as a message. Grids bound before the
             ' failure stay as they are.
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(PTSClass.MsgType.err, ex.Message, "", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.Message, "", "", "")
         End Try
 
     End Sub
@@ -266,8 +266,8 @@ Partial Module pubModule
             ' modes.
             If HOJOMODE = "M" Then
                 '全項目の場合、
-                dr("SURYO") = PTS.CKanmaDEC(SURYO, "", PTSClass.MARUMEKETA.SYOSU, PTSClass.MARUME.ROUND)                '数量
-                dr("TANKA") = PTS.CKanmaDEC(TANKA, "", PTSClass.MARUMEKETA.SYOSU, PTSClass.MARUME.ROUND)                '表示単価
+                dr("SURYO") = PTS.CKanmaDEC(SURYO, "", PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)                '数量
+                dr("TANKA") = PTS.CKanmaDEC(TANKA, "", PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)                '表示単価
                 ' An empty unit price is stored as "0", so the numeric check below can pass and
                 ' the amount becomes 0.
                 If dr("TANKA") = "" Then
@@ -277,15 +277,15 @@ Partial Module pubModule
                     ' Passing the quantity as the second argument gives price times quantity. For
                     ' example, 1200 and 2.5 give 3000. The amount is always rounded to SYOSU,
                     ' whatever the mode.
-                    dr("KINGAKU") = PTS.CKanmaDEC(dr("TANKA"), dr("SURYO"), PTSClass.MARUMEKETA.SYOSU, PTSClass.MARUME.ROUND)      '計上金額 合計（表題加筆金額）
+                    dr("KINGAKU") = PTS.CKanmaDEC(dr("TANKA"), dr("SURYO"), PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)      '計上金額 合計（表題加筆金額）
                 Else
                     dr("KINGAKU") = "0"
                 End If
 
                 ' In M mode the display price comes from RITSU, not TANKA. So VIEWKINGAKU is RITSU
                 ' times quantity, while KINGAKU is TANKA times quantity, and the two can differ.
-                dr("VIEWTANKA") = PTS.CKanmaDEC(RITSU, "", PTSClass.MARUMEKETA.SYOSU, PTSClass.MARUME.ROUND)            '表示単価
-                dr("VIEWKINGAKU") = PTS.CKanmaDEC(dr("VIEWTANKA"), dr("SURYO"), PTSClass.MARUMEKETA.SYOSU, PTSClass.MARUME.ROUND)
+                dr("VIEWTANKA") = PTS.CKanmaDEC(RITSU, "", PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)            '表示単価
+                dr("VIEWKINGAKU") = PTS.CKanmaDEC(dr("VIEWTANKA"), dr("SURYO"), PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)
                 dr("RO") = rROUMUTANKA
                 dr("BU") = rBUGAKARI
                 dr("HO") = rHOSEI
@@ -295,13 +295,13 @@ Partial Module pubModule
 
             Else
                 '単価集計形式の項目の場合、表示単価、数量、金額は初期値クリアのため表示しない
-                dr("SURYO") = PTS.CKanmaDEC(SURYO, "", PTSClass.MARUMEKETA.YON, PTSClass.MARUME.ROUND)                '数量
-                dr("TANKA") = PTS.CKanmaDEC(TANKA, "", PTSClass.MARUMEKETA.YON, PTSClass.MARUME.ROUND)                '表示単価
+                dr("SURYO") = PTS.CKanmaDEC(SURYO, "", PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)                '数量
+                dr("TANKA") = PTS.CKanmaDEC(TANKA, "", PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)                '表示単価
                 If dr("TANKA") = "" Then
                     dr("TANKA") = "0"
                 End If
                 If IsNumeric(dr("TANKA")) And IsNumeric(dr("SURYO")) Then               '単価＊数量＝合計（計上単価をとらなくては正しい行合計が出ない）
-                    dr("KINGAKU") = PTS.CKanmaDEC(dr("TANKA"), dr("SURYO"), PTSClass.MARUMEKETA.SYOSU, PTSClass.MARUME.ROUND)      '計上金額 合計（表題加筆金額）
+                    dr("KINGAKU") = PTS.CKanmaDEC(dr("TANKA"), dr("SURYO"), PTSClass.MARUMEKETA.S2, PTSClass.MARUME.HALF)      '計上金額 合計（表題加筆金額）
                 Else
                     dr("KINGAKU") = "0"
                 End If
@@ -434,7 +434,7 @@ Partial Module pubModule
                 dtTABLE = QueryDTData(sqlTXT, eMsg)
                 ' "OK" is the only message treated as success.
                 If eMsg <> "OK" Then
-                    PTS.ShowMsg(PTSClass.MsgType.err, eMsg, "補助データ登録エラー", "", "")
+                    PTS.ShowMsg(PTSClass.MsgType.FreeError, eMsg, "補助データ登録エラー", "", "")
                     SubmitHojoTBL = False
                 End If
             Catch ex As Exception

@@ -28,16 +28,16 @@ Partial Friend Module pubModule
             Dim decURINER As Decimal = 1
 
             If IsNumeric(drMAINDR(i)("SURYO").ToString) Then
-                decSURYO = PTS.CKanmaDEC(drMAINDR(i)("SURYO").ToString, "", MARUMEKETA.SURYO, MARUME.ROUND)
+                decSURYO = PTS.CKanmaDEC(drMAINDR(i)("SURYO").ToString, "", MARUMEKETA.S3, MARUME.HALF)
             End If
             If IsNumeric(drMAINDR(i)("VIEWTANKA").ToString) Then
-                decVIEWTANKA = PTS.CKanmaDEC(drMAINDR(i)("VIEWTANKA").ToString, "", KETA, MARUME.ROUND)
+                decVIEWTANKA = PTS.CKanmaDEC(drMAINDR(i)("VIEWTANKA").ToString, "", KETA, MARUME.HALF)
             End If
             If IsNumeric(drMAINDR(i)("SURYOR").ToString) Then
-                decSURYOR = PTS.CKanmaDEC(drMAINDR(i)("SURYOR").ToString, "", MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)
+                decSURYOR = PTS.CKanmaDEC(drMAINDR(i)("SURYOR").ToString, "", MARUMEKETA.S3, MARUME.HALF)
             End If
             If IsNumeric(drMAINDR(i)("URINER").ToString) Then
-                decURINER = PTS.CKanmaDEC(drMAINDR(i)("URINER").ToString, "", MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)
+                decURINER = PTS.CKanmaDEC(drMAINDR(i)("URINER").ToString, "", MARUMEKETA.S3, MARUME.HALF)
             End If
             Dim strMODE As String = drMAINDR(i)("HOJOMODE").ToString
 
@@ -45,21 +45,21 @@ Partial Friend Module pubModule
             '端数処理
 
             Select Case Hmode
-                Case HOJOMODE.HOJOnaiyou
+                Case HOJOMODE.URINE
                     Select Case strMODE
                         Case "M"
-                            decTotalB = decTotalB + PTS.CKanmaDEC((decSURYO * decSURYOR), decVIEWTANKA * decURINER, KETA, MARUME.ROUND)
+                            decTotalB = decTotalB + PTS.CKanmaDEC((decSURYO * decSURYOR), decVIEWTANKA * decURINER, KETA, MARUME.HALF)
                         Case "H"
-                            decTotalH = decTotalH + PTS.CKanmaDEC((decSURYO * decSURYOR), decVIEWTANKA * decURINER, KETA, MARUME.ROUND)
+                            decTotalH = decTotalH + PTS.CKanmaDEC((decSURYO * decSURYOR), decVIEWTANKA * decURINER, KETA, MARUME.HALF)
                     End Select
                     strBMODE = "B"
 
-                Case HOJOMODE.Sikinou
+                Case HOJOMODE.MOTONE
                     Select Case strMODE
                         Case "M"
-                            decTotalB = decTotalB + PTS.CKanmaDEC(decSURYO, decVIEWTANKA, MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)
+                            decTotalB = decTotalB + PTS.CKanmaDEC(decSURYO, decVIEWTANKA, MARUMEKETA.S3, MARUME.HALF)
                         Case "H"
-                            decTotalH = decTotalH + PTS.CKanmaDEC(decSURYO, decVIEWTANKA, MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)
+                            decTotalH = decTotalH + PTS.CKanmaDEC(decSURYO, decVIEWTANKA, MARUMEKETA.S3, MARUME.HALF)
                     End Select
                     strBMODE = "A"
             End Select
@@ -195,7 +195,7 @@ Partial Friend Module pubModule
             PTS.GridBind(dtKOUMOKU, DG, colnamestr, isSELUSE, True, colnamestr2, isDELUSE, False, True)
 
         Catch ex As Exception
-            PTS.ShowMsg(MsgType.Critical, _
+            PTS.ShowMsg(MsgType.FreeError, _
                         ex.Message, _
                         "日報データ取得エラー", "", "")
             PTS.SaveLog(ex.ToString)
@@ -274,7 +274,7 @@ Partial Friend Module pubModule
             ChildForm.Show()
 
         Catch ex As Exception
-            PTS.ShowMsg(MsgType.Critical, _
+            PTS.ShowMsg(MsgType.FreeError, _
                         ex.Message, _
                         "フォームオープンエラー", "", "")
             '新規オープンに失敗した場合
@@ -335,13 +335,13 @@ Partial Friend Module pubModule
                 Dim Sagyouryou As Decimal = 0
 
                 If IsNumeric(dr("SURYO").ToString) Then
-                    Suryoroumu = PTS.CKanmaDEC(dr("SURYO").ToString, "", MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)
+                    Suryoroumu = PTS.CKanmaDEC(dr("SURYO").ToString, "", MARUMEKETA.S3, MARUME.HALF)
                 End If
                 If IsNumeric(dr("WARIMASI").ToString) Then
-                    Sagyouryou = PTS.CKanmaDEC(dr("WARIMASI").ToString, "", MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)
+                    Sagyouryou = PTS.CKanmaDEC(dr("WARIMASI").ToString, "", MARUMEKETA.S3, MARUME.HALF)
                 End If
                 If IsNumeric(dr("TANKA").ToString) Then
-                    roumuT = PTS.CKanmaDEC(dr("TANKA").ToString, "", MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)
+                    roumuT = PTS.CKanmaDEC(dr("TANKA").ToString, "", MARUMEKETA.S3, MARUME.HALF)
                 End If
                 If roumuT = 0 Then
                     '単価０の場合標準単価をかける
@@ -351,7 +351,7 @@ Partial Friend Module pubModule
                         drs = _dtRoumu.Select("IID='" & IID & "'")
                         If drs.Length > 0 Then
                             If IsNumeric(drs(0)("TANKA").ToString) Then
-                                KEISU = PTS.CKanmaDEC(drs(0)("TANKA").ToString, "", MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)
+                                KEISU = PTS.CKanmaDEC(drs(0)("TANKA").ToString, "", MARUMEKETA.S3, MARUME.HALF)
                             End If
                         End If
                     End If
@@ -361,11 +361,11 @@ Partial Friend Module pubModule
                 If CALMODE = CALMODE.ALL Then
                     '【2008/04/30】計算マスタ情報がある場合計算方法を参照する
                     '・roumuT掛ける数量の他、数量掛ける作業量掛けるroumuTで計算する
-                    roumuTotal = roumuTotal + (CDec(PTS.CKanmaDEC(Suryoroumu, roumuT, MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)) + _
-                                CDec(PTS.CKanmaDEC(PTS.CKanmaDEC(Suryoroumu, roumuT, MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND), Sagyouryou, MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)))
+                    roumuTotal = roumuTotal + (CDec(PTS.CKanmaDEC(Suryoroumu, roumuT, MARUMEKETA.S3, MARUME.HALF)) + _
+                                CDec(PTS.CKanmaDEC(PTS.CKanmaDEC(Suryoroumu, roumuT, MARUMEKETA.S3, MARUME.HALF), Sagyouryou, MARUMEKETA.S3, MARUME.HALF)))
                 Else
                     '上記以外は標準の計算方法で計算する
-                    roumuTotal = roumuTotal + CDec(PTS.CKanmaDEC(Suryoroumu, roumuT, MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND))
+                    roumuTotal = roumuTotal + CDec(PTS.CKanmaDEC(Suryoroumu, roumuT, MARUMEKETA.S3, MARUME.HALF))
                 End If
 
             End If
@@ -435,10 +435,10 @@ Partial Friend Module pubModule
                 Select Case TUIKAMODE
                     Case "T" '【2008/04/30】
 
-                        GOUKEI = GOUKEI + PTS.CKanmaDEC(WARIMASIR, TANKA, MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)
+                        GOUKEI = GOUKEI + PTS.CKanmaDEC(WARIMASIR, TANKA, MARUMEKETA.S3, MARUME.HALF)
 
                     Case Else
-                        GOUKEI = GOUKEI + PTS.CKanmaDEC(SuryoK, TANKA * WARIMASIR, MARUMEKETA.KEISU_KEISU_KO, MARUME.ROUND)
+                        GOUKEI = GOUKEI + PTS.CKanmaDEC(SuryoK, TANKA * WARIMASIR, MARUMEKETA.S3, MARUME.HALF)
                 End Select
 
                 If IDX >= 0 Then

@@ -266,7 +266,7 @@ Partial Module pubModule
             Next
 
         Catch ex As Exception
-            PTS.ShowMsg(ValreRen.PTSClass.MsgType.Question, ex.Message, "", "", "")
+            PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, ex.Message, "", "", "")
             PTS.SaveLog(ex.ToString)
         End Try
 
@@ -389,7 +389,7 @@ Partial Module pubModule
                         dtTuika.Rows.Add(NEWdr)
                 End Select
             Catch ex As Exception
-                PTS.ShowMsg(ValreRen.PTSClass.MsgType.Question, ex.Message, "", "", "")
+                PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, ex.Message, "", "", "")
                 PTS.SaveLog(ex.ToString)
             End Try
 jump1:
@@ -425,10 +425,10 @@ jump1:
                 ' A SURYO or RITSU that is not numeric counts as 0. A zero SURYO makes that row
                 ' add nothing.
                 If IsNumeric(dr(i)("SURYO").ToString) = True Then
-                    SURYO = PTS.CKanmaDEC(dr(i)("SURYO").ToString, "", PTSClass.MARUMEKETA.DEF_SYOUSU_YON, PTSClass.MARUME.MARUME_ROUND)
+                    SURYO = PTS.CKanmaDEC(dr(i)("SURYO").ToString, "", PTSClass.MARUMEKETA.S3, PTSClass.MARUME.HALF)
                 End If
                 If IsNumeric(dr(i)("RITSU").ToString) = True Then
-                    RITSU = PTS.CKanmaDEC(dr(i)("RITSU").ToString, "", PTSClass.MARUMEKETA.DEF_SYOUSU_YON, PTSClass.MARUME.MARUME_ROUND)
+                    RITSU = PTS.CKanmaDEC(dr(i)("RITSU").ToString, "", PTSClass.MARUMEKETA.S3, PTSClass.MARUME.HALF)
                 End If
 
                 ' TANKA_H is set to 0 just above, so the labour master is read for every "B" row.
@@ -450,7 +450,7 @@ jump1:
                         If dr1.Length > 0 Then
 
                             If IsNumeric(dr1(0)("TANKA").ToString) = True Then
-                                TANKA_M = PTS.CKanmaDEC(dr1(0)("TANKA").ToString, "", PTSClass.MARUMEKETA.DEF_SYOUSU_YON, PTSClass.MARUME.MARUME_ROUND)
+                                TANKA_M = PTS.CKanmaDEC(dr1(0)("TANKA").ToString, "", PTSClass.MARUMEKETA.S3, PTSClass.MARUME.HALF)
                             End If
                         End If
                     End If
@@ -461,8 +461,8 @@ jump1:
                 '金額計算
                 '数量X単価＝金額
                 '-------------------------------------------
-                GOKEI = GOKEI + (CDec(PTS.CKanmaDEC(SURYO, TANKA_H, PTSClass.MARUMEKETA.DEF_SYOUSU_YON, PTSClass.MARUME.MARUME_ROUND)) _
-                            + CDec(PTS.CKanmaDEC((PTS.CKanmaDEC(SURYO, TANKA_H, PTSClass.MARUMEKETA.DEF_SYOUSU_YON, PTSClass.MARUME.MARUME_ROUND)), RITSU, PTSClass.MARUMEKETA.DEF_SYOUSU_YON, PTSClass.MARUME.MARUME_ROUND)))
+                GOKEI = GOKEI + (CDec(PTS.CKanmaDEC(SURYO, TANKA_H, PTSClass.MARUMEKETA.S3, PTSClass.MARUME.HALF)) _
+                            + CDec(PTS.CKanmaDEC((PTS.CKanmaDEC(SURYO, TANKA_H, PTSClass.MARUMEKETA.S3, PTSClass.MARUME.HALF)), RITSU, PTSClass.MARUMEKETA.S3, PTSClass.MARUME.HALF)))
             End If
         Next i
 
@@ -550,7 +550,7 @@ jump1:
 
         Catch ex As Exception
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(PTSClass.MsgType.Question, ex.ToString, "", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, "", "", "")
         End Try
     End Sub
 
@@ -637,7 +637,7 @@ jump1:
 
         Catch ex As Exception
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(PTSClass.MsgType.Question, ex.ToString, "", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, "", "", "")
         End Try
 
     End Sub
@@ -739,7 +739,7 @@ jump1:
 
         Catch ex As Exception
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(PTSClass.MsgType.Question, ex.ToString, "", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.ToString, "", "", "")
         End Try
 
     End Sub

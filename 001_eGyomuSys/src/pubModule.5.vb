@@ -269,7 +269,7 @@ Partial Module pubModule
         Catch ex As Exception
             ' Errors are logged and shown, not rethrown; the grid is then left unbound.
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(PTSClass.MsgType.Err, ex.Message, "", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.Message, "", "", "")
         End Try
     End Sub
 
@@ -454,7 +454,7 @@ Partial Module pubModule
             ' Errors are logged and shown but not rethrown; the caller gets whatever rows were
             ' imported before the failure.
             PTS.SaveLog(ex.ToString)
-            PTS.ShowMsg(PTSClass.MsgType.Err, ex.Message, "", "", "")
+            PTS.ShowMsg(PTSClass.MsgType.FreeError, ex.Message, "", "", "")
         End Try
         Return dtRet
     End Function
@@ -623,13 +623,13 @@ Partial Module pubModule
             HOJODT = dtShosai.Clone
         End If
         Select Case ShukeiMode
-            Case _ShuKeiMode.Det  '内訳書１－１ =0
+            Case _ShuKeiMode.NO  '内訳書１－１ =0
                 _Row = dtShosai.Select("HOJOMODE='M'", "KID,VIEWNO")
                 For i As Integer = 0 To _Row.Length - 1
                     _dtRet.ImportRow(_Row(i))
                 Next
 
-            Case _ShuKeiMode.Uchi  '内訳書１－２ ='1'
+            Case _ShuKeiMode.BETU  '内訳書１－２ ='1'
                 '内訳データのみ
                 _Row = dtShosai.Select("HOJOMODE='M'", "KID,VIEWNO")
                 For i As Integer = 0 To _Row.Length - 1
@@ -642,16 +642,16 @@ Partial Module pubModule
                     HOJODT.ImportRow(_Row(i))
                 Next
 
-            Case _ShuKeiMode.Shou
+            Case _ShuKeiMode.MEISAI
                 _Row = dtShosai.Select("", "KID,VIEWNO")
                 For i As Integer = 0 To _Row.Length - 1
                     _dtRet.ImportRow(_Row(i))
                 Next
 
             ' Kouji returns an empty table with dtShosai's schema.
-            Case _ShuKeiMode.Kouji
+            Case _ShuKeiMode.SHUKEI
 
-            Case _ShuKeiMode.Kouji2
+            Case _ShuKeiMode.LAST
                 Dim OldCtlKID As String = ""
                 Dim CtlKID As String
                 Dim NAMAE As String

@@ -159,7 +159,7 @@ Partial Module pubModule
             Catch ex As Exception
                 ' On failure, the rows imported so far are still returned.
                 pts.SaveLog(ex.ToString)
-                pts.ShowMsg(ValreRen.PTSClass.MsgType.Err, ex.Message, "", "", "")
+                pts.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, ex.Message, "", "", "")
             End Try
         End If
         Return newMitu
@@ -249,7 +249,7 @@ Partial Module pubModule
             rootNo.Substring(0, 2) = "99") Then
 
             Select Case useHMode
-                Case HOJOMODE.BUKA
+                Case HOJOMODE.MOTONE
                     retValue = PTS.CKanmaDEC(dr.Item("TANKA").ToString, "", TANKA_KETA)
                 Case HOJOMODE.GENKA
                     retValue = PTS.CKanmaDEC(dr.Item("GENKA").ToString, "", TANKA_KETA)
@@ -266,7 +266,7 @@ Partial Module pubModule
         ' BUKA always uses rate 1. GENKA and URINE use GENKAR or URINER, and fall back to 1 when
         ' that value is not numeric.
         Select Case useHMode
-            Case HOJOMODE.BUKA
+            Case HOJOMODE.MOTONE
                 ritu = 1
             Case HOJOMODE.GENKA
                 If IsNumeric(dr.Item("GENKAR").ToString) Then
@@ -580,7 +580,7 @@ Partial Module pubModule
             Next
 
         Catch ex As Exception
-            pts.ShowMsg(ValreRen.PTSClass.MsgType.Err, ex.Message, "データー取得エラーです", "", "")
+            pts.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, ex.Message, "データー取得エラーです", "", "")
             PTS.SaveLog(ex.ToString)
             ' On any failure the caller gets Nothing rather than a partial table.
             dtMITU = Nothing

@@ -310,20 +310,20 @@ Partial Friend Module pubModule
                     ' A non-numeric item amount leaves the group total unchanged, though the total
                     ' is still re-formatted.
                     If IsNumeric(strK) Then
-                        dr("KINGAKU") = PTS.CKanmaDEC(xG_Kin + CDec(strK), , 2, 1)
+                        dr("KINGAKU") = PTS.CKanmaDEC(xG_Kin + CDec(strK), "", 2, 1)
                     Else
-                        dr("KINGAKU") = PTS.CKanmaDEC(xG_Kin, , 2, 1)
+                        dr("KINGAKU") = PTS.CKanmaDEC(xG_Kin, "", 2, 1)
                     End If
                     If IsNumeric(strU) Then
-                        dr("URINEKINGAKU") = PTS.CKanmaDEC(xU_Kin + CDec(strU), , 2, 1)
+                        dr("URINEKINGAKU") = PTS.CKanmaDEC(xU_Kin + CDec(strU), "", 2, 1)
                     Else
-                        dr("URINEKINGAKU") = PTS.CKanmaDEC(xU_Kin, , 2, 1)
+                        dr("URINEKINGAKU") = PTS.CKanmaDEC(xU_Kin, "", 2, 1)
                     End If
 
                     If IsNumeric(strG) Then
-                        dr("GENKAKINGAKU") = PTS.CKanmaDEC(x + CDec(strG), , 2, 1)
+                        dr("GENKAKINGAKU") = PTS.CKanmaDEC(x + CDec(strG), "", 2, 1)
                     Else
-                        dr("GENKAKINGAKU") = PTS.CKanmaDEC(x, , 2, 1)
+                        dr("GENKAKINGAKU") = PTS.CKanmaDEC(x, "", 2, 1)
                     End If
                     ' A row that was found is already in dtWork and was edited in place, so adding
                     ' it again would fail.
