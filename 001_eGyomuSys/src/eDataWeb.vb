@@ -51,7 +51,7 @@ Public Class eDataWeb
     Private _retDT As New DataTable()
     Private _mainDT As New DataTable()
 
-    Private _DataWebCheckURL As String = "http://www.esys-data.example/esys/getdataesys.aspx?pid=" & _PGID
+    Private _DataWebCheckURL As String = SetteiURL("DATAWEB", "http://www.esys-data.example/esys/getdataesys.aspx") & "?pid=" & _PGID
     Private _CNt As Integer = 0
 
     Private _isDataChg As Boolean = False

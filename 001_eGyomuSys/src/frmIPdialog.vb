@@ -185,7 +185,7 @@ Public Class frmIPdialog
     Private Sub btnMENU_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMENU.Click
         _KanriSha = AdminData
         _isReboot = False
-        Dim MenuM As New MDIMain
+        Dim MenuM As MDIMain = MDIMain
         MenuM.Show()
         Me.Close()
     End Sub

@@ -22,8 +22,8 @@ Partial Module pubModule
     Public _FreeUserID As String = "demouser"
     Public _FreeUserPASS As String = "<FREE_USER_PASSWORD>"
     Public _Run_mode As RunMode = RunMode.TEST
-    Public _UserCheckURL As String = "http://www.vendor.example/esys/usercheck.aspx"
-    Public _UserCheckDTURL As String = "http://www.vendor.example/esys/usercheckdt.aspx"
+    Public _UserCheckURL As String = SetteiURL("USERCHECK", "http://www.vendor.example/esys/usercheck.aspx")
+    Public _UserCheckDTURL As String = SetteiURL("USERCHECKDT", "http://www.vendor.example/esys/usercheckdt.aspx")
     Public _NEBIKISTRING As String = "▲"
 
     Public _sMode As sMode
@@ -221,6 +221,14 @@ Partial Module pubModule
         Next
 
         Return dt
+    End Function
+    ''' <summary>
+    ''' Settei.xml の URL グループに設定があればその URL、無ければ既定の URL を返す。
+    ''' </summary>
+    Public Function SetteiURL(ByVal KO As String, ByVal DefaultURL As String) As String
+        Dim strURL As String = PTS.GetPARAM("URL", KO)
+        If strURL = "" Then Return DefaultURL
+        Return strURL
     End Function
     Public Sub FrmClosing()
         'サーバーとの接続を閉じる
