@@ -11,7 +11,7 @@ Public Module TestHelper
     Public DataDir As String
     ''' <summary>表示されたメッセージボックスの本文</summary>
     Public Shown As New List(Of String)
-    ''' <summary>次からのメッセージボックスに返す答え</summary>
+    ''' <summary>次からのメッセージボックスに返す答え（そのボタンが無い箱には最初のボタン）</summary>
     Public Answer As DialogResult = DialogResult.OK
     <ThreadStatic> Private MsgTimer As System.Windows.Forms.Timer
 
@@ -71,13 +71,28 @@ Public Module TestHelper
         t.GetField("_password", BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(p, pw.GetValue(p))
     End Sub
 
+    'ボタンの種類ごとの答え（先頭が既定）
+    Private Function ButtonResults(ByVal kind As MessageBoxButtons) As DialogResult()
+        Select Case kind
+            Case MessageBoxButtons.OKCancel : Return {DialogResult.OK, DialogResult.Cancel}
+            Case MessageBoxButtons.YesNo : Return {DialogResult.Yes, DialogResult.No}
+            Case MessageBoxButtons.YesNoCancel : Return {DialogResult.Yes, DialogResult.No, DialogResult.Cancel}
+            Case MessageBoxButtons.RetryCancel : Return {DialogResult.Retry, DialogResult.Cancel}
+            Case MessageBoxButtons.AbortRetryIgnore : Return {DialogResult.Abort, DialogResult.Retry, DialogResult.Ignore}
+            Case Else : Return {DialogResult.OK}
+        End Select
+    End Function
+
     'モーダルのメッセージボックスを見つけたら本文を記録して Answer で閉じる
     Private Sub MsgTimer_Tick(ByVal sender As Object, ByVal e As EventArgs)
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
             If f.GetType().Name = "MessageBoxForm" Then
                 Dim fi As FieldInfo = f.GetType().GetField("msgbox_text", BindingFlags.Instance Or BindingFlags.NonPublic)
                 Shown.Add(If(fi Is Nothing, f.Text, CStr(fi.GetValue(f))))
-                f.DialogResult = Answer
+                '箱にその答えのボタンがあれば Answer、無ければ最初のボタン（OK など）
+                Dim kind As MessageBoxButtons = CType(f.GetType().GetField("msgbox_buttons", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(f), MessageBoxButtons)
+                Dim results() As DialogResult = ButtonResults(kind)
+                f.DialogResult = If(results.Contains(Answer), Answer, results(0))
             End If
         Next
     End Sub
