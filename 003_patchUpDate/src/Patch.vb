@@ -46,8 +46,8 @@ Public Class Patch
     Private Const dlFILE As String = "dldata2.pt2"
     Private _retURL As String = ""
     Private _WebClient As WebClient = Nothing
-    Private UpDateCheckURL As String = "http://www.ixvemex.example/pgupdate/"
-    Private loginCheckURL As String = "http://www.ixvemex.example/pgupdate/userCheck.aspx?pid="
+    Private UpDateCheckURL As String = If(System.Configuration.ConfigurationManager.AppSettings("UpDateCheckURL"), "http://www.ixvemex.example/pgupdate/")
+    Private loginCheckURL As String = If(System.Configuration.ConfigurationManager.AppSettings("loginCheckURL"), "http://www.ixvemex.example/pgupdate/userCheck.aspx?pid=")
 
     Private _comLineFileName As String = ""
     Private _errMode As String = ""
@@ -424,15 +424,15 @@ Public Class Patch
                     dat = _WebClient.DownloadData(dlUri)
                     Dim readLen As Long = 0
                     Dim cntI As Integer
-                    cntI = (dat.Length - dat.Length Mod 40960) / 40960
+                    cntI = (dat.Length - 1) \ 40960
                     For i4 As Integer = 0 To cntI
                         Dim readDat() As Byte
                         ReDim readDat(40960 - 1)
 
-                        If dat.Length() - 1 - i4 * 40960 > 40960 Then
+                        If dat.Length() - i4 * 40960 > 40960 Then
                             System.Array.Copy(dat, i4 * 40960, readDat, 0, 40960)
                         Else
-                            System.Array.Copy(dat, i4 * 40960, readDat, 0, dat.Length() - 1 - i4 * 40960)
+                            System.Array.Copy(dat, i4 * 40960, readDat, 0, dat.Length() - i4 * 40960)
                             ReDim Preserve readDat(dat.Length() - 1 - i4 * 40960)
                         End If
 
