@@ -114,6 +114,8 @@ Public Class frmGAICHU_NIPPO
 
                     If PTS.ShowMsg(4, "", "", "システムID：" & outID, str) = Windows.Forms.DialogResult.Yes Then
                         '削除
+                        QueryDTData("DELETE GNIPPO WHERE AUTONO='" & outID.Replace("'", "''") & "'", str)
+                        Call GetNIPPODATA()
                     End If
 
             End Select
@@ -318,7 +320,7 @@ Public Class frmGAICHU_NIPPO
     Private Sub calTotal()  '最下行の合計を計算
     End Sub
 
-    Private Sub txtKINGAKU_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtKINGAKU_KeyDown(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtKINGAKU.KeyDown
         'TABキーの入力処理
         If e.KeyCode = Keys.Enter Then
             ViewKingaku()
@@ -473,7 +475,12 @@ Public Class frmGAICHU_NIPPO
     End Sub
 
     Private Sub btnJUCHUADD_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnJUCHUADD.Click
-
+        '外注先の登録
+        Dim f As New FrmTsakiM
+        f.FormView = True
+        f.ShowDialog()
+        Call BindGAICHU(Me.cmbGAICHU)
+        Me.cmbGAICHU.SelectedIndex = 0
     End Sub
 #Region "登録済作業リストの表示"
     Private Sub SetDG_GAINIPPO()

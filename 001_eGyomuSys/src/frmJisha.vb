@@ -18,37 +18,37 @@ Public Class frmJisha
 
     End Sub
 
-    Private Sub txtSHAMEI_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtSHAMEI_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtSHAMEI.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtDAIHYOU.Focus()
         End If
     End Sub
 
-    Private Sub txtDAIHYOU_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtDAIHYOU_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtDAIHYOU.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtYUBIN.Focus()
         End If
     End Sub
 
-    Private Sub txtJUSHO_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtJUSHO_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtJUSHO.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtTEL.Focus()
         End If
     End Sub
 
-    Private Sub txtTEL_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtTEL_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtTEL.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtFAX.Focus()
         End If
     End Sub
 
-    Private Sub txtFAX_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtFAX_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtFAX.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtEMAIL.Focus()
         End If
     End Sub
 
-    Private Sub txtEMAIL_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtEMAIL_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtEMAIL.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtBIKOU1.Focus()
         End If
@@ -66,7 +66,7 @@ Public Class frmJisha
         End If
     End Sub
 
-    Private Sub txtYUBIN_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs)
+    Private Sub txtYUBIN_KeyDown(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyEventArgs) Handles txtYUBIN.KeyDown
         If e.KeyCode = Keys.Enter Then
             txtJUSHO.Focus()
         End If

@@ -374,7 +374,7 @@ Public Class frmKakeritsu
                         SqlstrCommand &= "'" & TANKA & "','" & KINGAKU & "',"
                         SqlstrCommand &= "'" & TANKA & "','" & KINGAKU & "',"
                         SqlstrCommand &= "'" & GENKA & "','" & GENKAR & "','" & URINE & "','" & URINER & "','" & SURYO & "','" & JTANKA & "',"
-                        SqlstrCommand &= "'','" & _TANTOCD & "','" & DELMARK & "','" & ROWSEQ & "',''"
+                        SqlstrCommand &= "'','" & _TANTOCD & "','" & DELMARK & "','" & ROWSEQ & "','',''"
                         SqlstrCommand &= ",'" & SHOP & "','" & Now.ToString & "')"
 
                         '諸経費・項目は単価が変わらないもの以外見積り単価を更新しない
