@@ -164,7 +164,9 @@ Public Class IO_Class
             _frm = Form
 
             _RCVDATA = ""
-
+            PORT = New PORT__("COM" & PORTNO, CStr(PORTNO), 9600, 8, StopBits.One, Parity.None)
+            AddHandler PORT.Serial.DataReceived, AddressOf DataRcv
+            PORT.Open()
         Catch ex As Exception
             MessageBox.Show(CStr(PORTNO) & "ポート初期化処理エラーです。" & vbCrLf & ex.Message, "ポートオープンエラー", MessageBoxButtons.OK, MessageBoxIcon.Error)
         End Try

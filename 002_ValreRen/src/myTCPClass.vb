@@ -313,8 +313,6 @@ Public Class myTCPClass
             SaveLog("SEND:" & ex.ToString, True)
             Return -1
         Finally
-            If bw Is Nothing = False Then bw.Close()
-            If ns Is Nothing = False Then ns.Close()
             __SendLock.ReleaseWriterLock()
         End Try
     End Function
