@@ -74,6 +74,14 @@ Public Class eDataWeb
     End Sub
 
     ''' <summary>
+    ''' 表示後に一度だけ、呼び出し元から渡された条件で検索する（条件が無ければ入力を待つ）
+    ''' </summary>
+    Private Sub Timer1_Tick(ByVal sender As Object, ByVal e As System.EventArgs) Handles Timer1.Tick
+        Me.Timer1.Enabled = False
+        If txtIID.Text & txtBUNRUI.Text & txtZROOT.Text & txtNAME.Text & txtKIKAKU.Text <> "" Then Button1_Click(btnSearch, e)
+    End Sub
+
+    ''' <summary>
     ''' 閉じる
     ''' </summary>
     ''' <param name="sender"></param>

@@ -584,8 +584,8 @@ Public Class frmAdd_OYA
 
     End Sub
 
-    '追加データ読込・取込処理
-    Private Function SetMasterData(ByVal mstfilename As String) As String
+    '追加データ読込・取込処理（strHEAD はファイル先頭の見出し：マスターファイル取り込み・データ処理からも呼ぶ）
+    Friend Function SetMasterData(ByVal mstfilename As String, Optional ByVal strHEAD As String = "ZMASTER") As String
 
         Dim fs As System.IO.FileStream = Nothing    'FileStream
         Dim dt As New DataTable
@@ -622,7 +622,7 @@ Public Class frmAdd_OYA
                     Dim strUni As String = ""
                     strUni = PTS.RetCrypt(rBytes, False)
                     If i = 0 Then
-                        If strUni <> "ZMASTER" Then
+                        If strUni <> strHEAD Then
                             PTS.ShowMsg(PTSClass.MsgType.FreeError, "ファイルが追加データのファイルではありません。", "ファイルチェックエラー", "", "")
                             Exit Try
                         End If
@@ -647,7 +647,9 @@ Public Class frmAdd_OYA
                 For jj = 0 To dt.Rows.Count - 1
                     TextBox1.AppendText(dt.Rows(jj).Item(0).ToString + vbNewLine)
                     Dim sList() As String = dt.Rows(jj).Item(0).ToString.Split(vbTab)
-                    If sList.Length <> 3 Then
+                    '行の表は値の表と同じ。マスターのファイルが書けるのは BUNRUI・ZMASTER だけ（ほかの表はバックアップファイルの復元）
+                    If sList.Length <> 3 OrElse Not sList(1).StartsWith(sList(0) & " ") _
+                        OrElse (strHEAD <> frmData.BACKUP_HEAD AndAlso sList(0) <> _Bunrui_DB AndAlso sList(0) <> _Master_DB) Then
                         PTS.ShowMsg(PTSClass.MsgType.FreeError, "ファイルデータが破損しています。", "ファイルチェックエラー", "", "")
                         Exit Try
                     Else
@@ -662,7 +664,7 @@ Public Class frmAdd_OYA
                         End If
                         sData = sData & sList(1)
                         If dtMst.Rows.Count > 0 Then
-                            sData = sData & sList(2)
+                            sData = sData & " WHERE " & sList(2)
                         End If
                         idt = QueryDTData(sData, ERRMsg)
                         If ERRMsg <> "OK" Then
