@@ -38,6 +38,20 @@ Public Class DataToolTests
         Assert.Equal("新名称", GetMasterDATA_ID("T9001").Rows(0)("NAMAE"))
     End Sub
 
+    'マスターのファイルは BUNRUI・ZMASTER 以外（ライセンスの RANK など）を書けない
+    <Fact>
+    Public Sub Import_ItemNameFile_RefusesOtherTables()
+        StartServer()
+        Dim fn As String = DataFile("BUNRUI", "JISHAM" & vbTab & "JISHAM (IID,RANK) VALUES ('T7','2')" & vbTab & "IID='T7'")
+        Shown.Clear()
+
+        Call New frmImport With {.isBUNRUI = True}.ImportFile(fn)
+        Assert.Contains("破損", String.Join("", Shown))
+        Dim dt As DataTable = Nothing
+        Exec("SELECT JISHAM WHERE IID='T7'", dt)
+        Assert.Equal(0, dt.Rows.Count)
+    End Sub
+
     '課題 10 の 6：UPDATE に WHERE が無いと表の全行が書き換わっていた
     <Fact>
     Public Sub AddOya_DataFileUpdate_ChangesOnlyTheRowItsConditionNames()
