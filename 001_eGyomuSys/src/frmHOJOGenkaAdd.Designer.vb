@@ -72,6 +72,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label1
         '
+        Me.Label1.AutoSize = True
         Me.Label1.Location = New System.Drawing.Point(12, 15)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(700, 12)
@@ -104,6 +105,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label2
         '
+        Me.Label2.AutoSize = True
         Me.Label2.Location = New System.Drawing.Point(10, 23)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(60, 12)
@@ -121,6 +123,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label3
         '
+        Me.Label3.AutoSize = True
         Me.Label3.Location = New System.Drawing.Point(250, 23)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(60, 12)
@@ -138,6 +141,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label4
         '
+        Me.Label4.AutoSize = True
         Me.Label4.Location = New System.Drawing.Point(520, 23)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(60, 12)
@@ -155,6 +159,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label5
         '
+        Me.Label5.AutoSize = True
         Me.Label5.Location = New System.Drawing.Point(10, 49)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(60, 12)
@@ -172,6 +177,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label6
         '
+        Me.Label6.AutoSize = True
         Me.Label6.Location = New System.Drawing.Point(250, 49)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(60, 12)
@@ -189,6 +195,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label7
         '
+        Me.Label7.AutoSize = True
         Me.Label7.Location = New System.Drawing.Point(330, 49)
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(45, 12)
@@ -206,6 +213,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label8
         '
+        Me.Label8.AutoSize = True
         Me.Label8.Location = New System.Drawing.Point(520, 49)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(60, 12)
@@ -254,6 +262,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label9
         '
+        Me.Label9.AutoSize = True
         Me.Label9.Location = New System.Drawing.Point(10, 23)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(80, 12)
@@ -270,6 +279,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label10
         '
+        Me.Label10.AutoSize = True
         Me.Label10.Location = New System.Drawing.Point(250, 23)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(80, 12)
@@ -286,6 +296,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label11
         '
+        Me.Label11.AutoSize = True
         Me.Label11.Location = New System.Drawing.Point(480, 23)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(80, 12)
@@ -301,6 +312,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label12
         '
+        Me.Label12.AutoSize = True
         Me.Label12.Location = New System.Drawing.Point(10, 49)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(80, 12)
@@ -316,6 +328,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label13
         '
+        Me.Label13.AutoSize = True
         Me.Label13.Location = New System.Drawing.Point(250, 49)
         Me.Label13.Name = "Label13"
         Me.Label13.Size = New System.Drawing.Size(80, 12)
@@ -331,6 +344,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label14
         '
+        Me.Label14.AutoSize = True
         Me.Label14.Location = New System.Drawing.Point(480, 49)
         Me.Label14.Name = "Label14"
         Me.Label14.Size = New System.Drawing.Size(80, 12)
@@ -346,6 +360,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label15
         '
+        Me.Label15.AutoSize = True
         Me.Label15.Location = New System.Drawing.Point(10, 75)
         Me.Label15.Name = "Label15"
         Me.Label15.Size = New System.Drawing.Size(80, 12)
@@ -362,6 +377,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label16
         '
+        Me.Label16.AutoSize = True
         Me.Label16.Location = New System.Drawing.Point(250, 75)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(80, 12)
@@ -378,6 +394,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label17
         '
+        Me.Label17.AutoSize = True
         Me.Label17.Location = New System.Drawing.Point(480, 75)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(80, 12)
@@ -394,6 +411,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label18
         '
+        Me.Label18.AutoSize = True
         Me.Label18.Location = New System.Drawing.Point(10, 101)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(80, 12)
@@ -409,6 +427,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'Label19
         '
+        Me.Label19.AutoSize = True
         Me.Label19.Location = New System.Drawing.Point(400, 101)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(80, 12)

@@ -99,6 +99,7 @@ Partial Class frmHyoushi2
         '
         'Label1
         '
+        Me.Label1.AutoSize = True
         Me.Label1.Location = New System.Drawing.Point(12, 15)
         Me.Label1.Name = "Label1"
         Me.Label1.Size = New System.Drawing.Size(60, 12)
@@ -123,6 +124,7 @@ Partial Class frmHyoushi2
         '
         'Label2
         '
+        Me.Label2.AutoSize = True
         Me.Label2.Location = New System.Drawing.Point(12, 43)
         Me.Label2.Name = "Label2"
         Me.Label2.Size = New System.Drawing.Size(60, 12)
@@ -148,6 +150,7 @@ Partial Class frmHyoushi2
         '
         'Label3
         '
+        Me.Label3.AutoSize = True
         Me.Label3.Location = New System.Drawing.Point(230, 43)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(700, 12)
@@ -189,13 +192,14 @@ Partial Class frmHyoushi2
         Me.GroupBox1.Controls.Add(Me.Label19)
         Me.GroupBox1.Location = New System.Drawing.Point(12, 70)
         Me.GroupBox1.Name = "GroupBox1"
-        Me.GroupBox1.Size = New System.Drawing.Size(480, 420)
+        Me.GroupBox1.Size = New System.Drawing.Size(465, 420)
         Me.GroupBox1.TabIndex = 7
         Me.GroupBox1.Text = "表紙内容"
         Me.GroupBox1.TabStop = False
         '
         'Label4
         '
+        Me.Label4.AutoSize = True
         Me.Label4.Location = New System.Drawing.Point(10, 27)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(90, 12)
@@ -211,6 +215,7 @@ Partial Class frmHyoushi2
         '
         'Label5
         '
+        Me.Label5.AutoSize = True
         Me.Label5.Location = New System.Drawing.Point(10, 53)
         Me.Label5.Name = "Label5"
         Me.Label5.Size = New System.Drawing.Size(90, 12)
@@ -227,6 +232,7 @@ Partial Class frmHyoushi2
         '
         'Label6
         '
+        Me.Label6.AutoSize = True
         Me.Label6.Location = New System.Drawing.Point(10, 79)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(90, 12)
@@ -242,6 +248,7 @@ Partial Class frmHyoushi2
         '
         'Label7
         '
+        Me.Label7.AutoSize = True
         Me.Label7.Location = New System.Drawing.Point(10, 105)
         Me.Label7.Name = "Label7"
         Me.Label7.Size = New System.Drawing.Size(90, 12)
@@ -258,6 +265,7 @@ Partial Class frmHyoushi2
         '
         'Label8
         '
+        Me.Label8.AutoSize = True
         Me.Label8.Location = New System.Drawing.Point(10, 131)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(90, 12)
@@ -268,11 +276,12 @@ Partial Class frmHyoushi2
         '
         Me.txtKJUSHO.Location = New System.Drawing.Point(105, 128)
         Me.txtKJUSHO.Name = "txtKJUSHO"
-        Me.txtKJUSHO.Size = New System.Drawing.Size(360, 19)
+        Me.txtKJUSHO.Size = New System.Drawing.Size(340, 19)
         Me.txtKJUSHO.TabIndex = 9
         '
         'Label9
         '
+        Me.Label9.AutoSize = True
         Me.Label9.Location = New System.Drawing.Point(10, 157)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(90, 12)
@@ -283,11 +292,12 @@ Partial Class frmHyoushi2
         '
         Me.txtKBIKOU1.Location = New System.Drawing.Point(105, 154)
         Me.txtKBIKOU1.Name = "txtKBIKOU1"
-        Me.txtKBIKOU1.Size = New System.Drawing.Size(360, 19)
+        Me.txtKBIKOU1.Size = New System.Drawing.Size(340, 19)
         Me.txtKBIKOU1.TabIndex = 11
         '
         'Label10
         '
+        Me.Label10.AutoSize = True
         Me.Label10.Location = New System.Drawing.Point(10, 183)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(90, 12)
@@ -298,11 +308,12 @@ Partial Class frmHyoushi2
         '
         Me.txtKBIKOU2.Location = New System.Drawing.Point(105, 180)
         Me.txtKBIKOU2.Name = "txtKBIKOU2"
-        Me.txtKBIKOU2.Size = New System.Drawing.Size(360, 19)
+        Me.txtKBIKOU2.Size = New System.Drawing.Size(340, 19)
         Me.txtKBIKOU2.TabIndex = 13
         '
         'Label11
         '
+        Me.Label11.AutoSize = True
         Me.Label11.Location = New System.Drawing.Point(10, 209)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(90, 12)
@@ -318,6 +329,7 @@ Partial Class frmHyoushi2
         '
         'Label12
         '
+        Me.Label12.AutoSize = True
         Me.Label12.Location = New System.Drawing.Point(10, 235)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(90, 12)
@@ -333,6 +345,7 @@ Partial Class frmHyoushi2
         '
         'Label13
         '
+        Me.Label13.AutoSize = True
         Me.Label13.Location = New System.Drawing.Point(10, 261)
         Me.Label13.Name = "Label13"
         Me.Label13.Size = New System.Drawing.Size(90, 12)
@@ -348,6 +361,7 @@ Partial Class frmHyoushi2
         '
         'Label14
         '
+        Me.Label14.AutoSize = True
         Me.Label14.Location = New System.Drawing.Point(10, 287)
         Me.Label14.Name = "Label14"
         Me.Label14.Size = New System.Drawing.Size(90, 12)
@@ -365,6 +379,7 @@ Partial Class frmHyoushi2
         '
         'Label15
         '
+        Me.Label15.AutoSize = True
         Me.Label15.Location = New System.Drawing.Point(10, 313)
         Me.Label15.Name = "Label15"
         Me.Label15.Size = New System.Drawing.Size(90, 12)
@@ -382,6 +397,7 @@ Partial Class frmHyoushi2
         '
         'Label16
         '
+        Me.Label16.AutoSize = True
         Me.Label16.Location = New System.Drawing.Point(10, 339)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(90, 12)
@@ -392,11 +408,12 @@ Partial Class frmHyoushi2
         '
         Me.txtKOUMOKU.Location = New System.Drawing.Point(105, 336)
         Me.txtKOUMOKU.Name = "txtKOUMOKU"
-        Me.txtKOUMOKU.Size = New System.Drawing.Size(360, 19)
+        Me.txtKOUMOKU.Size = New System.Drawing.Size(340, 19)
         Me.txtKOUMOKU.TabIndex = 25
         '
         'Label17
         '
+        Me.Label17.AutoSize = True
         Me.Label17.Location = New System.Drawing.Point(10, 365)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(90, 12)
@@ -413,6 +430,7 @@ Partial Class frmHyoushi2
         '
         'Label18
         '
+        Me.Label18.AutoSize = True
         Me.Label18.Location = New System.Drawing.Point(10, 391)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(90, 12)
@@ -429,6 +447,7 @@ Partial Class frmHyoushi2
         '
         'Label19
         '
+        Me.Label19.AutoSize = True
         Me.Label19.Location = New System.Drawing.Point(105, 417)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(360, 12)
@@ -462,15 +481,16 @@ Partial Class frmHyoushi2
         Me.GroupBox2.Controls.Add(Me.Label31)
         Me.GroupBox2.Controls.Add(Me.txtBIKOU2)
         Me.GroupBox2.Controls.Add(Me.Label32)
-        Me.GroupBox2.Location = New System.Drawing.Point(500, 70)
+        Me.GroupBox2.Location = New System.Drawing.Point(485, 70)
         Me.GroupBox2.Name = "GroupBox2"
-        Me.GroupBox2.Size = New System.Drawing.Size(480, 420)
+        Me.GroupBox2.Size = New System.Drawing.Size(465, 420)
         Me.GroupBox2.TabIndex = 8
         Me.GroupBox2.Text = "自社情報（表紙に印刷）"
         Me.GroupBox2.TabStop = False
         '
         'Label20
         '
+        Me.Label20.AutoSize = True
         Me.Label20.Location = New System.Drawing.Point(10, 27)
         Me.Label20.Name = "Label20"
         Me.Label20.Size = New System.Drawing.Size(90, 12)
@@ -481,11 +501,12 @@ Partial Class frmHyoushi2
         '
         Me.txtSHAMEI.Location = New System.Drawing.Point(105, 24)
         Me.txtSHAMEI.Name = "txtSHAMEI"
-        Me.txtSHAMEI.Size = New System.Drawing.Size(360, 19)
+        Me.txtSHAMEI.Size = New System.Drawing.Size(340, 19)
         Me.txtSHAMEI.TabIndex = 1
         '
         'Label21
         '
+        Me.Label21.AutoSize = True
         Me.Label21.Location = New System.Drawing.Point(10, 53)
         Me.Label21.Name = "Label21"
         Me.Label21.Size = New System.Drawing.Size(90, 12)
@@ -501,6 +522,7 @@ Partial Class frmHyoushi2
         '
         'Label22
         '
+        Me.Label22.AutoSize = True
         Me.Label22.Location = New System.Drawing.Point(10, 79)
         Me.Label22.Name = "Label22"
         Me.Label22.Size = New System.Drawing.Size(90, 12)
@@ -516,6 +538,7 @@ Partial Class frmHyoushi2
         '
         'Label23
         '
+        Me.Label23.AutoSize = True
         Me.Label23.Location = New System.Drawing.Point(10, 105)
         Me.Label23.Name = "Label23"
         Me.Label23.Size = New System.Drawing.Size(90, 12)
@@ -526,11 +549,12 @@ Partial Class frmHyoushi2
         '
         Me.txtJUSHO.Location = New System.Drawing.Point(105, 102)
         Me.txtJUSHO.Name = "txtJUSHO"
-        Me.txtJUSHO.Size = New System.Drawing.Size(360, 19)
+        Me.txtJUSHO.Size = New System.Drawing.Size(340, 19)
         Me.txtJUSHO.TabIndex = 7
         '
         'Label24
         '
+        Me.Label24.AutoSize = True
         Me.Label24.Location = New System.Drawing.Point(10, 131)
         Me.Label24.Name = "Label24"
         Me.Label24.Size = New System.Drawing.Size(90, 12)
@@ -546,6 +570,7 @@ Partial Class frmHyoushi2
         '
         'Label25
         '
+        Me.Label25.AutoSize = True
         Me.Label25.Location = New System.Drawing.Point(10, 157)
         Me.Label25.Name = "Label25"
         Me.Label25.Size = New System.Drawing.Size(90, 12)
@@ -561,6 +586,7 @@ Partial Class frmHyoushi2
         '
         'Label26
         '
+        Me.Label26.AutoSize = True
         Me.Label26.Location = New System.Drawing.Point(10, 183)
         Me.Label26.Name = "Label26"
         Me.Label26.Size = New System.Drawing.Size(90, 12)
@@ -576,6 +602,7 @@ Partial Class frmHyoushi2
         '
         'Label27
         '
+        Me.Label27.AutoSize = True
         Me.Label27.Location = New System.Drawing.Point(10, 209)
         Me.Label27.Name = "Label27"
         Me.Label27.Size = New System.Drawing.Size(90, 12)
@@ -591,6 +618,7 @@ Partial Class frmHyoushi2
         '
         'Label28
         '
+        Me.Label28.AutoSize = True
         Me.Label28.Location = New System.Drawing.Point(10, 235)
         Me.Label28.Name = "Label28"
         Me.Label28.Size = New System.Drawing.Size(90, 12)
@@ -606,6 +634,7 @@ Partial Class frmHyoushi2
         '
         'Label29
         '
+        Me.Label29.AutoSize = True
         Me.Label29.Location = New System.Drawing.Point(10, 261)
         Me.Label29.Name = "Label29"
         Me.Label29.Size = New System.Drawing.Size(90, 12)
@@ -621,6 +650,7 @@ Partial Class frmHyoushi2
         '
         'Label30
         '
+        Me.Label30.AutoSize = True
         Me.Label30.Location = New System.Drawing.Point(10, 287)
         Me.Label30.Name = "Label30"
         Me.Label30.Size = New System.Drawing.Size(90, 12)
@@ -631,11 +661,12 @@ Partial Class frmHyoushi2
         '
         Me.txtBIKOU1.Location = New System.Drawing.Point(105, 284)
         Me.txtBIKOU1.Name = "txtBIKOU1"
-        Me.txtBIKOU1.Size = New System.Drawing.Size(360, 19)
+        Me.txtBIKOU1.Size = New System.Drawing.Size(340, 19)
         Me.txtBIKOU1.TabIndex = 21
         '
         'Label31
         '
+        Me.Label31.AutoSize = True
         Me.Label31.Location = New System.Drawing.Point(10, 313)
         Me.Label31.Name = "Label31"
         Me.Label31.Size = New System.Drawing.Size(90, 12)
@@ -646,11 +677,12 @@ Partial Class frmHyoushi2
         '
         Me.txtBIKOU2.Location = New System.Drawing.Point(105, 310)
         Me.txtBIKOU2.Name = "txtBIKOU2"
-        Me.txtBIKOU2.Size = New System.Drawing.Size(360, 19)
+        Me.txtBIKOU2.Size = New System.Drawing.Size(340, 19)
         Me.txtBIKOU2.TabIndex = 23
         '
         'Label32
         '
+        Me.Label32.AutoSize = True
         Me.Label32.Location = New System.Drawing.Point(105, 339)
         Me.Label32.Name = "Label32"
         Me.Label32.Size = New System.Drawing.Size(300, 12)
@@ -666,13 +698,13 @@ Partial Class frmHyoushi2
         Me.DataGridView1.RowTemplate.Height = 21
         Me.DataGridView1.Location = New System.Drawing.Point(12, 498)
         Me.DataGridView1.Name = "DataGridView1"
-        Me.DataGridView1.Size = New System.Drawing.Size(968, 130)
+        Me.DataGridView1.Size = New System.Drawing.Size(938, 130)
         Me.DataGridView1.TabIndex = 9
         '
         'btnADD
         '
         Me.btnADD.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnADD.Location = New System.Drawing.Point(520, 636)
+        Me.btnADD.Location = New System.Drawing.Point(490, 636)
         Me.btnADD.Name = "btnADD"
         Me.btnADD.Size = New System.Drawing.Size(110, 35)
         Me.btnADD.TabIndex = 10
@@ -682,7 +714,7 @@ Partial Class frmHyoushi2
         'btnClear
         '
         Me.btnClear.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnClear.Location = New System.Drawing.Point(635, 636)
+        Me.btnClear.Location = New System.Drawing.Point(605, 636)
         Me.btnClear.Name = "btnClear"
         Me.btnClear.Size = New System.Drawing.Size(110, 35)
         Me.btnClear.TabIndex = 11
@@ -692,7 +724,7 @@ Partial Class frmHyoushi2
         'btnPRT
         '
         Me.btnPRT.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnPRT.Location = New System.Drawing.Point(750, 636)
+        Me.btnPRT.Location = New System.Drawing.Point(720, 636)
         Me.btnPRT.Name = "btnPRT"
         Me.btnPRT.Size = New System.Drawing.Size(110, 35)
         Me.btnPRT.TabIndex = 12
@@ -702,7 +734,7 @@ Partial Class frmHyoushi2
         'btnClose
         '
         Me.btnClose.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.btnClose.Location = New System.Drawing.Point(865, 636)
+        Me.btnClose.Location = New System.Drawing.Point(840, 636)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(110, 35)
         Me.btnClose.TabIndex = 13
@@ -713,7 +745,7 @@ Partial Class frmHyoushi2
         '
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
-        Me.ClientSize = New System.Drawing.Size(992, 680)
+        Me.ClientSize = New System.Drawing.Size(962, 680)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.btnPRT)
         Me.Controls.Add(Me.btnClear)

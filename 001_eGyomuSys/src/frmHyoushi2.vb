@@ -381,7 +381,7 @@ Public Class frmHyoushi2
         For i As Integer = 0 To dtKK.Rows.Count - 1
             If dtKK.Rows(i).Item("MODE").ToString <> "BETU" AndAlso IsNumeric(dtKK.Rows(i).Item("KINGAKU").ToString) Then dKINGAKU += CDec(dtKK.Rows(i).Item("KINGAKU").ToString)
         Next
-        txtKINGAKU.Text = CStr(dKINGAKU)
+        txtKINGAKU.Text = dKINGAKU.ToString("0")
 
         Dim jisha() As DataRow = _dtJISHA.Select("IID='001'")
         If jisha.Length > 0 Then
