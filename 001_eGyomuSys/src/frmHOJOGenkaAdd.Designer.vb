@@ -124,7 +124,7 @@ Partial Class frmHOJOGenkaAdd
         'Label3
         '
         Me.Label3.AutoSize = True
-        Me.Label3.Location = New System.Drawing.Point(250, 23)
+        Me.Label3.Location = New System.Drawing.Point(260, 23)
         Me.Label3.Name = "Label3"
         Me.Label3.Size = New System.Drawing.Size(60, 12)
         Me.Label3.TabIndex = 2
@@ -134,15 +134,15 @@ Partial Class frmHOJOGenkaAdd
         '
         Me.txtNAME.ReadOnly = True
         Me.txtNAME.TabStop = False
-        Me.txtNAME.Location = New System.Drawing.Point(320, 20)
+        Me.txtNAME.Location = New System.Drawing.Point(330, 20)
         Me.txtNAME.Name = "txtNAME"
-        Me.txtNAME.Size = New System.Drawing.Size(200, 19)
+        Me.txtNAME.Size = New System.Drawing.Size(160, 19)
         Me.txtNAME.TabIndex = 3
         '
         'Label4
         '
         Me.Label4.AutoSize = True
-        Me.Label4.Location = New System.Drawing.Point(520, 23)
+        Me.Label4.Location = New System.Drawing.Point(500, 23)
         Me.Label4.Name = "Label4"
         Me.Label4.Size = New System.Drawing.Size(60, 12)
         Me.Label4.TabIndex = 4
@@ -152,9 +152,9 @@ Partial Class frmHOJOGenkaAdd
         '
         Me.txtKIKAKU.ReadOnly = True
         Me.txtKIKAKU.TabStop = False
-        Me.txtKIKAKU.Location = New System.Drawing.Point(590, 20)
+        Me.txtKIKAKU.Location = New System.Drawing.Point(555, 20)
         Me.txtKIKAKU.Name = "txtKIKAKU"
-        Me.txtKIKAKU.Size = New System.Drawing.Size(200, 19)
+        Me.txtKIKAKU.Size = New System.Drawing.Size(160, 19)
         Me.txtKIKAKU.TabIndex = 5
         '
         'Label5
@@ -178,7 +178,7 @@ Partial Class frmHOJOGenkaAdd
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(250, 49)
+        Me.Label6.Location = New System.Drawing.Point(260, 49)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(60, 12)
         Me.Label6.TabIndex = 8
@@ -188,7 +188,7 @@ Partial Class frmHOJOGenkaAdd
         '
         Me.txtZTANI.ReadOnly = True
         Me.txtZTANI.TabStop = False
-        Me.txtZTANI.Location = New System.Drawing.Point(320, 46)
+        Me.txtZTANI.Location = New System.Drawing.Point(330, 46)
         Me.txtZTANI.Name = "txtZTANI"
         Me.txtZTANI.Size = New System.Drawing.Size(60, 19)
         Me.txtZTANI.TabIndex = 9
@@ -196,9 +196,9 @@ Partial Class frmHOJOGenkaAdd
         'Label7
         '
         Me.Label7.AutoSize = True
-        Me.Label7.Location = New System.Drawing.Point(330, 49)
+        Me.Label7.Location = New System.Drawing.Point(400, 49)
         Me.Label7.Name = "Label7"
-        Me.Label7.Size = New System.Drawing.Size(45, 12)
+        Me.Label7.Size = New System.Drawing.Size(60, 12)
         Me.Label7.TabIndex = 10
         Me.Label7.Text = "大分類"
         '
@@ -206,15 +206,15 @@ Partial Class frmHOJOGenkaAdd
         '
         Me.txtZROOT.ReadOnly = True
         Me.txtZROOT.TabStop = False
-        Me.txtZROOT.Location = New System.Drawing.Point(375, 46)
+        Me.txtZROOT.Location = New System.Drawing.Point(455, 46)
         Me.txtZROOT.Name = "txtZROOT"
-        Me.txtZROOT.Size = New System.Drawing.Size(150, 19)
+        Me.txtZROOT.Size = New System.Drawing.Size(110, 19)
         Me.txtZROOT.TabIndex = 11
         '
         'Label8
         '
         Me.Label8.AutoSize = True
-        Me.Label8.Location = New System.Drawing.Point(520, 49)
+        Me.Label8.Location = New System.Drawing.Point(580, 49)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(60, 12)
         Me.Label8.TabIndex = 12
@@ -224,9 +224,9 @@ Partial Class frmHOJOGenkaAdd
         '
         Me.txtBUNRUI.ReadOnly = True
         Me.txtBUNRUI.TabStop = False
-        Me.txtBUNRUI.Location = New System.Drawing.Point(590, 46)
+        Me.txtBUNRUI.Location = New System.Drawing.Point(635, 46)
         Me.txtBUNRUI.Name = "txtBUNRUI"
-        Me.txtBUNRUI.Size = New System.Drawing.Size(200, 19)
+        Me.txtBUNRUI.Size = New System.Drawing.Size(100, 19)
         Me.txtBUNRUI.TabIndex = 13
         '
         'GroupBox2
@@ -280,7 +280,7 @@ Partial Class frmHOJOGenkaAdd
         'Label10
         '
         Me.Label10.AutoSize = True
-        Me.Label10.Location = New System.Drawing.Point(250, 23)
+        Me.Label10.Location = New System.Drawing.Point(260, 23)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(80, 12)
         Me.Label10.TabIndex = 2
@@ -289,7 +289,7 @@ Partial Class frmHOJOGenkaAdd
         'cmbMODES
         '
         Me.cmbMODES.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
-        Me.cmbMODES.Location = New System.Drawing.Point(335, 20)
+        Me.cmbMODES.Location = New System.Drawing.Point(345, 20)
         Me.cmbMODES.Name = "cmbMODES"
         Me.cmbMODES.Size = New System.Drawing.Size(130, 20)
         Me.cmbMODES.TabIndex = 3
@@ -297,7 +297,7 @@ Partial Class frmHOJOGenkaAdd
         'Label11
         '
         Me.Label11.AutoSize = True
-        Me.Label11.Location = New System.Drawing.Point(480, 23)
+        Me.Label11.Location = New System.Drawing.Point(500, 23)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(80, 12)
         Me.Label11.TabIndex = 4
@@ -305,9 +305,9 @@ Partial Class frmHOJOGenkaAdd
         '
         'txtCALID
         '
-        Me.txtCALID.Location = New System.Drawing.Point(565, 20)
+        Me.txtCALID.Location = New System.Drawing.Point(585, 20)
         Me.txtCALID.Name = "txtCALID"
-        Me.txtCALID.Size = New System.Drawing.Size(160, 19)
+        Me.txtCALID.Size = New System.Drawing.Size(140, 19)
         Me.txtCALID.TabIndex = 5
         '
         'Label12
@@ -323,13 +323,13 @@ Partial Class frmHOJOGenkaAdd
         '
         Me.txtTNAME.Location = New System.Drawing.Point(95, 46)
         Me.txtTNAME.Name = "txtTNAME"
-        Me.txtTNAME.Size = New System.Drawing.Size(160, 19)
+        Me.txtTNAME.Size = New System.Drawing.Size(150, 19)
         Me.txtTNAME.TabIndex = 7
         '
         'Label13
         '
         Me.Label13.AutoSize = True
-        Me.Label13.Location = New System.Drawing.Point(250, 49)
+        Me.Label13.Location = New System.Drawing.Point(260, 49)
         Me.Label13.Name = "Label13"
         Me.Label13.Size = New System.Drawing.Size(80, 12)
         Me.Label13.TabIndex = 8
@@ -337,15 +337,15 @@ Partial Class frmHOJOGenkaAdd
         '
         'txtVIEWNAME
         '
-        Me.txtVIEWNAME.Location = New System.Drawing.Point(335, 46)
+        Me.txtVIEWNAME.Location = New System.Drawing.Point(345, 46)
         Me.txtVIEWNAME.Name = "txtVIEWNAME"
-        Me.txtVIEWNAME.Size = New System.Drawing.Size(160, 19)
+        Me.txtVIEWNAME.Size = New System.Drawing.Size(150, 19)
         Me.txtVIEWNAME.TabIndex = 9
         '
         'Label14
         '
         Me.Label14.AutoSize = True
-        Me.Label14.Location = New System.Drawing.Point(480, 49)
+        Me.Label14.Location = New System.Drawing.Point(500, 49)
         Me.Label14.Name = "Label14"
         Me.Label14.Size = New System.Drawing.Size(80, 12)
         Me.Label14.TabIndex = 10
@@ -353,7 +353,7 @@ Partial Class frmHOJOGenkaAdd
         '
         'txtTANI
         '
-        Me.txtTANI.Location = New System.Drawing.Point(565, 46)
+        Me.txtTANI.Location = New System.Drawing.Point(585, 46)
         Me.txtTANI.Name = "txtTANI"
         Me.txtTANI.Size = New System.Drawing.Size(60, 19)
         Me.txtTANI.TabIndex = 11
@@ -378,7 +378,7 @@ Partial Class frmHOJOGenkaAdd
         'Label16
         '
         Me.Label16.AutoSize = True
-        Me.Label16.Location = New System.Drawing.Point(250, 75)
+        Me.Label16.Location = New System.Drawing.Point(260, 75)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(80, 12)
         Me.Label16.TabIndex = 14
@@ -387,7 +387,7 @@ Partial Class frmHOJOGenkaAdd
         'txtTANKA
         '
         Me.txtTANKA.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txtTANKA.Location = New System.Drawing.Point(335, 72)
+        Me.txtTANKA.Location = New System.Drawing.Point(345, 72)
         Me.txtTANKA.Name = "txtTANKA"
         Me.txtTANKA.Size = New System.Drawing.Size(100, 19)
         Me.txtTANKA.TabIndex = 15
@@ -395,7 +395,7 @@ Partial Class frmHOJOGenkaAdd
         'Label17
         '
         Me.Label17.AutoSize = True
-        Me.Label17.Location = New System.Drawing.Point(480, 75)
+        Me.Label17.Location = New System.Drawing.Point(500, 75)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(80, 12)
         Me.Label17.TabIndex = 16
@@ -404,7 +404,7 @@ Partial Class frmHOJOGenkaAdd
         'txtWARIMASI
         '
         Me.txtWARIMASI.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
-        Me.txtWARIMASI.Location = New System.Drawing.Point(565, 72)
+        Me.txtWARIMASI.Location = New System.Drawing.Point(585, 72)
         Me.txtWARIMASI.Name = "txtWARIMASI"
         Me.txtWARIMASI.Size = New System.Drawing.Size(60, 19)
         Me.txtWARIMASI.TabIndex = 17
@@ -422,7 +422,7 @@ Partial Class frmHOJOGenkaAdd
         '
         Me.txtSETU1.Location = New System.Drawing.Point(95, 98)
         Me.txtSETU1.Name = "txtSETU1"
-        Me.txtSETU1.Size = New System.Drawing.Size(300, 19)
+        Me.txtSETU1.Size = New System.Drawing.Size(290, 19)
         Me.txtSETU1.TabIndex = 19
         '
         'Label19
@@ -438,7 +438,7 @@ Partial Class frmHOJOGenkaAdd
         '
         Me.txtSETU2.Location = New System.Drawing.Point(485, 98)
         Me.txtSETU2.Name = "txtSETU2"
-        Me.txtSETU2.Size = New System.Drawing.Size(300, 19)
+        Me.txtSETU2.Size = New System.Drawing.Size(240, 19)
         Me.txtSETU2.TabIndex = 21
         '
         'lblStatus
