@@ -249,7 +249,8 @@ Partial Public Class frmGENKA_JIKKO
                     ''除外コード
                 Else
                     Dim R() As DataRow
-                    R = dtKK.Select("KENMEIID='" & _KENMEIID & "' AND EDA='" & _KENMEIEDA & "' AND IID='" & WK_KID & "'")
+                    ' dtKK holds only this project's work items and has no KENMEIID/EDA columns.
+                    R = dtKK.Select("IID='" & WK_KID & "'")
                     If R.Length > 0 Then
                         WK_KNAME = R(0).Item("NAMAE").ToString
                     End If

@@ -417,6 +417,11 @@ Public Class frmZairyoSelect
             PTS.ShowMsg(MsgType.FreeError, "未選択時は送信できません。", "選択エラーです。", "", "")     '　マスターデータから選択時に送信を行うことができます。
             Exit Sub
         End If
+        '日報（使用部材）では使用数量が必要
+        If _isNIPPO AndAlso Not (IsNumeric(txtSURYO.Text) AndAlso CDec(txtSURYO.Text) > 0) Then
+            PTS.ShowMsg(MsgType.FreeError, "使用数量を入力してください。", "選択エラーです。", "", "")
+            Exit Sub
+        End If
         ' Adding a column name that already exists throws. dtRET must therefore arrive without
         ' these columns, and this runs only once per form because Close follows.
         dtRET.Columns.Add("IID")
