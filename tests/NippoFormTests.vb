@@ -1,0 +1,84 @@
+Imports eGyomuSys
+
+''' <summary>
+''' 日報登録（frmNIPPO）と外注予算登録（frmGAICHU_MITU）：書いた行を集計確認と工事原価確認が読む。
+''' </summary>
+Public Class NippoFormTests
+
+    '社員・仕入先・外注先を用意して、MDIMain が読む表を読み込む
+    Private Sub Prepare(ByVal kenmeiID As String)
+        StartServer()
+        OpenGridBind(PTS)
+        If Exec("SELECT SHAIN WHERE IID='N81'", _dtSHAIN) = "OK" AndAlso _dtSHAIN.Rows.Count = 0 Then
+            Exec("INSERT SHAIN (IID,NAMAE) VALUES ('N81','日報一郎')")
+            Exec("INSERT TSAKIM (IID,NAMAE,SHIIRE,GAICHU) VALUES ('S81','資材商店','1','')")
+            Exec("INSERT TSAKIM (IID,NAMAE,SHIIRE,GAICHU) VALUES ('G81','外注工務店','','1')")
+        End If
+        Exec("SELECT SHAIN WHERE AUTONO>0 ORDER BY IID", _dtSHAIN)
+        Exec("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID", _dtTSAKIM)
+        Exec("SELECT BUNRUI WHERE AUTONO>0", _dtBUNRUI)
+        _SagyoKenmeiID = kenmeiID : _SagyoKenmeiEDA = "1" : _SagyoKenmei = "日報テスト邸"
+        Shown.Clear()
+    End Sub
+
+    <Fact>
+    Public Sub DailyReport_LandsInMonthTable_AndIsSummedByShukin()
+        Prepare("N81")
+        Dim frm As New frmNIPPO
+        CallPrivate(frm, "frm_Load")
+        frm.dtimeSAGYO.Value = New Date(2031, 5, 10)
+        frm.cmbShain.SelectedItem = "N81:日報一郎"
+        frm.cmbSAGYOS.SelectedItem = "7:30"
+        frm.cmbSAGYOE.SelectedItem = "17:00"
+        frm.txtKINGAKU.Text = "18000"
+        frm.cmbSHIIRE.SelectedItem = "S81:資材商店"
+        CType(frm.DataGridView2.DataSource, DataTable).Rows.Add("", "", "", "", "セメント", "25kg", "4", "袋", "800")
+        CallPrivate(frm, "btnADD_Click")
+        Assert.Contains("データ登録完了です。", Shown)
+        Dim dt As DataTable = Nothing
+        Exec("SELECT NIPPO_3105 WHERE KENMEIID='N81' ORDER BY AUTONO", dt)
+        Assert.Equal({"作業", "材料"}, dt.Select("").Select(Function(r) r("MODE").ToString))
+
+        Dim shu As New frmSHUKIN
+        CallPrivate(shu, "frm_Load")
+        shu.dtpEND.Value = New Date(2031, 5, 31)
+        shu.dtpSTART.Value = New Date(2031, 5, 1)
+        CallPrivate(shu, "btnSTART_Click")
+        Assert.Equal("20310510", shu.dgSHUKEI2.Rows(0).Cells("KEY").Value)
+        Assert.Equal("7.5", shu.dgSHUKEI2.Rows(0).Cells("TOTALTIME").Value)
+        Assert.Equal("作業時間 ,セメント 25kg", shu.dgSHUKEI.Rows(0).Cells("SAGYO").Value)
+    End Sub
+
+    <Fact>
+    Public Sub SubcontractBudget_IsReadBackByCostCheck()
+        Prepare("G81")
+        Dim frm As New frmGAICHU_MITU
+        CallPrivate(frm, "frm_Load")
+        frm.cmbGAICHU.SelectedItem = "G81:外注工務店"
+        frm.txtNAME.Text = "内装工事"
+        frm.txtSURYO.Text = "2"
+        frm.txtTANKA.Text = "15000"
+        CallPrivate(frm, "btnADD_Click")
+        '今月の日報の作業行（frmNIPPO が書く形）も原価に入る
+        Dim t As String = "NIPPO_" & Now.ToString("yyMM"), c As String = "YMD,MODE,KENMEIID,KENMEIEDA,NAMAE,KIKAKU,TANI,KID,ROOTNO,BUNRUICD,SURYO,TANKA"
+        Exec("CREATE " & t & " " & c)
+        Exec("INSERT " & t & " (" & c & ") VALUES ('" & Now.ToString("yyyyMMdd") & "','作業','G81','1','作業時間','','式','','','','1','12000')")
+
+        Dim gen As New frmGENKA_JIKKO
+        CallPrivate(gen, "frmGENKA_Load")
+        CallPrivate(gen, "btnSTART_Click")  '表示されていないフォームでは PerformClick が働かない
+        Assert.Equal("30,000", gen.lblGAICHUTOTAL.Text)
+        Assert.Equal("12,000", gen.lblUTOTAL.Text)
+    End Sub
+
+    <Fact>
+    Public Sub DailyReport_WithoutProject_IsRefused()
+        Prepare("")
+        Dim frm As New frmNIPPO
+        CallPrivate(frm, "frm_Load")
+        CallPrivate(frm, "btnADD_Click")
+        Assert.Contains("件名を選択してください。", Shown)
+        Assert.DoesNotContain("データ登録完了です。", Shown)
+    End Sub
+
+End Class
