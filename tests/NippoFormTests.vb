@@ -35,9 +35,12 @@ Public Class NippoFormTests
         CType(frm.DataGridView2.DataSource, DataTable).Rows.Add("", "", "", "", "セメント", "25kg", "4", "袋", "800")
         CallPrivate(frm, "btnADD_Click")
         Assert.Contains("データ登録完了です。", Shown)
+        '同じ日の2回目は使用部材だけ足す（作業の行は日・担当者・件名ごとに1行）
+        CType(frm.DataGridView2.DataSource, DataTable).Rows.Add("", "", "", "", "砂", "", "1", "m3", "5000")
+        CallPrivate(frm, "btnADD_Click")
         Dim dt As DataTable = Nothing
         Exec("SELECT NIPPO_3105 WHERE KENMEIID='N81' ORDER BY AUTONO", dt)
-        Assert.Equal({"作業", "材料"}, dt.Select("").Select(Function(r) r("MODE").ToString))
+        Assert.Equal({"作業", "材料", "材料"}, dt.Select("").Select(Function(r) r("MODE").ToString))
 
         Dim shu As New frmSHUKIN
         CallPrivate(shu, "frm_Load")
@@ -46,7 +49,7 @@ Public Class NippoFormTests
         CallPrivate(shu, "btnSTART_Click")
         Assert.Equal("20310510", shu.dgSHUKEI2.Rows(0).Cells("KEY").Value)
         Assert.Equal("7.5", shu.dgSHUKEI2.Rows(0).Cells("TOTALTIME").Value)
-        Assert.Equal("作業時間 ,セメント 25kg", shu.dgSHUKEI.Rows(0).Cells("SAGYO").Value)
+        Assert.Equal("作業時間 ,セメント 25kg,砂 ", shu.dgSHUKEI.Rows(0).Cells("SAGYO").Value)
     End Sub
 
     <Fact>

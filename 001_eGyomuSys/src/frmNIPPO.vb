@@ -128,7 +128,6 @@ Public Class frmNIPPO
     Private Function CallExec() As Boolean
         Dim dt As New DataTable
         Dim Errmsg As String = ""
-        Dim sSql As String = ""
         Dim ymd As String = Me.dtimeSAGYO.Value.ToString("yyyyMMdd")
         Dim tName As String = "NIPPO_" & Me.dtimeSAGYO.Value.ToString("yyMM")
         Dim iid As String = Me.txtKenmeiID.Text
@@ -141,6 +140,9 @@ Public Class frmNIPPO
         If kingaku = "" Then kingaku = "0"
         Dim AUTONO As String = Me.lblAUTONO.Text
         Dim UPDATE As Boolean = (AUTONO <> "" And Me.chkUPDATE.Checked)
+        '入力中の使用部材の行を確定
+        Me.DataGridView2.EndEdit()
+        Me.BindingContext(_dtZAI).EndCurrentEdit()
 
         '月のテーブルが無ければ作成
         dt = QueryDTData("SELECT " & tName & " WHERE AUTONO>0", Errmsg)
@@ -148,10 +150,11 @@ Public Class frmNIPPO
             dt = QueryDTData("CREATE " & tName & " " & NIPPO_COLS & ",INDATE,UDATE", Errmsg)
         End If
 
-        '作業の行は作業日・担当者・件名ごとに1行（出勤リストは日ごとの最初の行を読む）
-        If Not UPDATE AndAlso dt.Columns.Contains("MODE") AndAlso dt.Select("MODE='作業' AND YMD='" & ymd & "' AND TANTO='" & tanto.Replace("'", "''") & _
-                                   "' AND KENMEIID='" & iid.Replace("'", "''") & "' AND KENMEIEDA='" & eda.Replace("'", "''") & "'").Length > 0 Then
-            PTS.ShowMsg(MsgType.FreeError, "この日の日報は登録済みです。一覧から選択して上書き登録してください。", "登録処理エラー", "", "")
+        '作業の行は作業日・担当者・件名ごとに1行（出勤リストは日ごとの最初の行を読む）。登録済みなら使用部材だけ追加する
+        Dim hasSAGYO As Boolean = Not UPDATE AndAlso dt.Columns.Contains("MODE") AndAlso dt.Select("MODE='作業' AND YMD='" & ymd & "' AND TANTO='" & tanto.Replace("'", "''") & _
+                                   "' AND KENMEIID='" & iid.Replace("'", "''") & "' AND KENMEIEDA='" & eda.Replace("'", "''") & "'").Length > 0
+        If hasSAGYO AndAlso _dtZAI.Select("NAMAE<>''").Length = 0 Then
+            PTS.ShowMsg(MsgType.FreeError, "この日の作業時間は登録済みです。変更は一覧から選択して上書き登録してください。", "登録処理エラー", "", "")
             Return False
         End If
 
@@ -169,12 +172,13 @@ Public Class frmNIPPO
             '作業の行（作業金額は数量1・単価として持つ）
             Dim vals As String = SqlVals(ymd, "作業", iid, eda, KMEI, tanto, _TANTOCD, _TIMES, _TIMEE, _TIMEK, _
                                          Me.cmbSAGYOS.Text, Me.cmbSAGYOE.Text, CStr(Me.numTIME.Value), "", "", "", "", "作業時間", "", "1", "式", kingaku, "")
-            If UPDATE Then
-                sSql = "UPDATE " & tName & " (" & NIPPO_COLS & ",UDATE) VALUES (" & vals & "," & SqlVals(Now.ToString) & ") WHERE AUTONO=" & AUTONO
+            If hasSAGYO Then
+                '作業の行は登録済み
+            ElseIf UPDATE Then
+                dt = QueryDTData("UPDATE " & tName & " (" & NIPPO_COLS & ",UDATE) VALUES (" & vals & "," & SqlVals(Now.ToString) & ") WHERE AUTONO=" & AUTONO, Errmsg)
             Else
-                sSql = "INSERT " & tName & " (" & NIPPO_COLS & ",INDATE,UDATE) VALUES (" & vals & "," & SqlVals(Now.ToString, "") & ")"
+                dt = QueryDTData("INSERT " & tName & " (" & NIPPO_COLS & ",INDATE,UDATE) VALUES (" & vals & "," & SqlVals(Now.ToString, "") & ")", Errmsg)
             End If
-            dt = QueryDTData(sSql, Errmsg)
 
             '使用部材の行
             For Each dr As DataRow In _dtZAI.Rows

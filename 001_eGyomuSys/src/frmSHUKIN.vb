@@ -714,6 +714,9 @@ NEXTLINE:
             Dim w_ETtime As Decimal = 0.0 '勤務終了時間（累計）
 
             For d As Integer = 0 To lDAYS - 1
+                ' Day rows are 22 units apart starting at 70, so day 1 is at 70 and day 31 at 730.
+                ' The day's figures print on the same row as its day number.
+                j = 70 + (d * 22)
 
                 Dim w_STime As Decimal = 0
                 Dim w_ETime As Decimal = 0
@@ -810,9 +813,6 @@ NEXTLINE:
 
                 End If
 NX:
-                ' Day rows are 22 units apart starting at 70, so day 1 is at 70 and day 31 at 730.
-                j = 70 + (d * 22)
-
                 PrintString(e, CStr(d + 1), StringAlignment.Center, StringAlignment.Center, xpos, j, 30, 22, 9, _
                                    FontStyle.Regular, False, "ＭＳ Ｐ明朝")
 
