@@ -194,7 +194,7 @@ Public Class MDIMain
         ShowNewForm(Me, frm)
 
         Dim dialog As New Waitdialog
-        ' The four loads run one after another inside one Try. If one throws, the later tables are
+        ' The loads run one after another inside one Try. If one throws, the later tables are
         ' not reassigned and keep whatever they held before. The error is shown and logged, and
         ' startup still goes on.
         Try
@@ -215,6 +215,8 @@ Public Class MDIMain
             dialog.Refresh()
             cSQL = "SELECT " & _Bunrui_DB & " WHERE AUTONO>0"
             _dtBUNRUI = QueryDTData(cSQL, jSQL)
+            '自社情報（印刷・出力で使う）
+            _dtJISHA = QueryDTData("SELECT JISHAM WHERE IID='001'", jSQL)
         Catch ex As Exception
             PTS.ShowMsg(PtsClass.MsgType.FreeError, ex.ToString, "", "", "")
             PTS.SaveLog(ex.ToString)

@@ -43,8 +43,6 @@ Public Class frmLogin
         _TANTOCD = dt.Rows(0)("IID").ToString
         _pub_MASTER_KENGEN = IsKengen(dt.Rows(0)("MKENGEN").ToString)
         _pub_DATA_KENGEN = IsKengen(dt.Rows(0)("DKENGEN").ToString)
-        '自社情報（印刷・出力で使う）
-        _dtJISHA = QueryDTData("SELECT JISHAM WHERE IID='001'", strMes)
 
         MDIMain.Show()
         Me.Close()

@@ -144,7 +144,7 @@ Public Class Patch
         Dim reStr As String = ""
         Dim reByte() As Byte = Nothing
         reByte = regKey.GetValue("UID" & execParams)
-        reStr = RetCrypt(regKey.GetValue("UID" & execParams), True)
+        reStr = RetCrypt(reByte?.Clone(), True)
         If Not reStr Is Nothing Or Not reStr = "" Then
             http = reStr.Split("?").GetValue(0)
             dateTo = reStr.Split("?").GetValue(1)
