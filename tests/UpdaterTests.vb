@@ -74,4 +74,27 @@ Public Class UpdaterTests
         End Try
     End Sub
 
+    <Fact>
+    Public Sub Splash_RefusedLicenceCheck_LeavesTrialMode()
+        TestHelper.StartServer()
+        Dim l As New Net.Sockets.TcpListener(Net.IPAddress.Loopback, 0)
+        l.Start()
+        Dim port As Integer = CType(l.LocalEndpoint, Net.IPEndPoint).Port
+        l.Stop()
+        StartServer(port)
+        eGyomuSys.pubModule._UserCheckURL = "http://127.0.0.1:" & port & "/esys/usercheck.aspx"
+        eGyomuSys.pubModule._Run_mode = eGyomuSys.pubModule.RunMode.FULL
+        eGyomuSys.pubModule._NoInterNet = False
+
+        'アップデートの確認は済んだものとして、ss1 のタイマーで認証とランクの選択を進める
+        Dim frm As New eGyomuSys.ss1
+        GetType(eGyomuSys.ss1).GetField("_update", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(frm, True)
+        CallPrivate(frm, "Timer1_Tick")
+        Assert.False(eGyomuSys.pubModule._NoInterNet)
+        Assert.Equal(eGyomuSys.pubModule.RunMode.TEST, eGyomuSys.pubModule._Run_mode)
+        For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            f.Close()
+        Next
+    End Sub
+
 End Class
