@@ -1,6 +1,6 @@
 #!/usr/bin/env bash
 # 業務プログラム（001）の起動：データサーバー（stubs/eServer）と Web サービス（stubs/WebServer）の代役を動かしてから
-# eGyomuSys.exe を Mono で起動し、プログラムが終わったら代役を止める。
+# eGyomuSys.exe を Mono で起動し、プログラム（アップデート後に起動し直したものも）が終わったら代役を止める。
 # 先に dotnet build eGyomuSys.sln。画面が無いときは xvfb-run -a bash start.sh。HKLM に書くので root で動かす。
 set -u
 cd "$(dirname "$0")"
@@ -13,3 +13,5 @@ ws=$!
 trap 'kill $es $ws 2>/dev/null' EXIT
 sleep 2
 cd 001_eGyomuSys/src/$out && mono eGyomuSys.exe
+# アップデートの後はアップデートプログラムがプログラムを起動し直すので、それが終わるまで待つ
+while pgrep -f "eGyomuSys.exe" >/dev/null; do sleep 1; done

@@ -34,7 +34,7 @@ Partial Class frmLogin
         '
         Me.Label1.Location = New System.Drawing.Point(20, 23)
         Me.Label1.Name = "Label1"
-        Me.Label1.Size = New System.Drawing.Size(80, 12)
+        Me.Label1.AutoSize = True
         Me.Label1.TabIndex = 4
         Me.Label1.Text = "社員ID"
         '
@@ -50,7 +50,7 @@ Partial Class frmLogin
         '
         Me.Label2.Location = New System.Drawing.Point(20, 53)
         Me.Label2.Name = "Label2"
-        Me.Label2.Size = New System.Drawing.Size(80, 12)
+        Me.Label2.AutoSize = True
         Me.Label2.TabIndex = 5
         Me.Label2.Text = "パスワード"
         '

@@ -119,7 +119,7 @@ Public Class Patch
             If execFileName.IndexOf("\") > 0 Then
                 execFileName = execFileName
             Else
-                execFileName = System.Windows.Forms.Application.StartupPath & "\" & execFileName
+                execFileName = System.IO.Path.Combine(System.Windows.Forms.Application.StartupPath, execFileName)
             End If
         Else
             If Not execFileName = "" Then
@@ -308,7 +308,7 @@ Public Class Patch
                 Dim i As Integer = 0
                 Do While True
                     Dim ps As System.Diagnostics.Process()
-                    ps = System.Diagnostics.Process.GetProcessesByName(System.IO.Path.GetFileNameWithoutExtension(execFile))
+                    ps = GetProcessesByName(System.IO.Path.GetFileNameWithoutExtension(execFile))
                     Try
                         For Each target As System.Diagnostics.Process In ps
                             target.Kill()
@@ -316,7 +316,7 @@ Public Class Patch
                         Next
                     Catch ex As Exception
                     End Try
-                    If System.Diagnostics.Process.GetProcessesByName(System.IO.Path.GetFileNameWithoutExtension(execFile)).Length = 0 Then
+                    If GetProcessesByName(System.IO.Path.GetFileNameWithoutExtension(execFile)).Length = 0 Then
                         Exit Do
                     End If
                     i += 1
@@ -356,7 +356,7 @@ Public Class Patch
                     Do While True
                         'tmpファイルを書き込みできない＝プログラムが起動している場合はその起動プロセスを停止する
                         Dim ps As System.Diagnostics.Process()
-                        ps = System.Diagnostics.Process.GetProcessesByName(srvFileName.Replace("_", ".").Split(".").GetValue(0))
+                        ps = GetProcessesByName(srvFileName.Replace("_", ".").Split(".").GetValue(0))
                         Dim target As System.Diagnostics.Process
                         Try
                             For Each target In ps
@@ -366,7 +366,7 @@ Public Class Patch
                         Catch ex As Exception
                         End Try
 
-                        If System.Diagnostics.Process.GetProcessesByName(srvFileName.Replace("_", ".").Split(".").GetValue(0)).Length = 0 Then
+                        If GetProcessesByName(srvFileName.Replace("_", ".").Split(".").GetValue(0)).Length = 0 Then
                             Exit Do
                         End If
                         i2 += 1
@@ -543,11 +543,29 @@ Public Class Patch
         End Try
     End Sub
 
+    ''' <summary>
+    ''' 名前でプロセスを探す。Mono では Mono で動く他のプログラムの名前が mono-sgen になるので、
+    ''' そのときはコマンドラインの最初の exe の名前で探す。
+    ''' </summary>
+    Private Shared Function GetProcessesByName(ByVal name As String) As System.Diagnostics.Process()
+        Dim ps As System.Diagnostics.Process() = System.Diagnostics.Process.GetProcessesByName(name)
+        If ps.Length > 0 OrElse Type.GetType("Mono.Runtime") Is Nothing Then Return ps
+        Dim lst As New List(Of System.Diagnostics.Process)
+        For Each p As System.Diagnostics.Process In System.Diagnostics.Process.GetProcessesByName("mono-sgen")
+            Try
+                Dim exe As String = File.ReadAllText("/proc/" & p.Id & "/cmdline").Split(Chr(0)).FirstOrDefault(Function(a) a.EndsWith(".exe"))
+                If exe IsNot Nothing AndAlso String.Compare(Path.GetFileNameWithoutExtension(exe), name, True) = 0 Then lst.Add(p)
+            Catch ex As Exception
+            End Try
+        Next
+        Return lst.ToArray()
+    End Function
+
     Private Sub Patch_Closing(ByVal sender As Object, ByVal e As System.ComponentModel.CancelEventArgs) Handles MyBase.Closing
         Try
             If UpdatePg = True And execFile <> "" Then
                 If System.IO.Path.GetExtension(execFile) = ".exe" Then
-                    If System.Diagnostics.Process.GetProcessesByName(System.IO.Path.GetFileNameWithoutExtension(execFile)).Length = 0 Then
+                    If GetProcessesByName(System.IO.Path.GetFileNameWithoutExtension(execFile)).Length = 0 Then
                         System.Diagnostics.Process.Start(execFile, 1)
                     End If
                 End If
