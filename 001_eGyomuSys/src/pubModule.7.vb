@@ -469,7 +469,7 @@ Partial Friend Module pubModule
         Return value.Replace("'", "''")
     End Function
 
-    Private Function IsTableKey(ByVal value As String) As Boolean
+    Friend Function IsTableKey(ByVal value As String) As Boolean
         ' Nothing is accepted and joins into the table name as empty text.
         If value Is Nothing Then Return True
         For Each c As Char In value

@@ -1,0 +1,133 @@
+Imports System.Reflection
+Imports eGyomuSys
+
+''' <summary>
+''' 社員マスター（frmShain）、件名登録（frmKenmei）、労務費マスター（diaROUMU）を各画面のハンドラーで動かす。
+''' </summary>
+Public Class MasterFormTests
+
+    '件名選択（frmSelectKenmei）の Load が作る一覧
+    Private Function SelectKenmeiList() As List(Of String)
+        Dim sel As New frmSelectKenmei
+        sel.chkTanto.Checked = False
+        CallPrivate(sel, "frmSelectKenmei_Load")
+        Return sel.ListBox1.Items.Cast(Of Object).Select(Function(o) o.ToString).ToList
+    End Function
+
+    Private Function GridRow(ByVal dg As DataGridView, ByVal iid As String) As Integer
+        Return dg.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("IID").Value.ToString = iid).Index
+    End Function
+
+    <Fact>
+    Public Sub Shain_RegisterChangeDelete()
+        StartServer()
+        OpenGridBind(PTS)
+        Exec("DELETE SHAIN WHERE IID='S61'")
+        Answer = DialogResult.Yes
+        Dim frm As New frmShain
+        frm.Show()
+        frm.txtID.Text = "S61"
+        frm.txtName.Text = "社員 一郎"
+        frm.txtKEITAI.Text = "090-0000-0001"
+        frm.chkMKENGEN.Checked = True
+        CallPrivate(frm, "btnADD_Click")
+        Dim dr() As DataRow = _dtSHAIN.Select("IID='S61'")
+        Assert.Equal("090-0000-0001", dr.Single()("KEITAI"))
+        Assert.Equal("1", dr(0)("MKENGEN"))
+
+        '一覧表印刷（frmIchiran）の社員一覧は _dtSHAIN から作る（プリンターが無いと印刷で例外、一覧はその前にできる）
+        Dim ichi As New frmIchiran
+        Try
+            CallPrivate(ichi, "btnShain_Click")
+        Catch ex As TargetInvocationException When TypeOf ex.InnerException Is Drawing.Printing.InvalidPrinterException
+        End Try
+        Dim viewDT As DataTable = GetType(frmIchiran).GetField("_viewDT", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ichi)
+        Assert.Single(viewDT.Select("IID='S61' AND NAMAE='社員 一郎'"))
+
+        Dim sel As Integer = frm.DataGridView1.Columns("SEL").Index
+        CallPrivate(frm, "DataGridView1_CellContentClick", frm.DataGridView1, New DataGridViewCellEventArgs(sel, GridRow(frm.DataGridView1, "S61")))
+        Assert.Equal("社員 一郎", frm.txtName.Text)
+        frm.txtName.Text = "社員 二郎"
+        CallPrivate(frm, "btnADD_Click")
+        Assert.Equal("社員 二郎", _dtSHAIN.Select("IID='S61'").Single()("NAMAE"))
+
+        Dim del As Integer = frm.DataGridView1.Columns("DEL").Index
+        CallPrivate(frm, "DataGridView1_CellContentClick", frm.DataGridView1, New DataGridViewCellEventArgs(del, GridRow(frm.DataGridView1, "S61")))
+        Assert.Empty(_dtSHAIN.Select("IID='S61'"))
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Shain_EmptyName_Refused_AdminProtected()
+        StartServer()
+        Dim frm As New frmShain
+        Dim dt As DataTable = Nothing
+        Shown.Clear()
+        frm.txtID.Text = "S62"
+        CallPrivate(frm, "btnADD_Click")
+        Assert.Contains("氏名を入力してください", String.Join("", Shown))
+        frm.txtID.Text = "000"
+        frm.txtName.Text = "上書き"
+        CallPrivate(frm, "btnADD_Click")
+        Assert.Contains("管理者", String.Join("", Shown))
+        Exec("SELECT SHAIN WHERE IID='S62' OR NAMAE='上書き'", dt)
+        Assert.Equal(0, dt.Rows.Count)
+    End Sub
+
+    <Fact>
+    Public Sub Kenmei_RegisterChangeDelete_InSelectKenmei()
+        StartServer()
+        Exec("DELETE KENMEIM WHERE IID='K61'")
+        Answer = DialogResult.Yes
+        Dim frm As New frmKenmei
+        CallPrivate(frm, "frmKenmei_Load")
+        frm.txtID.Text = "K61"
+        frm.txtName.Text = "テスト新築工事"
+        frm.txtTKINGAKU.Text = "1,500,000"
+        frm.dtpKOUKIS.Value = New Date(2030, 4, 1)
+        frm.dtpYKIGEN.Value = New Date(2030, 5, 31)
+        CallPrivate(frm, "btnADD_Click")
+        Dim dt As DataTable = Nothing
+        Exec("SELECT KENMEIM WHERE IID='K61'", dt)
+        Assert.Equal("1", dt.Rows(0)("EDA"))
+        Assert.Equal("1500000", dt.Rows(0)("TKINGAKU"))
+        Assert.Equal("2030/04/01", dt.Rows(0)("KOUKIS"))
+        Assert.Equal("20300531", dt.Rows(0)("YKIGEN"))
+        Assert.Contains("K61-1:テスト新築工事", SelectKenmeiList())
+
+        frm.ListBox1.SelectedIndex = frm.ListBox1.Items.IndexOf("K61-1:テスト新築工事")
+        frm.txtName.Text = "テスト改修工事"
+        CallPrivate(frm, "btnADD_Click")
+        Exec("SELECT KENMEIM WHERE IID='K61'", dt)
+        Assert.Equal("テスト改修工事", dt.Rows.Cast(Of DataRow).Single()("NAMAE"))
+
+        frm.ListBox1.SelectedIndex = frm.ListBox1.Items.IndexOf("K61-1:テスト改修工事")
+        CallPrivate(frm, "btnDEL_Click")
+        Exec("SELECT KENMEIM WHERE IID='K61'", dt)
+        Assert.Equal("1", dt.Rows(0)("DELMARK"))
+        Assert.DoesNotContain("K61-1:テスト改修工事", SelectKenmeiList())
+    End Sub
+
+    <Fact>
+    Public Sub Roumu_RegisterChangeDelete()
+        StartServer()
+        Exec("DELETE ZMASTER WHERE IID='R61'")
+        Answer = DialogResult.Yes
+        Dim frm As New diaROUMU
+        CallPrivate(frm, "diaROUMU_Load")
+        frm.txtIID.Text = "R61"
+        frm.txtNAMAE.Text = "普通作業員"
+        frm.txtTANKA.Text = "18000"
+        CallPrivate(frm, "btnSADD_Click")
+        Assert.Equal("18000", _dtRoumu.Select("IID='R61'").Single()("TANKA"))
+        Assert.Contains(frm.lvROUMU.Items.Cast(Of ListViewItem), Function(i) i.Text = "R61")
+
+        frm.txtTANKA.Text = "20000"
+        CallPrivate(frm, "btnSADD_Click")
+        Assert.Equal("20000", _dtRoumu.Select("IID='R61'").Single()("TANKA"))
+
+        CallPrivate(frm, "btnDEL_Click")
+        Assert.Empty(_dtRoumu.Select("IID='R61'"))
+    End Sub
+
+End Class
