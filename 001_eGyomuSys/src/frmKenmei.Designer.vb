@@ -71,7 +71,7 @@ Partial Class frmKenmei
         '
         Me.Label2.AutoSize = True
         Me.Label2.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label2.Location = New System.Drawing.Point(440, 74)
+        Me.Label2.Location = New System.Drawing.Point(425, 74)
         Me.Label2.Name = "Label2"
         Me.Label2.Text = "件名ID"
         '
@@ -79,7 +79,7 @@ Partial Class frmKenmei
         '
         Me.txtID.BackColor = System.Drawing.Color.FloralWhite
         Me.txtID.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtID.Location = New System.Drawing.Point(530, 71)
+        Me.txtID.Location = New System.Drawing.Point(500, 71)
         Me.txtID.MaxLength = 10
         Me.txtID.Name = "txtID"
         Me.txtID.Size = New System.Drawing.Size(91, 19)
@@ -89,7 +89,7 @@ Partial Class frmKenmei
         '
         Me.Label3.AutoSize = True
         Me.Label3.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label3.Location = New System.Drawing.Point(625, 74)
+        Me.Label3.Location = New System.Drawing.Point(595, 74)
         Me.Label3.Name = "Label3"
         Me.Label3.Text = "-"
         '
@@ -97,7 +97,7 @@ Partial Class frmKenmei
         '
         Me.txtEDA.BackColor = System.Drawing.Color.FloralWhite
         Me.txtEDA.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtEDA.Location = New System.Drawing.Point(640, 71)
+        Me.txtEDA.Location = New System.Drawing.Point(610, 71)
         Me.txtEDA.MaxLength = 3
         Me.txtEDA.Name = "txtEDA"
         Me.txtEDA.Size = New System.Drawing.Size(40, 19)
@@ -107,7 +107,7 @@ Partial Class frmKenmei
         '
         Me.Label5.AutoSize = True
         Me.Label5.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label5.Location = New System.Drawing.Point(440, 110)
+        Me.Label5.Location = New System.Drawing.Point(425, 110)
         Me.Label5.Name = "Label5"
         Me.Label5.Text = "件名"
         '
@@ -115,17 +115,17 @@ Partial Class frmKenmei
         '
         Me.txtName.BackColor = System.Drawing.Color.FloralWhite
         Me.txtName.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.txtName.Location = New System.Drawing.Point(530, 107)
+        Me.txtName.Location = New System.Drawing.Point(500, 107)
         Me.txtName.MaxLength = 100
         Me.txtName.Name = "txtName"
-        Me.txtName.Size = New System.Drawing.Size(300, 19)
+        Me.txtName.Size = New System.Drawing.Size(260, 19)
         Me.txtName.TabIndex = 2
         '
         'Label4
         '
         Me.Label4.AutoSize = True
         Me.Label4.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label4.Location = New System.Drawing.Point(440, 140)
+        Me.Label4.Location = New System.Drawing.Point(425, 140)
         Me.Label4.Name = "Label4"
         Me.Label4.Text = "ﾌﾘｶﾞﾅ" & Global.Microsoft.VisualBasic.ChrW(13) & Global.Microsoft.VisualBasic.ChrW(10) & "（半角ｶﾀｶﾅ）"
         '
@@ -133,17 +133,17 @@ Partial Class frmKenmei
         '
         Me.txtFURIGANA.BackColor = System.Drawing.Color.FloralWhite
         Me.txtFURIGANA.ImeMode = System.Windows.Forms.ImeMode.KatakanaHalf
-        Me.txtFURIGANA.Location = New System.Drawing.Point(530, 143)
+        Me.txtFURIGANA.Location = New System.Drawing.Point(500, 143)
         Me.txtFURIGANA.MaxLength = 100
         Me.txtFURIGANA.Name = "txtFURIGANA"
-        Me.txtFURIGANA.Size = New System.Drawing.Size(300, 19)
+        Me.txtFURIGANA.Size = New System.Drawing.Size(260, 19)
         Me.txtFURIGANA.TabIndex = 3
         '
         'Label7
         '
         Me.Label7.AutoSize = True
         Me.Label7.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label7.Location = New System.Drawing.Point(440, 182)
+        Me.Label7.Location = New System.Drawing.Point(425, 182)
         Me.Label7.Name = "Label7"
         Me.Label7.Text = "担当者"
         '
@@ -151,7 +151,7 @@ Partial Class frmKenmei
         '
         Me.cmbSHAIN.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
         Me.cmbSHAIN.FormattingEnabled = True
-        Me.cmbSHAIN.Location = New System.Drawing.Point(530, 179)
+        Me.cmbSHAIN.Location = New System.Drawing.Point(500, 179)
         Me.cmbSHAIN.Name = "cmbSHAIN"
         Me.cmbSHAIN.Size = New System.Drawing.Size(200, 20)
         Me.cmbSHAIN.TabIndex = 4
@@ -160,7 +160,7 @@ Partial Class frmKenmei
         '
         Me.Label8.AutoSize = True
         Me.Label8.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label8.Location = New System.Drawing.Point(440, 218)
+        Me.Label8.Location = New System.Drawing.Point(425, 218)
         Me.Label8.Name = "Label8"
         Me.Label8.Text = "受注先"
         '
@@ -168,17 +168,17 @@ Partial Class frmKenmei
         '
         Me.cmbTSAKI.FormattingEnabled = True
         Me.cmbTSAKI.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.cmbTSAKI.Location = New System.Drawing.Point(530, 215)
+        Me.cmbTSAKI.Location = New System.Drawing.Point(500, 215)
         Me.cmbTSAKI.MaxLength = 100
         Me.cmbTSAKI.Name = "cmbTSAKI"
-        Me.cmbTSAKI.Size = New System.Drawing.Size(300, 20)
+        Me.cmbTSAKI.Size = New System.Drawing.Size(260, 20)
         Me.cmbTSAKI.TabIndex = 5
         '
         'Label9
         '
         Me.Label9.AutoSize = True
         Me.Label9.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label9.Location = New System.Drawing.Point(440, 254)
+        Me.Label9.Location = New System.Drawing.Point(425, 254)
         Me.Label9.Name = "Label9"
         Me.Label9.Text = "工期"
         '
@@ -186,7 +186,7 @@ Partial Class frmKenmei
         '
         Me.dtpKOUKIS.CustomFormat = "yyyy/MM/dd"
         Me.dtpKOUKIS.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.dtpKOUKIS.Location = New System.Drawing.Point(530, 251)
+        Me.dtpKOUKIS.Location = New System.Drawing.Point(500, 251)
         Me.dtpKOUKIS.Name = "dtpKOUKIS"
         Me.dtpKOUKIS.Size = New System.Drawing.Size(110, 19)
         Me.dtpKOUKIS.TabIndex = 6
@@ -195,7 +195,7 @@ Partial Class frmKenmei
         '
         Me.Label10.AutoSize = True
         Me.Label10.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label10.Location = New System.Drawing.Point(645, 254)
+        Me.Label10.Location = New System.Drawing.Point(615, 254)
         Me.Label10.Name = "Label10"
         Me.Label10.Text = "～"
         '
@@ -203,7 +203,7 @@ Partial Class frmKenmei
         '
         Me.dtpKOUKIE.CustomFormat = "yyyy/MM/dd"
         Me.dtpKOUKIE.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.dtpKOUKIE.Location = New System.Drawing.Point(665, 251)
+        Me.dtpKOUKIE.Location = New System.Drawing.Point(635, 251)
         Me.dtpKOUKIE.Name = "dtpKOUKIE"
         Me.dtpKOUKIE.Size = New System.Drawing.Size(110, 19)
         Me.dtpKOUKIE.TabIndex = 7
@@ -212,7 +212,7 @@ Partial Class frmKenmei
         '
         Me.Label11.AutoSize = True
         Me.Label11.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label11.Location = New System.Drawing.Point(440, 290)
+        Me.Label11.Location = New System.Drawing.Point(425, 290)
         Me.Label11.Name = "Label11"
         Me.Label11.Text = "受注金額"
         '
@@ -220,7 +220,7 @@ Partial Class frmKenmei
         '
         Me.txtTKINGAKU.BackColor = System.Drawing.Color.FloralWhite
         Me.txtTKINGAKU.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtTKINGAKU.Location = New System.Drawing.Point(530, 287)
+        Me.txtTKINGAKU.Location = New System.Drawing.Point(500, 287)
         Me.txtTKINGAKU.MaxLength = 15
         Me.txtTKINGAKU.Name = "txtTKINGAKU"
         Me.txtTKINGAKU.Size = New System.Drawing.Size(120, 19)
@@ -231,7 +231,7 @@ Partial Class frmKenmei
         '
         Me.Label12.AutoSize = True
         Me.Label12.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label12.Location = New System.Drawing.Point(440, 326)
+        Me.Label12.Location = New System.Drawing.Point(425, 326)
         Me.Label12.Name = "Label12"
         Me.Label12.Text = "有効期限"
         '
@@ -239,7 +239,7 @@ Partial Class frmKenmei
         '
         Me.dtpYKIGEN.CustomFormat = "yyyy/MM/dd"
         Me.dtpYKIGEN.Format = System.Windows.Forms.DateTimePickerFormat.Custom
-        Me.dtpYKIGEN.Location = New System.Drawing.Point(530, 323)
+        Me.dtpYKIGEN.Location = New System.Drawing.Point(500, 323)
         Me.dtpYKIGEN.Name = "dtpYKIGEN"
         Me.dtpYKIGEN.Size = New System.Drawing.Size(110, 19)
         Me.dtpYKIGEN.TabIndex = 9
@@ -247,14 +247,14 @@ Partial Class frmKenmei
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(700, 40)
+        Me.Label6.Location = New System.Drawing.Point(640, 40)
         Me.Label6.Name = "Label6"
         Me.Label6.Text = "作業中のシステムID"
         '
         'lblAUTONO
         '
         Me.lblAUTONO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblAUTONO.Location = New System.Drawing.Point(806, 36)
+        Me.lblAUTONO.Location = New System.Drawing.Point(746, 36)
         Me.lblAUTONO.Name = "lblAUTONO"
         Me.lblAUTONO.Size = New System.Drawing.Size(48, 20)
         Me.lblAUTONO.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -263,9 +263,9 @@ Partial Class frmKenmei
         '
         Me.btnClear.BackColor = System.Drawing.SystemColors.Control
         Me.btnClear.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.btnClear.Location = New System.Drawing.Point(440, 380)
+        Me.btnClear.Location = New System.Drawing.Point(425, 380)
         Me.btnClear.Name = "btnClear"
-        Me.btnClear.Size = New System.Drawing.Size(110, 34)
+        Me.btnClear.Size = New System.Drawing.Size(90, 34)
         Me.btnClear.TabIndex = 10
         Me.btnClear.Text = "クリア"
         Me.btnClear.UseVisualStyleBackColor = True
@@ -275,9 +275,9 @@ Partial Class frmKenmei
         Me.btnADD.BackColor = System.Drawing.SystemColors.Control
         Me.btnADD.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnADD.ForeColor = System.Drawing.Color.DarkGreen
-        Me.btnADD.Location = New System.Drawing.Point(560, 380)
+        Me.btnADD.Location = New System.Drawing.Point(520, 380)
         Me.btnADD.Name = "btnADD"
-        Me.btnADD.Size = New System.Drawing.Size(110, 34)
+        Me.btnADD.Size = New System.Drawing.Size(90, 34)
         Me.btnADD.TabIndex = 11
         Me.btnADD.Text = "登録する(&A)"
         Me.btnADD.UseVisualStyleBackColor = True
@@ -287,9 +287,9 @@ Partial Class frmKenmei
         Me.btnDEL.BackColor = System.Drawing.SystemColors.Control
         Me.btnDEL.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnDEL.ForeColor = System.Drawing.Color.Red
-        Me.btnDEL.Location = New System.Drawing.Point(680, 380)
+        Me.btnDEL.Location = New System.Drawing.Point(615, 380)
         Me.btnDEL.Name = "btnDEL"
-        Me.btnDEL.Size = New System.Drawing.Size(110, 34)
+        Me.btnDEL.Size = New System.Drawing.Size(90, 34)
         Me.btnDEL.TabIndex = 12
         Me.btnDEL.Text = "削除する(&D)"
         Me.btnDEL.UseVisualStyleBackColor = True
@@ -299,9 +299,9 @@ Partial Class frmKenmei
         Me.btnClose.BackColor = System.Drawing.SystemColors.Control
         Me.btnClose.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnClose.ForeColor = System.Drawing.Color.SaddleBrown
-        Me.btnClose.Location = New System.Drawing.Point(800, 380)
+        Me.btnClose.Location = New System.Drawing.Point(710, 380)
         Me.btnClose.Name = "btnClose"
-        Me.btnClose.Size = New System.Drawing.Size(110, 34)
+        Me.btnClose.Size = New System.Drawing.Size(90, 34)
         Me.btnClose.TabIndex = 13
         Me.btnClose.Text = "閉じる(&C)"
         Me.btnClose.UseVisualStyleBackColor = True
@@ -311,7 +311,7 @@ Partial Class frmKenmei
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.PapayaWhip
-        Me.ClientSize = New System.Drawing.Size(940, 460)
+        Me.ClientSize = New System.Drawing.Size(820, 460)
         Me.Controls.Add(Me.btnClose)
         Me.Controls.Add(Me.btnDEL)
         Me.Controls.Add(Me.btnADD)

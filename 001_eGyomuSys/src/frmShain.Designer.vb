@@ -81,7 +81,7 @@ Partial Class frmShain
         Me.DataGridView1.ReadOnly = True
         Me.DataGridView1.RowHeadersVisible = False
         Me.DataGridView1.RowTemplate.Height = 21
-        Me.DataGridView1.Size = New System.Drawing.Size(1013, 246)
+        Me.DataGridView1.Size = New System.Drawing.Size(773, 246)
         Me.DataGridView1.TabIndex = 25
         '
         'Label2
@@ -97,7 +97,7 @@ Partial Class frmShain
         '
         Me.txtID.BackColor = System.Drawing.Color.FloralWhite
         Me.txtID.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtID.Location = New System.Drawing.Point(106, 41)
+        Me.txtID.Location = New System.Drawing.Point(96, 41)
         Me.txtID.MaxLength = 10
         Me.txtID.Name = "txtID"
         Me.txtID.Size = New System.Drawing.Size(91, 19)
@@ -116,10 +116,10 @@ Partial Class frmShain
         '
         Me.txtName.BackColor = System.Drawing.Color.FloralWhite
         Me.txtName.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.txtName.Location = New System.Drawing.Point(106, 78)
+        Me.txtName.Location = New System.Drawing.Point(96, 78)
         Me.txtName.MaxLength = 50
         Me.txtName.Name = "txtName"
-        Me.txtName.Size = New System.Drawing.Size(222, 19)
+        Me.txtName.Size = New System.Drawing.Size(180, 19)
         Me.txtName.TabIndex = 1
         '
         'Label4
@@ -135,10 +135,10 @@ Partial Class frmShain
         '
         Me.txtFURIGANA.BackColor = System.Drawing.Color.FloralWhite
         Me.txtFURIGANA.ImeMode = System.Windows.Forms.ImeMode.KatakanaHalf
-        Me.txtFURIGANA.Location = New System.Drawing.Point(106, 113)
+        Me.txtFURIGANA.Location = New System.Drawing.Point(96, 113)
         Me.txtFURIGANA.MaxLength = 50
         Me.txtFURIGANA.Name = "txtFURIGANA"
-        Me.txtFURIGANA.Size = New System.Drawing.Size(222, 19)
+        Me.txtFURIGANA.Size = New System.Drawing.Size(180, 19)
         Me.txtFURIGANA.TabIndex = 2
         '
         'Label13
@@ -154,10 +154,10 @@ Partial Class frmShain
         '
         Me.TxtBUSHO.BackColor = System.Drawing.Color.FloralWhite
         Me.TxtBUSHO.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.TxtBUSHO.Location = New System.Drawing.Point(106, 146)
+        Me.TxtBUSHO.Location = New System.Drawing.Point(96, 146)
         Me.TxtBUSHO.MaxLength = 50
         Me.TxtBUSHO.Name = "TxtBUSHO"
-        Me.TxtBUSHO.Size = New System.Drawing.Size(183, 19)
+        Me.TxtBUSHO.Size = New System.Drawing.Size(180, 19)
         Me.TxtBUSHO.TabIndex = 3
         '
         'Label14
@@ -173,11 +173,11 @@ Partial Class frmShain
         '
         Me.txtPASS.BackColor = System.Drawing.Color.FloralWhite
         Me.txtPASS.ImeMode = System.Windows.Forms.ImeMode.Disable
-        Me.txtPASS.Location = New System.Drawing.Point(106, 182)
+        Me.txtPASS.Location = New System.Drawing.Point(96, 182)
         Me.txtPASS.MaxLength = 20
         Me.txtPASS.Name = "txtPASS"
         Me.txtPASS.PasswordChar = Global.Microsoft.VisualBasic.ChrW(42)
-        Me.txtPASS.Size = New System.Drawing.Size(183, 19)
+        Me.txtPASS.Size = New System.Drawing.Size(180, 19)
         Me.txtPASS.TabIndex = 4
         '
         'Label1
@@ -193,7 +193,7 @@ Partial Class frmShain
         '
         Me.txtYUBIN.BackColor = System.Drawing.Color.FloralWhite
         Me.txtYUBIN.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtYUBIN.Location = New System.Drawing.Point(106, 219)
+        Me.txtYUBIN.Location = New System.Drawing.Point(96, 219)
         Me.txtYUBIN.MaxLength = 8
         Me.txtYUBIN.Name = "txtYUBIN"
         Me.txtYUBIN.Size = New System.Drawing.Size(91, 19)
@@ -212,18 +212,18 @@ Partial Class frmShain
         '
         Me.txtJUSHO.BackColor = System.Drawing.Color.FloralWhite
         Me.txtJUSHO.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.txtJUSHO.Location = New System.Drawing.Point(106, 255)
+        Me.txtJUSHO.Location = New System.Drawing.Point(96, 255)
         Me.txtJUSHO.MaxLength = 150
         Me.txtJUSHO.Multiline = True
         Me.txtJUSHO.Name = "txtJUSHO"
-        Me.txtJUSHO.Size = New System.Drawing.Size(222, 60)
+        Me.txtJUSHO.Size = New System.Drawing.Size(180, 60)
         Me.txtJUSHO.TabIndex = 6
         '
         'chkMKENGEN
         '
         Me.chkMKENGEN.AutoSize = True
         Me.chkMKENGEN.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.chkMKENGEN.Location = New System.Drawing.Point(361, 41)
+        Me.chkMKENGEN.Location = New System.Drawing.Point(291, 41)
         Me.chkMKENGEN.Name = "chkMKENGEN"
         Me.chkMKENGEN.Size = New System.Drawing.Size(140, 17)
         Me.chkMKENGEN.TabIndex = 7
@@ -234,7 +234,7 @@ Partial Class frmShain
         '
         Me.chkDKENGEN.AutoSize = True
         Me.chkDKENGEN.Font = New System.Drawing.Font("MS UI Gothic", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.chkDKENGEN.Location = New System.Drawing.Point(552, 41)
+        Me.chkDKENGEN.Location = New System.Drawing.Point(470, 41)
         Me.chkDKENGEN.Name = "chkDKENGEN"
         Me.chkDKENGEN.Size = New System.Drawing.Size(140, 17)
         Me.chkDKENGEN.TabIndex = 8
@@ -245,7 +245,7 @@ Partial Class frmShain
         '
         Me.Label8.AutoSize = True
         Me.Label8.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label8.Location = New System.Drawing.Point(359, 77)
+        Me.Label8.Location = New System.Drawing.Point(290, 77)
         Me.Label8.Name = "Label8"
         Me.Label8.Size = New System.Drawing.Size(57, 12)
         Me.Label8.Text = "電話番号"
@@ -254,17 +254,17 @@ Partial Class frmShain
         '
         Me.txtTEL.BackColor = System.Drawing.Color.FloralWhite
         Me.txtTEL.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtTEL.Location = New System.Drawing.Point(436, 74)
+        Me.txtTEL.Location = New System.Drawing.Point(360, 74)
         Me.txtTEL.MaxLength = 15
         Me.txtTEL.Name = "txtTEL"
-        Me.txtTEL.Size = New System.Drawing.Size(185, 19)
+        Me.txtTEL.Size = New System.Drawing.Size(160, 19)
         Me.txtTEL.TabIndex = 9
         '
         'Label9
         '
         Me.Label9.AutoSize = True
         Me.Label9.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label9.Location = New System.Drawing.Point(359, 113)
+        Me.Label9.Location = New System.Drawing.Point(290, 113)
         Me.Label9.Name = "Label9"
         Me.Label9.Size = New System.Drawing.Size(57, 12)
         Me.Label9.Text = "携帯電話"
@@ -273,17 +273,17 @@ Partial Class frmShain
         '
         Me.txtKEITAI.BackColor = System.Drawing.Color.FloralWhite
         Me.txtKEITAI.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtKEITAI.Location = New System.Drawing.Point(436, 110)
+        Me.txtKEITAI.Location = New System.Drawing.Point(360, 110)
         Me.txtKEITAI.MaxLength = 15
         Me.txtKEITAI.Name = "txtKEITAI"
-        Me.txtKEITAI.Size = New System.Drawing.Size(185, 19)
+        Me.txtKEITAI.Size = New System.Drawing.Size(160, 19)
         Me.txtKEITAI.TabIndex = 10
         '
         'Label10
         '
         Me.Label10.AutoSize = True
         Me.Label10.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label10.Location = New System.Drawing.Point(359, 149)
+        Me.Label10.Location = New System.Drawing.Point(290, 149)
         Me.Label10.Name = "Label10"
         Me.Label10.Size = New System.Drawing.Size(45, 12)
         Me.Label10.Text = "E-mail"
@@ -292,17 +292,17 @@ Partial Class frmShain
         '
         Me.txtMAIL.BackColor = System.Drawing.Color.FloralWhite
         Me.txtMAIL.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtMAIL.Location = New System.Drawing.Point(436, 146)
+        Me.txtMAIL.Location = New System.Drawing.Point(360, 146)
         Me.txtMAIL.MaxLength = 100
         Me.txtMAIL.Name = "txtMAIL"
-        Me.txtMAIL.Size = New System.Drawing.Size(279, 19)
+        Me.txtMAIL.Size = New System.Drawing.Size(160, 19)
         Me.txtMAIL.TabIndex = 11
         '
         'Label12
         '
         Me.Label12.AutoSize = True
         Me.Label12.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label12.Location = New System.Drawing.Point(359, 186)
+        Me.Label12.Location = New System.Drawing.Point(290, 186)
         Me.Label12.Name = "Label12"
         Me.Label12.Size = New System.Drawing.Size(70, 12)
         Me.Label12.Text = "緊急連絡先"
@@ -311,17 +311,17 @@ Partial Class frmShain
         '
         Me.txtKINKYU.BackColor = System.Drawing.Color.FloralWhite
         Me.txtKINKYU.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.txtKINKYU.Location = New System.Drawing.Point(436, 182)
+        Me.txtKINKYU.Location = New System.Drawing.Point(360, 182)
         Me.txtKINKYU.MaxLength = 50
         Me.txtKINKYU.Name = "txtKINKYU"
-        Me.txtKINKYU.Size = New System.Drawing.Size(279, 19)
+        Me.txtKINKYU.Size = New System.Drawing.Size(160, 19)
         Me.txtKINKYU.TabIndex = 12
         '
         'Label11
         '
         Me.Label11.AutoSize = True
         Me.Label11.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label11.Location = New System.Drawing.Point(359, 218)
+        Me.Label11.Location = New System.Drawing.Point(535, 186)
         Me.Label11.Name = "Label11"
         Me.Label11.Size = New System.Drawing.Size(31, 12)
         Me.Label11.Text = "備考"
@@ -330,19 +330,19 @@ Partial Class frmShain
         '
         Me.txtBIKOU.BackColor = System.Drawing.Color.FloralWhite
         Me.txtBIKOU.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.txtBIKOU.Location = New System.Drawing.Point(436, 215)
+        Me.txtBIKOU.Location = New System.Drawing.Point(620, 182)
         Me.txtBIKOU.MaxLength = 150
         Me.txtBIKOU.Multiline = True
         Me.txtBIKOU.Name = "txtBIKOU"
         Me.txtBIKOU.ScrollBars = System.Windows.Forms.ScrollBars.Vertical
-        Me.txtBIKOU.Size = New System.Drawing.Size(279, 59)
+        Me.txtBIKOU.Size = New System.Drawing.Size(160, 92)
         Me.txtBIKOU.TabIndex = 13
         '
         'Label15
         '
         Me.Label15.AutoSize = True
         Me.Label15.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label15.Location = New System.Drawing.Point(749, 44)
+        Me.Label15.Location = New System.Drawing.Point(290, 223)
         Me.Label15.Name = "Label15"
         Me.Label15.Size = New System.Drawing.Size(57, 12)
         Me.Label15.Text = "生年月日"
@@ -351,7 +351,7 @@ Partial Class frmShain
         '
         Me.txtBIRTH.BackColor = System.Drawing.Color.FloralWhite
         Me.txtBIRTH.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtBIRTH.Location = New System.Drawing.Point(836, 41)
+        Me.txtBIRTH.Location = New System.Drawing.Point(360, 219)
         Me.txtBIRTH.MaxLength = 10
         Me.txtBIRTH.Name = "txtBIRTH"
         Me.txtBIRTH.Size = New System.Drawing.Size(91, 19)
@@ -361,7 +361,7 @@ Partial Class frmShain
         '
         Me.Label16.AutoSize = True
         Me.Label16.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label16.Location = New System.Drawing.Point(749, 77)
+        Me.Label16.Location = New System.Drawing.Point(535, 77)
         Me.Label16.Name = "Label16"
         Me.Label16.Size = New System.Drawing.Size(70, 12)
         Me.Label16.Text = "免許・資格"
@@ -370,17 +370,17 @@ Partial Class frmShain
         '
         Me.txtMENKYO.BackColor = System.Drawing.Color.FloralWhite
         Me.txtMENKYO.ImeMode = System.Windows.Forms.ImeMode.[On]
-        Me.txtMENKYO.Location = New System.Drawing.Point(836, 74)
+        Me.txtMENKYO.Location = New System.Drawing.Point(620, 74)
         Me.txtMENKYO.MaxLength = 100
         Me.txtMENKYO.Name = "txtMENKYO"
-        Me.txtMENKYO.Size = New System.Drawing.Size(198, 19)
+        Me.txtMENKYO.Size = New System.Drawing.Size(160, 19)
         Me.txtMENKYO.TabIndex = 15
         '
         'Label17
         '
         Me.Label17.AutoSize = True
         Me.Label17.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label17.Location = New System.Drawing.Point(749, 113)
+        Me.Label17.Location = New System.Drawing.Point(535, 113)
         Me.Label17.Name = "Label17"
         Me.Label17.Size = New System.Drawing.Size(83, 12)
         Me.Label17.Text = "資格ファイル"
@@ -389,17 +389,17 @@ Partial Class frmShain
         '
         Me.txtSHIKAKU.BackColor = System.Drawing.Color.FloralWhite
         Me.txtSHIKAKU.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtSHIKAKU.Location = New System.Drawing.Point(836, 110)
+        Me.txtSHIKAKU.Location = New System.Drawing.Point(620, 110)
         Me.txtSHIKAKU.MaxLength = 150
         Me.txtSHIKAKU.Name = "txtSHIKAKU"
-        Me.txtSHIKAKU.Size = New System.Drawing.Size(198, 19)
+        Me.txtSHIKAKU.Size = New System.Drawing.Size(160, 19)
         Me.txtSHIKAKU.TabIndex = 16
         '
         'Label18
         '
         Me.Label18.AutoSize = True
         Me.Label18.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label18.Location = New System.Drawing.Point(749, 149)
+        Me.Label18.Location = New System.Drawing.Point(535, 149)
         Me.Label18.Name = "Label18"
         Me.Label18.Size = New System.Drawing.Size(57, 12)
         Me.Label18.Text = "健康保険"
@@ -408,17 +408,17 @@ Partial Class frmShain
         '
         Me.txtKENKO.BackColor = System.Drawing.Color.FloralWhite
         Me.txtKENKO.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.txtKENKO.Location = New System.Drawing.Point(836, 146)
+        Me.txtKENKO.Location = New System.Drawing.Point(620, 146)
         Me.txtKENKO.MaxLength = 50
         Me.txtKENKO.Name = "txtKENKO"
-        Me.txtKENKO.Size = New System.Drawing.Size(198, 19)
+        Me.txtKENKO.Size = New System.Drawing.Size(160, 19)
         Me.txtKENKO.TabIndex = 17
         '
         'Label19
         '
         Me.Label19.AutoSize = True
         Me.Label19.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.Label19.Location = New System.Drawing.Point(749, 186)
+        Me.Label19.Location = New System.Drawing.Point(290, 259)
         Me.Label19.Name = "Label19"
         Me.Label19.Size = New System.Drawing.Size(57, 12)
         Me.Label19.Text = "労務単価"
@@ -428,15 +428,15 @@ Partial Class frmShain
         Me.cmbROUMU.BackColor = System.Drawing.Color.FloralWhite
         Me.cmbROUMU.FormattingEnabled = True
         Me.cmbROUMU.ImeMode = System.Windows.Forms.ImeMode.Off
-        Me.cmbROUMU.Location = New System.Drawing.Point(836, 182)
+        Me.cmbROUMU.Location = New System.Drawing.Point(360, 255)
         Me.cmbROUMU.Name = "cmbROUMU"
-        Me.cmbROUMU.Size = New System.Drawing.Size(198, 20)
+        Me.cmbROUMU.Size = New System.Drawing.Size(160, 20)
         Me.cmbROUMU.TabIndex = 18
         '
         'Label6
         '
         Me.Label6.AutoSize = True
-        Me.Label6.Location = New System.Drawing.Point(855, 9)
+        Me.Label6.Location = New System.Drawing.Point(615, 9)
         Me.Label6.Name = "Label6"
         Me.Label6.Size = New System.Drawing.Size(100, 12)
         Me.Label6.Text = "作業中のシステムID"
@@ -444,7 +444,7 @@ Partial Class frmShain
         'lblAUTONO
         '
         Me.lblAUTONO.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle
-        Me.lblAUTONO.Location = New System.Drawing.Point(961, 5)
+        Me.lblAUTONO.Location = New System.Drawing.Point(721, 5)
         Me.lblAUTONO.Name = "lblAUTONO"
         Me.lblAUTONO.Size = New System.Drawing.Size(48, 20)
         Me.lblAUTONO.TextAlign = System.Drawing.ContentAlignment.MiddleCenter
@@ -453,7 +453,7 @@ Partial Class frmShain
         '
         Me.btnClear.BackColor = System.Drawing.SystemColors.Control
         Me.btnClear.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
-        Me.btnClear.Location = New System.Drawing.Point(646, 315)
+        Me.btnClear.Location = New System.Drawing.Point(406, 315)
         Me.btnClear.Name = "btnClear"
         Me.btnClear.Size = New System.Drawing.Size(96, 34)
         Me.btnClear.TabIndex = 19
@@ -465,7 +465,7 @@ Partial Class frmShain
         Me.btnADD.BackColor = System.Drawing.SystemColors.Control
         Me.btnADD.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnADD.ForeColor = System.Drawing.Color.DarkGreen
-        Me.btnADD.Location = New System.Drawing.Point(766, 315)
+        Me.btnADD.Location = New System.Drawing.Point(526, 315)
         Me.btnADD.Name = "btnADD"
         Me.btnADD.Size = New System.Drawing.Size(96, 34)
         Me.btnADD.TabIndex = 20
@@ -477,7 +477,7 @@ Partial Class frmShain
         Me.btnClose.BackColor = System.Drawing.SystemColors.Control
         Me.btnClose.Font = New System.Drawing.Font("MS UI Gothic", 11.25!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.btnClose.ForeColor = System.Drawing.Color.SaddleBrown
-        Me.btnClose.Location = New System.Drawing.Point(886, 315)
+        Me.btnClose.Location = New System.Drawing.Point(646, 315)
         Me.btnClose.Name = "btnClose"
         Me.btnClose.Size = New System.Drawing.Size(96, 34)
         Me.btnClose.TabIndex = 21
@@ -506,7 +506,7 @@ Partial Class frmShain
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.BackColor = System.Drawing.Color.PapayaWhip
-        Me.ClientSize = New System.Drawing.Size(1050, 618)
+        Me.ClientSize = New System.Drawing.Size(800, 618)
         Me.Controls.Add(Me.btnFilter)
         Me.Controls.Add(Me.txtFKANA)
         Me.Controls.Add(Me.btnClose)
