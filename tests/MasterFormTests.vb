@@ -35,12 +35,21 @@ Public Class MasterFormTests
         Assert.Equal("090-0000-0001", dr.Single()("KEITAI"))
         Assert.Equal("1", dr(0)("MKENGEN"))
 
-        '一覧表印刷（frmIchiran）の社員一覧は _dtSHAIN から作る（プリンターが無いと印刷で例外、一覧はその前にできる）
+        '一覧表印刷（frmIchiran）の社員一覧は _dtSHAIN から作る。一覧は印刷の前にできるので、
+        '印刷ダイアログはキャンセルで閉じ、プリンターが無いときの例外は見逃す
         Dim ichi As New frmIchiran
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                    If f.Modal AndAlso f.GetType().Name <> "MessageBoxForm" Then f.DialogResult = DialogResult.Cancel
+                                Next
+                            End Sub
+        tm.Start()
         Try
             CallPrivate(ichi, "btnShain_Click")
         Catch ex As TargetInvocationException When TypeOf ex.InnerException Is Drawing.Printing.InvalidPrinterException
         End Try
+        tm.Stop()
         Dim viewDT As DataTable = GetType(frmIchiran).GetField("_viewDT", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ichi)
         Assert.Single(viewDT.Select("IID='S61' AND NAMAE='社員 一郎'"))
 
