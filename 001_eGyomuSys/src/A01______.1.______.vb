@@ -220,7 +220,7 @@ Partial Public Class frmPrtDialog
             ' xlUnderlineStyleNone.
             .Cells(14, 4).Font.Underline = Excel.Constants.xlSingle
             Font_making("名　　　　　　　　　　称", "ＭＳ Ｐ明朝", 14, 15, 2, True, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
-            Font_making(Kenmei, "ＭＳ Ｐ明朝", 18, 15, 1, True, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+            Font_making(MITU.KENMEI, "ＭＳ Ｐ明朝", 18, 15, 1, True, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
             Dim gyo As Integer
             ' gyo is the next free breakdown row. With a discount and tax, the subtotal goes on

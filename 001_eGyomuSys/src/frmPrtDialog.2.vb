@@ -268,4 +268,53 @@ Partial Public Class frmPrtDialog
         Me.Close()
     End Sub
 
+    ''' <summary>
+    ''' エクスポート：チェックした帳票（表紙・工事項目・明細）を、SaveFileDialog1 で選んだファイルへ
+    ''' rbEXCEL なら EXCEL ブック（frmEXCEL.To_Excel と同じ手順）、rbCSV なら CSV（To_CSV）で書き出す。
+    ''' 明細の金額は印刷プレビューと同じ SetViewDT の集計による。
+    ''' </summary>
+    Private Sub Button1_Click(sender As System.Object, e As System.EventArgs) Handles Button1.Click
+        SetViewDT()
+        MITU.KENMEIID = _KENMEIID & "-" & _EDA
+        MITU.KENMEI = _KENMEINAME
+        MITU.ZEIUSE = chkSHOHIZEI.Checked.ToString
+        ' 表紙のチェックは表紙データがあるときだけ入る（Load）
+        If chkHYOSHI.Checked Then
+            With _dtHyoushi.Rows(0)
+                MITU.KENMEIJUSHO = .Item("KENMEIJUSHO").ToString
+                MITU.KENMEIBIKOU = .Item("KBIKOU1").ToString
+                MITU.TSAKI = .Item("TSAKI").ToString
+                MITU.TSAKITANTO = .Item("AITETANTO").ToString
+                MITU.NEBIKI = .Item("NEBIKI").ToString
+                MITU.SHOKEI = .Item("KINGAKU").ToString
+                MITU.MITUDATE = .Item("MDATE").ToString
+                MITU.YUKOKIGEN = .Item("YUKOKGN").ToString
+            End With
+        End If
+
+        Dim ext As String = If(rbEXCEL.Checked, "xls", "csv")
+        SaveFileDialog1.Filter = ext & "ファイル|*." & ext & "|すべてのファイル|*.*"
+        SaveFileDialog1.FileName = _KENMEINAME & "." & ext
+        If SaveFileDialog1.ShowDialog() <> System.Windows.Forms.DialogResult.OK Then Exit Sub
+        If rbCSV.Checked Then
+            To_CSV(SaveFileDialog1.FileName)
+            Exit Sub
+        End If
+
+        OpenExcel()
+        Try
+            ' 追加したシートがアクティブになり、各帳票はアクティブなシートに書く
+            With _ExcelApp.ActiveWorkbook.Worksheets
+                If chkHYOSHI.Checked Then .Add().Name = "表紙2" : hyoushi2()
+                If CHKKOUJI.Checked Then .Add().Name = "工事項目内訳" : Koumoku()
+                If CHKSHOSAI.Checked Then .Add().Name = "明細" : meisai()
+                .Item("Sheet1").Delete() : .Item("Sheet2").Delete() : .Item("Sheet3").Delete()
+            End With
+            SaveAs(SaveFileDialog1.FileName)
+        Finally
+            CloseExcel()
+        End Try
+        PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeInfomation, "出力完了です ！", "", "エクスポート処理", "")
+    End Sub
+
 End Class

@@ -10,10 +10,13 @@ Partial Public Class frmPrtDialog
 
 #End Region
 
-    Private Sub btnPreview_Click(sender As System.Object, e As System.EventArgs) Handles btnPreview.Click
+    ''' <summary>
+    ''' 明細の表示用データ（_ViewDT、_HViewDT）を画面の選択（単価の種類、集計方法）で作る。印刷プレビューとエクスポートが使う。
+    ''' </summary>
+    Private Sub SetViewDT()
 
         ' The results of an earlier preview are cleared first. If no summary option is checked,
-        ' _ViewDT stays empty and the detail preview stops at the row check below.
+        ' _ViewDT stays empty and the detail preview stops at its row check.
         _ViewDT.Clear()
         _HViewDT.Clear()
 
@@ -54,6 +57,10 @@ Partial Public Class frmPrtDialog
                 _ViewDT = GetShosaiDT(tmpDT, _ShuKeiMode.NO, _HViewDT)
                 _ShukeiView = SHUKEIVIEW.NotView
         End Select
+    End Sub
+
+    Private Sub btnPreview_Click(sender As System.Object, e As System.EventArgs) Handles btnPreview.Click
+        SetViewDT()
 
         If chkHYOSHI.Checked = True Then
 
