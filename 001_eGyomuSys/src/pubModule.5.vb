@@ -466,10 +466,10 @@ Partial Module pubModule
         
         Dim No As String = ""
         Dim RetHOJONO As String = "" '変換したNo
-        ' The style comes from the print dialog's cmbKKNo. Index 1 gives Roman numerals for level
-        ' 1, index 2 circled numbers for level 2, and index 3 kanji numerals for level 1. Any
-        ' other index or level gives the plain number.
-        Select Case frmPrtDialog.cmbKKNo.SelectedIndex
+        ' The style comes from the cmbKKNo of the print dialog open on screen. Index 1 gives Roman
+        ' numerals for level 1, index 2 circled numbers for level 2, and index 3 kanji numerals
+        ' for level 1. Any other index or level gives the plain number.
+        Select Case System.Windows.Forms.Application.OpenForms.OfType(Of frmPrtDialog)().Last().cmbKKNo.SelectedIndex
             Case 1
                 If KOUMOKUNO = "1" Then '項目で判定。金額集計(大項目)はローマ数字
                     Select Case IdxNo
