@@ -1,0 +1,100 @@
+Imports System.Drawing.Printing
+Imports System.Reflection
+Imports eGyomuSys
+Imports ValreRen.PTSClass
+
+''' <summary>
+''' 印刷メニュー（frmPrtDialog）：エクスポート、明細の印刷プレビュー、項目番号の書式。
+''' </summary>
+Public Class ExportPrintTests
+
+    ''' <summary>
+    ''' 工事項目 1 件と見積り明細 1 行を、プログラムと同じ SetMainData で MITU_id-01 に書き、
+    ''' 簡易プレビュー（frmMITUMORI2）と同じ作り方のデータで印刷メニューを開く。
+    ''' </summary>
+    Private Function OpenDialog(ByVal id As String) As frmPrtDialog
+        StartServer()
+        Exec("SELECT JISHAM WHERE IID='001'", _dtJISHA)
+        GetMainDT(id, "01")
+        Dim k As New MainData(AddMode.KOUJI, id, "01")
+        k.ZID = "K1" : k.NAMAE = "基礎工事" : k.KINGAKU = "3000" : k.TMPNO = "C"
+        Assert.Equal("OK", SetMainData(k, ""))
+        Dim m As New MainData(AddMode.MITUMORI, id, "01")
+        m.KID = "K1" : m.ZID = "Z1" : m.BUNRUICD = "0101" : m.ROOTNO = "01" : m.HOJOMODE = "M"
+        m.NAMAE = "PIPE-A" : m.KIKAKU = "20A" : m.SURYO = "2" : m.TANI = "m" : m.TANKA = "1500"
+        m.VIEWNO = "1" : m.ROWNO = "1" : m.SURYOR = "1" : m.URINER = "1"
+        Assert.Equal("OK", SetMainData(m, ""))
+
+        Dim frm As New frmPrtDialog
+        frm.KENMEIID = id : frm.EDA = "01" : frm.KENMEINAME = "Test" & id
+        Dim dtMain = GetMainDT(id, "01")
+        frm.dtKoujiKoumoku = BindKK(dtMain, id, "01", Nothing, Nothing, HOJOMODE.MOTONE, MARUMEKETA.S1, MARUMEKETA.S1)
+        frm.dtShosai = GetMainData(AddMode.MITUMORI, id, "01", dtMain)
+        'テストでは StartupPath がテストホストのフォルダーなので、出荷するレイアウトファイル（テストの出力フォルダーにある）を指す
+        For Each n In {"ExcelRC_File:excel_KK.txt", "File_M_T:MITSUT.txt"}
+            GetType(frmPrtDialog).GetField(n.Split(":"c)(0), BindingFlags.Instance Or BindingFlags.NonPublic) _
+                .SetValue(frm, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, n.Split(":"c)(1)))
+        Next
+        Return frm
+    End Function
+
+    <Fact>
+    Public Sub Export_WritesEstimateToCsvAndExcel()
+        Dim frm = OpenDialog("E7X")
+        _Run_mode = RunMode.FULL   '試用版ではエクスポートが押せない：テストだけがその後ろから始める
+        frm.Show()
+        Dim SaveTo = Path.Combine(DataDir, "export")
+        Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
+        AddHandler t.Tick, Sub()
+                               '保存ダイアログ：ファイル名の欄に保存先を入れて「Save」を押す
+                               For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                   If f.GetType().Name = "DialogForm" Then
+                                       Dim cb = f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = frm.SaveFileDialog1.FileName)
+                                       cb.Text = SaveTo & Path.GetExtension(cb.Text)
+                                       f.Controls.OfType(Of Button)().First(Function(b) b.Text = "Save").PerformClick()
+                                   End If
+                               Next
+                           End Sub
+        t.Start()
+
+        frm.rbCSV.Checked = True
+        frm.Button1.PerformClick()
+        Dim csv = File.ReadAllText(SaveTo & ".csv", Text.Encoding.Default)
+        Assert.Contains(",No.(E7X-01)", csv)
+        Assert.Contains("PIPE-A,20A,""2.0"",""1,500.0"",""3,000"",", csv)
+
+        frm.rbEXCEL.Checked = True
+        frm.Button1.PerformClick()
+        t.Stop()
+        Dim xls = File.ReadAllLines(SaveTo & ".xls")
+        Assert.Contains("明細", xls)
+        Assert.Contains(String.Join(vbTab, "", "PIPE-A 20A", "2.0", "m", "1,500.0", "3,000"), xls)
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DetailPreview_DrawsFromLayoutFile()
+        Dim frm = OpenDialog("E7P")
+        frm.Show()
+        CallPrivate(frm, "SetViewDT")
+        Shown.Clear()
+        Dim ctl As New PreviewPrintController
+        frm.PrintDocument3.PrintController = ctl
+        frm.PrintDocument3.Print()
+        Assert.NotEmpty(ctl.GetPreviewPageInfo())
+        Assert.Empty(Shown)
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub GetNo_FollowsTheOpenDialog()
+        StartServer()
+        Exec("SELECT JISHAM WHERE IID='001'", _dtJISHA)
+        Dim frm As New frmPrtDialog
+        frm.Show()
+        frm.cmbKKNo.SelectedIndex = 1
+        Assert.Equal("Ⅱ", GetNo(2, 1))
+        frm.Dispose()
+    End Sub
+
+End Class
