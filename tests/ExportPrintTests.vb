@@ -79,6 +79,7 @@ Public Class ExportPrintTests
         CallPrivate(frm, "SetViewDT")
         Shown.Clear()
         Dim ctl As New PreviewPrintController
+        frm.PrintDocument3.PrinterSettings.PrinterName = PrinterName_HYOUSHI   '印刷プレビューと同じく保存したプリンター（未設定なら既定）
         frm.PrintDocument3.PrintController = ctl
         frm.PrintDocument3.Print()
         Assert.NotEmpty(ctl.GetPreviewPageInfo())

@@ -43,9 +43,10 @@ Partial Module pubModule
     Public _TANTOCD As String = ""
     ''' <summary>
     ''' These initializers call PTS, so they rely on PTS being declared above them; module fields
-    ''' initialize in source order.
+    ''' initialize in source order. An empty HYOUSHI falls back to the default printer: under Mono a
+    ''' printer setting with an empty name is invalid, and the print preview throws on its margins.
     ''' </summary>
-    Public PrinterName_HYOUSHI As String = PTS.GetPARAM("PRINTER", "HYOUSHI", "")
+    Public PrinterName_HYOUSHI As String = If(PTS.GetPARAM("PRINTER", "HYOUSHI", "") <> "", PTS.GetPARAM("PRINTER", "HYOUSHI", ""), New System.Drawing.Printing.PrinterSettings().PrinterName)
     Public PrinterName_KOUMOKU As String = PTS.GetPARAM("PRINTER", "KOUMOKU", "")
     Public PrinterName_SHOSAI As String = PTS.GetPARAM("PRINTER", "SHOSAI", "")
     Public PrinterName_SHUKKIN As String = PTS.GetPARAM("PRINTER", "SHUKKIN", "")
