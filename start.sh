@@ -4,7 +4,8 @@
 # 先に dotnet build eGyomuSys.sln。画面が無いときは xvfb-run -a bash start.sh。HKLM に書くので root で動かす。
 set -u
 cd "$(dirname "$0")"
-export MONO_IOMAP=all
+export MONO_IOMAP=all LANG=C.UTF-8
+command -v cupsd >/dev/null && bash ./printer.sh
 out=bin/Debug/net48
 (cd stubs/eServer/$out && exec mono eServer.exe) &
 es=$!

@@ -1,2 +1,2 @@
 '共有のデータサーバーと pubModule の状態を使うので、テストは一つずつ動かす
-<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True)>
+<Assembly: Xunit.CollectionBehavior(DisableTestParallelization:=True, MaxParallelThreads:=1)>
