@@ -83,4 +83,51 @@ Public Class EstimateFormTests
         frmD.Close()
     End Sub
 
+    '見積り表 MITU_id-01 に工事項目 1 件（INDATE 付き）と明細 1 行を書く
+    Private Sub WriteEstimate(ByVal id As String)
+        StartServer()
+        OpenGridBind(PTS)
+        GetMainDT(id, "01")
+        Dim k As New MainData(AddMode.KOUJI, id, "01")
+        k.ZID = "00" : k.NAMAE = "仮設工事" : k.KINGAKU = "0" : k.TMPNO = "C" : k.INDATE = "2020/01/01 10:00:00"
+        Assert.Equal("OK", SetMainData(k, ""))
+        Dim m As New MainData(AddMode.MITUMORI, id, "01")
+        m.KID = "00" : m.ZID = "Z1" : m.BUNRUICD = "0101" : m.ROOTNO = "01" : m.HOJOMODE = "M"
+        m.NAMAE = "単管足場" : m.SURYO = "2" : m.TANI = "m" : m.TANKA = "1500"
+        m.VIEWNO = "1" : m.ROWNO = "1" : m.SURYOR = "1" : m.URINER = "1" : m.GENKAR = "1"
+        Assert.Equal("OK", SetMainData(m, ""))
+        _SagyoKenmeiID = id : _SagyoKenmeiEDA = "01" : _SagyoKenmei = "見積り" & id
+    End Sub
+
+    <Fact>
+    Public Sub Kakeritsu_BindsEstimateLinesWithHiddenColumns()
+        WriteEstimate("K13")
+        Exec("SELECT BUNRUI WHERE AUTONO>0", _dtBUNRUI)
+        Shown.Clear()
+        Dim frm As New frmKakeritsu
+        frm.Show()
+        '幅 0 の ROOTNO・BUNRUICD・AUTONO も最小の幅で入り、明細の行が出る
+        Assert.Empty(Shown)
+        Assert.True(frm.DataGridView1.Columns.Contains("BUNRUICD"))
+        Assert.Contains(frm.DataGridView1.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells("ZID").Value.ToString = "Z1")
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub KoujiKoumoku_OverwriteRenamesAndKeepsInsertDate()
+        WriteEstimate("K14")
+        Dim frm As New frmKoujiKoumoku
+        frm.Show()
+        Dim dg As DataGridView = frm.DataGridView1
+        dg.Rows(0).Selected = True
+        CallPrivate(frm, "DataGridView1_CellContentClick", dg, New DataGridViewCellEventArgs(dg.Columns("SEL").Index, 0))
+        frm.txtKOUMOKU1.Text = "足場工事"
+        CallPrivate(frm, "Button1_Click_1")
+        Dim dt As DataTable = Nothing
+        Exec("SELECT MITU_K14-01 WHERE KID='KK'", dt)
+        Assert.Equal("足場工事", dt.Rows.Cast(Of DataRow).Single()("NAMAE"))
+        Assert.Equal("2020/01/01 10:00:00", dt.Rows(0)("INDATE"))
+        frm.Close()
+    End Sub
+
 End Class

@@ -139,4 +139,24 @@ Public Class MasterFormTests
         Assert.Empty(_dtRoumu.Select("IID='R61'"))
     End Sub
 
+    <Fact>
+    Public Sub Tsaki_DeleteOnGridScrolledToDEL_RepaintsAndStaysOpen()
+        StartServer()
+        OpenGridBind(PTS)
+        Exec("INSERT TSAKIM (IID,NAMAE,KANA) VALUES ('M61','横送り商店','ヨコオクリ')")
+        Answer = DialogResult.Yes
+        Dim frm As New FrmTsakiM
+        frm.Show()
+        Dim dg As DataGridView = frm.DataGridView1
+        Dim del As Integer = dg.Columns("DEL").Index
+        '削除ボタンは右端の列：押すとグリッドはその列まで横にスクロールしている
+        dg.CurrentCell = dg.Rows(GridRow(dg, "M61")).Cells(del)
+        Application.DoEvents()
+        CallPrivate(frm, "DataGridView1_CellContentClick", dg, New DataGridViewCellEventArgs(del, dg.CurrentCell.RowIndex))
+        dg.DrawToBitmap(New Drawing.Bitmap(dg.Width, dg.Height), dg.ClientRectangle)
+        Assert.True(frm.Visible)
+        Assert.DoesNotContain(dg.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells("IID").Value.ToString = "M61")
+        frm.Close()
+    End Sub
+
 End Class

@@ -348,6 +348,7 @@ Partial Module pubModule
                 rTbl.Columns.Add("HOJOKINGAKU")
                 rTbl.Columns.Add("MODE")
                 rTbl.Columns.Add("DELMARK")
+                rTbl.Columns.Add("INDATE")
                 ' Unlike the MITUMORI path, this query is not retried after ERR051.
                 If DT_Moto Is Nothing Then
                     rssql = "SELECT MITU_" & KENMEIID & "-" & KENMEIEDA 'UVIEW名
@@ -375,6 +376,7 @@ Partial Module pubModule
                     ' MODE is read back from TMPNO.
                     RK("MODE") = DRS_Kei(i)("TMPNO").ToString
                     RK("DELMARK") = DRS_Kei(i)("DELMARK").ToString
+                    RK("INDATE") = DRS_Kei(i)("INDATE").ToString
                     rTbl.Rows.Add(RK)
                 Next
         End Select

@@ -1197,6 +1197,11 @@ PG_Update:
         Icnt = 0
         Jcnt = 0
 
+        ' Mono's DataGridView keeps its horizontal scroll position when the columns are cleared and
+        ' then paints from a column that no longer exists: move to the leftmost column first.
+        For Each col As DataGridViewColumn In DGV.Columns
+            If col.Visible AndAlso DGV.CurrentRow IsNot Nothing Then DGV.CurrentCell = DGV.CurrentRow.Cells(col.Index) : Exit For
+        Next
         DGV.Columns.Clear()
 
         DGV.AutoGenerateColumns = False
@@ -1359,8 +1364,9 @@ PG_Update:
             Dim c As New DataGridViewTextBoxCell
             Lcol.CellTemplate = c
 
-            ' The width field is required; an entry without a comma throws here.
-            Lcol.Width = colName(Jcnt).Split(CChar(",")).GetValue(1)
+            ' The width field is required; an entry without a comma throws here. A width below
+            ' MinimumWidth binds at MinimumWidth, as .NET does (Mono's DataGridView throws).
+            Lcol.Width = Math.Max(CInt(colName(Jcnt).Split(CChar(",")).GetValue(1)), Lcol.MinimumWidth)
             DGV.Columns.Add(Lcol)
 
             Lcol = Nothing
