@@ -114,6 +114,41 @@ Public Class EstimateFormTests
     End Sub
 
     <Fact>
+    Public Sub Kakeritsu_TickedLineAloneTakesNewRates()
+        WriteEstimate("K17")
+        Dim m As New MainData(AddMode.MITUMORI, "K17", "01")
+        m.KID = "00" : m.ZID = "Z2" : m.BUNRUICD = "0101" : m.ROOTNO = "01" : m.HOJOMODE = "M"
+        m.NAMAE = "VVF 3C" : m.SURYO = "10" : m.TANI = "m" : m.TANKA = "250"
+        m.VIEWNO = "2" : m.ROWNO = "2" : m.SURYOR = "1" : m.URINER = "1" : m.GENKAR = "1"
+        Assert.Equal("OK", SetMainData(m, ""))
+        Exec("SELECT BUNRUI WHERE AUTONO>0", _dtBUNRUI)
+        Dim frm As New frmKakeritsu
+        frm.Show()
+        Dim dg As DataGridView = frm.DataGridView1
+        Dim rowOf = Function(zid As String) dg.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("ZID").Value.ToString = zid)
+        'Mono の一押し：編集を始め、表示中の値を反転して確定する。Z1 は付けてから外す
+        Dim click = Sub(zid As String)
+                        dg.CurrentCell = rowOf(zid).Cells("CHK")
+                        dg.BeginEdit(False)
+                        Dim cell As DataGridViewCheckBoxCell = CType(dg.CurrentCell, DataGridViewCheckBoxCell)
+                        cell.EditingCellFormattedValue = Not CBool(cell.EditingCellFormattedValue)
+                        dg.NotifyCurrentCellDirty(True)
+                        dg.EndEdit()
+                        dg.DrawToBitmap(New Drawing.Bitmap(dg.Width, dg.Height), dg.ClientRectangle)
+                    End Sub
+        click("Z1") : click("Z2") : click("Z1")
+        Assert.Equal("0", rowOf("Z1").Cells("CHK").Value)
+        Assert.Equal("1", rowOf("Z2").Cells("CHK").Value)
+        frm.numURINE.Value = 1.2D
+        frm.numGENKA.Value = 0.8D
+        CallPrivate(frm, "btnCHECK_Click")
+        Assert.Equal(1.2D, CDec(rowOf("Z2").Cells("URINER").Value))
+        Assert.Equal(0.8D, CDec(rowOf("Z2").Cells("GENKAR").Value))
+        Assert.Equal(1D, CDec(rowOf("Z1").Cells("URINER").Value))
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub KoujiKoumoku_OverwriteRenamesAndKeepsInsertDate()
         WriteEstimate("K14")
         Dim frm As New frmKoujiKoumoku

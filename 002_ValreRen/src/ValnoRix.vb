@@ -1251,6 +1251,15 @@ PG_Update:
             Lcol.FalseValue = "0"
             DGV.Columns.Add(Lcol)
 
+            ' Mono's check box cell reads and commits only a Boolean: store TrueValue/FalseValue as
+            ' .NET does, and under Mono show and toggle the box from them. One handler per grid.
+            RemoveHandler DGV.CellValueChanged, AddressOf ChkCommitted
+            AddHandler DGV.CellValueChanged, AddressOf ChkCommitted
+            If Type.GetType("Mono.Runtime") IsNot Nothing Then
+                RemoveHandler DGV.CellPainting, AddressOf ChkPainting
+                AddHandler DGV.CellPainting, AddressOf ChkPainting
+            End If
+
         End If
 
 
@@ -1461,6 +1470,22 @@ PG_Update:
 
         DGV.DataSource = DtTemp
 
+    End Sub
+
+    Private Shared Sub ChkCommitted(ByVal sender As Object, ByVal e As DataGridViewCellEventArgs)
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+        Dim cell As DataGridViewCheckBoxCell = TryCast(CType(sender, DataGridView)(e.ColumnIndex, e.RowIndex), DataGridViewCheckBoxCell)
+        Dim b As Boolean
+        If cell IsNot Nothing AndAlso Boolean.TryParse(Convert.ToString(cell.Value), b) Then cell.Value = If(b, cell.TrueValue, cell.FalseValue)
+    End Sub
+
+    ' Mono paints and toggles the box from the editing value once it is marked changed.
+    Private Shared Sub ChkPainting(ByVal sender As Object, ByVal e As DataGridViewCellPaintingEventArgs)
+        If e.RowIndex < 0 OrElse e.ColumnIndex < 0 Then Exit Sub
+        Dim cell As DataGridViewCheckBoxCell = TryCast(CType(sender, DataGridView)(e.ColumnIndex, e.RowIndex), DataGridViewCheckBoxCell)
+        If cell Is Nothing OrElse cell.EditingCellValueChanged Then Exit Sub
+        cell.EditingCellFormattedValue = Object.Equals(cell.TrueValue, e.Value)
+        cell.EditingCellValueChanged = True
     End Sub
 
     Public ReadOnly Property IsSetteiOK As Boolean
