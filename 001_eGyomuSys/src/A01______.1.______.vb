@@ -337,7 +337,7 @@ Partial Public Class frmPrtDialog
             ' Select and Selection act on the active sheet. D7 is the large quoted total written
             ' at row 7, column 4.
             .Selection.NumberFormatLocal = "#,##0"
-            .Range("J16:J21").Select()
+            .Range("I16:I21").Select()
             .Selection.NumberFormatLocal = "#,##0"
 
             .Range("C7:F7").Select()
