@@ -291,7 +291,9 @@ Public Class MDIMain
         If _Kenmei_lock = True Then
         Else
             Dim dlg As New frmSelectKenmei
-            If dlg.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            Dim dlgResult As Windows.Forms.DialogResult = dlg.ShowDialog()
+            dlg.Dispose()
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then Exit Sub
             If _Kenmei_lock = True Then
                 tsBtnKLock.BackColor = Color.LightPink
                 tsBtnKLock.Text = "件名ロック中"
@@ -313,7 +315,9 @@ Public Class MDIMain
             Dim dlg As New frmSelectKenmei
             dlg.StartPosition = FormStartPosition.CenterParent
             '件名選択画面にてキャンセルなら中止＝対象件名なし
-            If dlg.ShowDialog() <> Windows.Forms.DialogResult.OK Then Exit Sub
+            Dim dlgResult As Windows.Forms.DialogResult = dlg.ShowDialog()
+            dlg.Dispose()
+            If dlgResult <> Windows.Forms.DialogResult.OK Then Exit Sub
             If _Kenmei_lock = True Then
                 tsBtnKLock.BackColor = Color.LightPink
                 tsBtnKLock.Text = "件名ロック中"
@@ -327,11 +331,15 @@ Public Class MDIMain
         frm.StartPosition = FormStartPosition.CenterParent
         ' The work-item choice must also be confirmed. Its table is handed to the estimate form
         ' before that form is shown.
-        If frm.ShowDialog <> Windows.Forms.DialogResult.OK Then Exit Sub
+        If frm.ShowDialog <> Windows.Forms.DialogResult.OK Then
+            frm.Dispose()
+            Exit Sub
+        End If
 
         Dim work As frmMITUMORI2 = New frmMITUMORI2
 
         work.dtKOUJIKOUMOKU = frm.dtKK
+        frm.Dispose()
         ShowNewForm(Me, work)
     End Sub
 
@@ -357,7 +365,9 @@ Public Class MDIMain
     Private Sub ToolStripMenuItem1_Click_1(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ttKAKERITSU.Click
         If _Kenmei_lock = False Then
             Dim dlg As New frmSelectKenmei
-            If dlg.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            Dim dlgResult As Windows.Forms.DialogResult = dlg.ShowDialog()
+            dlg.Dispose()
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then Exit Sub
 
             If _Kenmei_lock = True Then
                 tsBtnKLock.BackColor = Color.LightPink
@@ -376,7 +386,9 @@ Public Class MDIMain
         If _Kenmei_lock = True Then
         Else
             Dim dlg As New frmSelectKenmei
-            If dlg.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            Dim dlgResult As Windows.Forms.DialogResult = dlg.ShowDialog()
+            dlg.Dispose()
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then Exit Sub
             If _Kenmei_lock = True Then
                 tsBtnKLock.BackColor = Color.LightPink
                 tsBtnKLock.Text = "件名ロック中"
@@ -407,13 +419,16 @@ Public Class MDIMain
             _Kenmei_lock = False
             tsBtnKLock.BackColor = Color.LightGreen
             tsBtnKLock.Text = "件名ロック解除中"
+            Me.Text = "e-システム.net"
         End If
     End Sub
 
     Private Sub ToolStripButton4_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripButton4.Click
         If _Kenmei_lock = False Then
             Dim dlg As New frmSelectKenmei
-            If dlg.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            Dim dlgResult As Windows.Forms.DialogResult = dlg.ShowDialog()
+            dlg.Dispose()
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then Exit Sub
             If _Kenmei_lock = True Then
                 tsBtnKLock.BackColor = Color.LightPink
                 tsBtnKLock.Text = "件名ロック中"
@@ -437,7 +452,9 @@ Public Class MDIMain
         If _Kenmei_lock = True Then
         Else
             Dim dlg As New frmSelectKenmei
-            If dlg.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            Dim dlgResult As Windows.Forms.DialogResult = dlg.ShowDialog()
+            dlg.Dispose()
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then Exit Sub
             If _Kenmei_lock = True Then
                 tsBtnKLock.BackColor = Color.LightPink
                 tsBtnKLock.Text = "件名ロック中"
@@ -455,7 +472,9 @@ Public Class MDIMain
         If _Kenmei_lock = True Then
         Else
             Dim dlg As New frmSelectKenmei
-            If dlg.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            Dim dlgResult As Windows.Forms.DialogResult = dlg.ShowDialog()
+            dlg.Dispose()
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then Exit Sub
             If _Kenmei_lock = True Then
                 tsBtnKLock.BackColor = Color.LightPink
                 tsBtnKLock.Text = "件名ロック中"
@@ -516,7 +535,9 @@ Public Class MDIMain
         If _Kenmei_lock = True Then
         Else
             Dim dlg As New frmSelectKenmei
-            If dlg.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
+            Dim dlgResult As Windows.Forms.DialogResult = dlg.ShowDialog()
+            dlg.Dispose()
+            If dlgResult = Windows.Forms.DialogResult.Cancel Then Exit Sub
             If _Kenmei_lock = True Then
                 tsBtnKLock.BackColor = Color.LightPink
                 tsBtnKLock.Text = "件名ロック中"
@@ -600,11 +621,13 @@ Public Class MDIMain
         Dim frm As New frmImport
         frm.isBUNRUI = True
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 
     Private Sub toolMenuZA_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles toolMenuZA.Click
         Dim frm As New frmImport
         frm.isBUNRUI = False
         frm.ShowDialog()
+        frm.Dispose()
     End Sub
 End Class
