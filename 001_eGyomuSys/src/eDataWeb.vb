@@ -108,10 +108,13 @@ Public Class eDataWeb
 
         'レジストリキーを開く
         regkey = regkey.OpenSubKey("SOFTWARE\ixvemex\patchUpdate")
+        If regkey Is Nothing Then Return dt
 
         Dim val As Byte()
         'レジストリの名前を取得する
         val = DirectCast(regkey.GetValue("UID" & _PGID), Byte())
+        regkey.Close()
+        If val Is Nothing Then Return dt
 
         Dim sr As System.IO.Stream = Nothing
 
@@ -132,7 +135,7 @@ Public Class eDataWeb
             lblStatus.Text = "認証中．．．"
             Me.Refresh()
 
-            sr = webClient1.OpenRead(_DataWebCheckURL & "&id=" & strUID & "&dl=T&Z=" & ZID & "&B=" & BUNRUICD & "&R=" & ROOTNO & "&PG=esys&w1=" & strData1 & "&w2=" & strData2 & "&w3=" & strData3 & "&tmp=213")
+            sr = webClient1.OpenRead(_DataWebCheckURL & "&id=" & strUID & "&dl=T&Z=" & ZID & "&B=" & BUNRUICD & "&R=" & ROOTNO & "&PG=esys&w1=" & Uri.EscapeDataString(strData1) & "&w2=" & Uri.EscapeDataString(strData2) & "&w3=" & Uri.EscapeDataString(strData3) & "&tmp=213")
 
             dt.ReadXml(sr)
             lblStatus.Text = dt.Rows.Count & "件取得．．．"
