@@ -73,14 +73,12 @@ Partial Public Class frmEXCEL
 
             '2011/12/19 保存　縦　途中　タイトル　行　追加
             For i = 0 To 99
-                ' The first zero height ends the list, so no width after that point is applied. A
-                ' zero width leaves its column unchanged.
-                If l_INT(i) = 0 Then
-                    Exit For
-                End If
+                ' A zero height or width leaves its row or column unchanged.
                 ' Only the first page is sized here; later pages take their heights and widths
                 ' from the copy of rows 1:26.
-                WS.Rows(i + 1).Rowheight = l_INT(i)
+                If l_INT(i) > 0 Then
+                    WS.Rows(i + 1).Rowheight = l_INT(i)
+                End If
                 If l_DBL(i) > 0 Then
                     WS.Columns(i + 1).ColumnWidth = l_DBL(i)
                 End If
@@ -228,7 +226,7 @@ Partial Public Class frmEXCEL
 
             ' Quantity, unit and amount appear only for positive amounts; zero or negative leaves
             ' them blank.
-            If CInt(strKINGAKU) > 0 Then
+            If CDbl(strKINGAKU) > 0 Then
                 Font_making("1", "ＭＳ Ｐゴシック", 14, sheetrow, 3, False, EXCEL.XlHAlign.xlHAlignCenter, EXCEL.XlUnderlineStyle.xlUnderlineStyleNone)
                 Font_making("式", "ＭＳ Ｐ明朝", 14, sheetrow, 4, False, EXCEL.XlHAlign.xlHAlignCenter, EXCEL.XlUnderlineStyle.xlUnderlineStyleNone)
                 Font_making(" " & PTS.CKanmaI(strKINGAKU), "ＭＳ Ｐゴシック", 14, sheetrow, 6, False, EXCEL.XlHAlign.xlHAlignRight, EXCEL.XlUnderlineStyle.xlUnderlineStyleNone)
@@ -239,7 +237,7 @@ Partial Public Class frmEXCEL
             ' sheetrow 22 becomes 27 and the total lands on row 29, the first item row of the next
             ' page.
             If i >= _dtKOUJIKOUMOKU.Rows.Count - 1 Then
-                If sheetrow = 22 Then
+                If sheetrow Mod 26 = 22 Then
                     sheetrow = sheetrow + 5
                 End If
 
@@ -248,7 +246,7 @@ Partial Public Class frmEXCEL
             Else
                 ' On the first page, sheetrow 23 jumps by 6 to 29, which is row 3 of the second
                 ' page.
-                If sheetrow Mod 23 = 0 Then
+                If sheetrow Mod 26 = 23 Then
                     sheetrow = sheetrow + 6
                 End If
             End If
