@@ -12,6 +12,7 @@ Public Class frmGAICHU_NIPPO
     Dim _IsOpen As Boolean          '読込中、はTrue
     Dim _sagyoYM As Integer = 0     '作業年月
     Private isD As Boolean = False
+    Private _execOK As Boolean = False  '登録処理が正常終了した場合True
 
     Public Property dtKOUJIKOUMOKU() As DataTable
         Get
@@ -150,7 +151,9 @@ Public Class frmGAICHU_NIPPO
 
         CallExec()
 
-        PTS.ShowMsg(6, "データ登録完了です。", "外注実績登録", "", "")
+        If _execOK Then
+            PTS.ShowMsg(6, "データ登録完了です。", "外注実績登録", "", "")
+        End If
     End Sub
 
 #Region "共通部分"
@@ -177,6 +180,7 @@ Public Class frmGAICHU_NIPPO
 #Region "登録処理(Gmessタイプテーブル)"
     Private Sub CallExec()
 
+        _execOK = False
         Dim dt As New DataTable
         Dim Errmsg As String = ""
 
@@ -257,17 +261,17 @@ Public Class frmGAICHU_NIPPO
             sSql &= " GNIPPO"
             sSql &= " (YMD,KENMEIID,KENMEIEDA,KENMEI,TANTO,ROOTNO,GCD,GNAME,NAMAE,KINGAKU,TIME,BIKOU,YOBI1,YOBI2,YOBI3,YOBI4,INDATE,UDATE) VALUES ("
             sSql &= "'" & ymd & "',"
-            sSql &= "'" & iid & "',"
-            sSql &= "'" & eda & "',"
-            sSql &= "'" & KMEI & "',"
+            sSql &= "'" & iid.Replace("'", "''") & "',"
+            sSql &= "'" & eda.Replace("'", "''") & "',"
+            sSql &= "'" & KMEI.Replace("'", "''") & "',"
             sSql &= "'" & sTANTO & "',"  '担当者
             sSql &= "'" & bunruiCD & "',"
             sSql &= "'" & gcd & "',"
-            sSql &= "'" & iMaker & "',"
-            sSql &= "'" & TSU & "',"
-            sSql &= "'" & iKingaku & "',"
+            sSql &= "'" & iMaker.Replace("'", "''") & "',"
+            sSql &= "'" & TSU.Replace("'", "''") & "',"
+            sSql &= "'" & iKingaku.Replace("'", "''") & "',"
             sSql &= "'" & itime & "',"
-            sSql &= "'" & BIKO.Replace(vbCrLf, "<>") & "',"
+            sSql &= "'" & BIKO.Replace(vbCrLf, "<>").Replace("'", "''") & "',"
             sSql &= "'" & yobi1 & "',"
             sSql &= "'" & yobi2 & "',"
             sSql &= "'" & yobi3 & "',"
@@ -286,6 +290,8 @@ Public Class frmGAICHU_NIPPO
             dt = QueryDTData(sSql, Errmsg)
             If Errmsg <> "OK" Then
                 PTS.ShowMsg(5, Errmsg, Me.Text, "", "")
+            Else
+                _execOK = True
             End If
 
         Catch ex As Exception
@@ -346,7 +352,7 @@ Public Class frmGAICHU_NIPPO
         Dim iID As String = Me.txtKenmeiID.Text   '見積もりID
         Dim edano As String = Me.txtKENMEIEDA.Text  '見積もりID
         Dim dt As New DataTable
-        sSql = "SELECT KENMEIM WHERE IID='" & iID & "' AND EDA='" & edano & "'"
+        sSql = "SELECT KENMEIM WHERE IID='" & iID.Replace("'", "''") & "' AND EDA='" & edano.Replace("'", "''") & "'"
         dt = QueryDTData(sSql, Errmsg)
 
         If dt.Rows.Count > 0 Then
@@ -357,9 +363,9 @@ Public Class frmGAICHU_NIPPO
             Dim kukeiDt As New DataTable
 
             '見積明細データの読込み
-            MeisaiDt = BindMitumori(_KENMEIID, _KENMEIEDA, Nothing, Nothing, Nothing, False)
+            MeisaiDt = BindMitumori(iID, edano, Nothing, Nothing, Nothing, False)
             '空計情報のセット
-            kukeiDt = BindKK(MeisaiDt, _KENMEIID, _KENMEIEDA, Nothing, Nothing, HOJOMODE.MOTONE, 1, 1)
+            kukeiDt = BindKK(MeisaiDt, iID, edano, Nothing, Nothing, HOJOMODE.MOTONE, 1, 1)
             '空計されたものは削除
             MeisaiDt = retViewDT(MeisaiDt, kukeiDt, HOJOMODE.MOTONE, True, 1, 1, Nothing)
 
