@@ -24,6 +24,8 @@ Partial Public Class frmGENKA_JIKKO
                 line = sr.ReadLine()
             End While
         Catch er As Exception
+            PTS.SaveLog(er.ToString)
+            Throw
         Finally
             If sr IsNot Nothing Then sr.Close()
         End Try
@@ -146,9 +148,9 @@ Partial Public Class frmGENKA_JIKKO
                 wNAME = wROOTNAMAE
             ElseIf Me.rbGroup2.Checked Then
                 sWhere = "ROOTNO='" & wROOTNO & "' AND BUNRUICD='" & wBUNRUICD & "'"
-                wNAME = wNAMAE
+                wNAME = If(wKONAME = "", wNAMAE, wKONAME)
             Else
-                sWhere = "ROOTNO='" & wROOTNO & "' AND BUNRUICD='" & wBUNRUICD & "' AND NAMAE='" & wNAMAE & "'"
+                sWhere = "ROOTNO='" & wROOTNO & "' AND BUNRUICD='" & wBUNRUICD & "' AND NAMAE='" & wNAMAE.Replace("'", "''") & "'"
                 wNAME = wNAMAE
             End If
             Dim rtDr() As DataRow = dt.Select(sWhere)
@@ -319,7 +321,7 @@ Partial Public Class frmGENKA_JIKKO
                 no = Me.chkDAIBUNRUI.CheckedItems(i).ToString.Split("／")
                 rootSet = no.GetValue(0).ToString
                 rootSet = rootSet.Replace("*", "")
-                sWhere &= "OYANAME='" & rootSet & "'"
+                sWhere &= "OYANAME='" & rootSet.Replace("'", "''") & "'"
                 If i < Me.chkDAIBUNRUI.CheckedItems.Count - 1 Then
                     sWhere &= " OR "
                 Else
@@ -336,10 +338,10 @@ Partial Public Class frmGENKA_JIKKO
                 stemp = no.GetValue(0).ToString
                 stemp = stemp.Replace("*", "")
                 If stemp <> "" Then
-                    sWhere &= "KONAME = '" & stemp & "'"
-                    If i < Me.chkSHOBUNRUI.CheckedItems.Count - 1 Then sWhere &= " OR "
+                    If sWhere <> "(" Then sWhere &= " OR "
+                    sWhere &= "KONAME = '" & stemp.Replace("'", "''") & "'"
                 End If
-                If i = Me.chkSHOBUNRUI.CheckedItems.Count - 1 Then sWhere &= ")"
+                If i = Me.chkSHOBUNRUI.CheckedItems.Count - 1 Then sWhere = If(sWhere = "(", "", sWhere & ")")
             Next
 
             dr = _dtMain.Select(sWhere)
@@ -377,7 +379,7 @@ Partial Public Class frmGENKA_JIKKO
                 Select Case wMODE
                     Case MODES.DAI_VIEW
                         'NAMAE=大分類のデータ
-                        Dim ErrB() As DataRow = dt.Select("NAMAE='" & sROOTNAME & "'")
+                        Dim ErrB() As DataRow = dt.Select("NAMAE='" & sROOTNAME.Replace("'", "''") & "'")
                         If ErrB.Length > 0 Then
                             drR = ErrB(0)
                             bExist = True
@@ -389,7 +391,7 @@ Partial Public Class frmGENKA_JIKKO
                         bunrui = sROOTNAME
                     Case MODES.SMALL_VIEW
                         'NAMAE=小分類のデータ
-                        Dim ErrB() As DataRow = dt.Select("ROOT='" & sROOTNAME & "' AND NAMAE='" & sBUNRUINAME & "'")
+                        Dim ErrB() As DataRow = dt.Select("ROOT='" & sROOTNAME.Replace("'", "''") & "' AND NAMAE='" & sBUNRUINAME.Replace("'", "''") & "'")
                         If ErrB.Length > 0 Then
                             drR = ErrB(0)
                             bExist = True
@@ -403,7 +405,7 @@ Partial Public Class frmGENKA_JIKKO
                         bunrui = sBUNRUINAME
                     Case MODES.ALL_VIEW
                         'NAMAE=細目のデータ
-                        Dim ErrB() As DataRow = dt.Select("ROOT='" & sROOTNAME & "' AND BUNRUI='" & sBUNRUINAME & "' AND NAMAE='" & dr(i).Item("NAMAE").ToString & "'", "ROOT,BUNRUI")
+                        Dim ErrB() As DataRow = dt.Select("ROOT='" & sROOTNAME.Replace("'", "''") & "' AND BUNRUI='" & sBUNRUINAME.Replace("'", "''") & "' AND NAMAE='" & dr(i).Item("NAMAE").ToString.Replace("'", "''") & "'", "ROOT,BUNRUI")
                         If ErrB.Length > 0 Then
                             drR = ErrB(0)
                             bExist = True
@@ -471,7 +473,7 @@ Partial Public Class frmGENKA_JIKKO
                     bunruiCD = dr(i).Item("BUNRUICD").ToString
                 End If
 
-                Dim drKIJI() As DataRow = _dtKIJI.Select("ROOTNO='" & rootno & "' AND BUNRUICD='" & bunruiCD & "' AND NAMAE='" & DaibunssokID & "'")
+                Dim drKIJI() As DataRow = _dtKIJI.Select("ROOTNO='" & rootno & "' AND BUNRUICD='" & bunruiCD & "' AND NAMAE='" & DaibunssokID.Replace("'", "''") & "'")
                 ' Only the first matching memo row is used, and it overwrites the budget, change
                 ' and remark cells on every pass.
                 If drKIJI.Length > 0 Then
