@@ -121,7 +121,7 @@ Partial Public Class frmGENKA_JIKKO
                     currentRowB.Item("TANKA") = Wresult.Rows(i).Item("GENKAKINGAKU").ToString
                     _dtMain.Rows.Add(currentRowB)
                     Dim WN As String = currentRowB.Item("NAMAE").ToString
-                    Dim RX() As DataRow = dtM.Select("NAMAE='" & WN & "'")
+                    Dim RX() As DataRow = dtM.Select("NAMAE='" & WN.Replace("'", "''") & "'")
                     If RX.Length > 0 Then
                         If MODEs = GETMODES.NIPPO Then
                             RX(0).Item("NAMAE") = WN & "*"
@@ -281,7 +281,7 @@ Partial Public Class frmGENKA_JIKKO
                         RA.Item("NAMAE") = WK_SM2
                         dtS.Rows.Add(RA)
                     End If
-                    R2 = dtM.Select("NAMAE='" & WK_NAMAE & "'")
+                    R2 = dtM.Select("NAMAE='" & WK_NAMAE.Replace("'", "''") & "' OR NAMAE='" & WK_NAMAE.Replace("'", "''") & "*'")
                     If R2.Length > 0 Then
                         If MODEs = GETMODES.NIPPO Then
                             R2(0).Item("NAMAE") = WK_NAMAE & "*"
