@@ -163,18 +163,20 @@ Partial Public Class frmGENKA_JIKKO
 
                 Case "LINE"
                     ' For LINE, colW and colH are the end point (x2, y2), not a size.
-                    e.Graphics.DrawLine(New System.Drawing.Pen(Color.Black, CSng(0.5)), PrtX, PrtY, PrtWidth, PrtHeight)
+                    Using linePen As New System.Drawing.Pen(Color.Black, CSng(0.5))
+                        e.Graphics.DrawLine(linePen, PrtX, PrtY, PrtWidth, PrtHeight)
+                    End Using
 
                 Case Else
                     ' The length check keeps Substring(0, 3) from throwing on one- or
                     ' two-character strings. Such short strings are printed without the "<>" line
                     ' break conversion.
                     If PrtStr.Length > 2 Then
-                        If PrtStr.Substring(0, 3) = "IMG" Then
-                            ' The image path is the text between the first and second "/" of the
-                            ' cell.
-                            golf = Image.FromFile(PrtStr.Split("/").GetValue(1))
+                        If PrtStr.Substring(0, 3) = "IMG" AndAlso PrtStr.IndexOf("/"c) >= 0 Then
+                            ' The image path is the text after the first "/" of the cell.
+                            golf = Image.FromFile(PrtStr.Substring(PrtStr.IndexOf("/"c) + 1))
                             e.Graphics.DrawImage(golf, PrtX, PrtY, PrtWidth, PrtHeight)
+                            golf.Dispose()
                         Else
                             Call PrintString(e, PrtStr.Replace("<>", vbNewLine), wPrtPosition_Y, wPrtPosition_X, PrtX, PrtY, PrtWidth, PrtHeight, PrtFontSize, PrtFS, False, "ＭＳ Ｐ明朝")
                         End If
@@ -191,10 +193,11 @@ Partial Public Class frmGENKA_JIKKO
         Dim Catch2 As String
         Catch2 = ""
         Dim Byou As Integer = 0
-        ' gakunen is local, so each call starts empty and the footer lists only the codes gathered
-        ' from rows printed on that same page.
-        Dim gakunen(4) As String
-        Dim cnt_stu As Integer = 0
+        ' gakunen is kept across pages of one print job, so the footer lists the codes gathered
+        ' from rows on all pages; the first page of a job (_intK still 0) starts it empty.
+        Static gakunen(4) As String
+        Static cnt_stu As Integer = 0
+        If _intK = 0 Then Array.Clear(gakunen, 0, gakunen.Length) : cnt_stu = 0
         ' HasMorePages stays True unless the footer is reached. A page that fills all its slots
         ' without finishing the rows makes the framework call this handler again, and because
         ' _intK and _prtMode are fields, the next page carries on from the first unprinted row.
@@ -532,13 +535,13 @@ Partial Public Class frmGENKA_JIKKO
             ' part is never used as a key. Any other shape leaves the boxes unchanged.
             wSTR = vSTR.Split(":")
             If wSTR.Length = 2 Then
-                vWHERE = "ROOTNO='" & wSTR(0) & "'"
+                vWHERE = "ROOTNO='" & Replace(wSTR(0), "'", "''") & "'"
             ElseIf wSTR.Length = 3 Then
-                vWHERE = "ROOTNO='" & wSTR(0) & "' AND " & _
-                         "BUNRUICD='" & wSTR(1) & "'"
+                vWHERE = "ROOTNO='" & Replace(wSTR(0), "'", "''") & "' AND " & _
+                         "BUNRUICD='" & Replace(wSTR(1), "'", "''") & "'"
             ElseIf wSTR.Length = 4 Then
-                vWHERE = "ROOTNO='" & wSTR(0) & "' AND " & _
-                         "BUNRUICD='" & wSTR(1) & "' AND NAMAE='" & wSTR(2) & "'"
+                vWHERE = "ROOTNO='" & Replace(wSTR(0), "'", "''") & "' AND " & _
+                         "BUNRUICD='" & Replace(wSTR(1), "'", "''") & "' AND NAMAE='" & Replace(wSTR(2), "'", "''") & "'"
             Else
                 Return
             End If
@@ -563,7 +566,7 @@ Partial Public Class frmGENKA_JIKKO
             DataView = DataGridView1.DataSource
             Dim foundRecordView() As DataRow
             If wSTR.Length > 1 Then
-                foundRecordView = DataView.Select("NAMAE='" & wSTR(1) & "'")
+                foundRecordView = DataView.Select("NAMAE='" & Replace(wSTR(1), "'", "''") & "'")
                 If foundRecordView.Length > 0 Then
                     txtKAN.Text = foundRecordView(0)("NIPPO").ToString
                     txtMITU.Text = foundRecordView(0)("GENKA").ToString
