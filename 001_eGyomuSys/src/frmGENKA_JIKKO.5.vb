@@ -61,11 +61,14 @@ Partial Public Class frmGENKA_JIKKO
                 ' Alerts are turned off so the delete confirmation does not block the hidden
                 ' instance, then turned back on.
                 .Application.DisplayAlerts = False
-                ' This relies on the new book's default sheet names. If one is missing, Delete
-                ' throws and the outer Catch reports it.
-                .Worksheets("Sheet1").Delete()
-                .Worksheets("Sheet2").Delete()
-                .Worksheets("Sheet3").Delete()
+                ' This relies on the new book's default sheet names. Only those that exist are
+                ' deleted.
+                For i As Integer = .Worksheets.Count To 1 Step -1
+                    Dim ws As Excel.Worksheet = .Worksheets(i)
+                    If ws.Name = "Sheet1" OrElse ws.Name = "Sheet2" OrElse ws.Name = "Sheet3" Then
+                        ws.Delete()
+                    End If
+                Next
                 .Application.DisplayAlerts = True
 
                 wd.Refresh()

@@ -168,6 +168,12 @@ Public Class Sheets
         End Get
     End Property
 
+    Public ReadOnly Property Count As Integer
+        Get
+            Return Book.List.Count
+        End Get
+    End Property
+
     'アクティブなシートの前に挿入し、アクティブにする
     Public Function Add() As Object
         Book.LastNo += 1
