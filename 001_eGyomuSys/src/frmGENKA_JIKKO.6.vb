@@ -78,22 +78,18 @@ Partial Public Class frmGENKA_JIKKO
 
             End With
 
-            ' Both arrays start at zero, so the loop ends at the first unset height. A column
-            ' width is applied only while a height exists at the same index. With 3 heights and 5
-            ' widths, only columns A:C get widths. A width of zero or less leaves that column as
-            ' it is.
+            ' Both arrays start at zero. A height or width of zero or less leaves that row or
+            ' column as it is.
             For intC = 0 To 99
 
-                If strHEAD(intC) = 0 Then
-                    Exit For
-                Else
+                If strHEAD(intC) > 0 Then
                     CType(CType(_ExcelApp, Microsoft.Office.Interop.Excel._Application).ActiveSheet, Microsoft.Office.Interop.Excel._Worksheet).Rows(intC + 1, Type.Missing).Rowheight =
                             strHEAD(intC)
+                End If
 
-                    If strOUT(intC) > 0 Then
-                        CType(CType(_ExcelApp, Microsoft.Office.Interop.Excel._Application).ActiveSheet, Microsoft.Office.Interop.Excel._Worksheet).Columns(intC + 1, Type.Missing) _
-                            .ColumnWidth = strOUT(intC)
-                    End If
+                If strOUT(intC) > 0 Then
+                    CType(CType(_ExcelApp, Microsoft.Office.Interop.Excel._Application).ActiveSheet, Microsoft.Office.Interop.Excel._Worksheet).Columns(intC + 1, Type.Missing) _
+                        .ColumnWidth = strOUT(intC)
                 End If
 
             Next
@@ -184,16 +180,12 @@ Partial Public Class frmGENKA_JIKKO
             Font_making("工期" & "　" & Me.txtKOUKIS.Text & "　～　" & Me.txtKOUKIE.Text, "ＭＳ Ｐゴシック", 9, 9, 2, True, -4108,
                                  Microsoft.Office.Interop.Excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
-            ' Year minus 1988 gives the Heisei year number, e.g. 2018 gives 30. sKINGAKU holds
-            ' this year only until it is cleared for the contract amount.
-            sKINGAKU = Now.ToString("yyyy")
-            If IsNumeric(sKINGAKU) Then
-                sKINGAKU = sKINGAKU - 1988
-            End If
-            ' The year digits are joined into the format string itself. M and d there are the
-            ' month and day specifiers, and the other characters, digits included, pass through as
-            ' text.
-            Font_making(Now.ToString("作成　" + "平成" + sKINGAKU + "年　M月　d日"), "ＭＳ Ｐゴシック", 11, 6, 18, True,
+            ' The date is formatted with the Japanese calendar. gg and y there are the era name and
+            ' the year within that era, M and d are the month and day specifiers, and the other
+            ' characters pass through as text.
+            Dim ciJP As New System.Globalization.CultureInfo("ja-JP")
+            ciJP.DateTimeFormat.Calendar = New System.Globalization.JapaneseCalendar()
+            Font_making(Now.ToString("作成　" + "ggy" + "年　M月　d日", ciJP), "ＭＳ Ｐゴシック", 11, 6, 18, True,
             -4131, Microsoft.Office.Interop.Excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
             strENT = .Cells(9, 14).address & ":" & .Cells(9, 22).address
@@ -436,9 +428,9 @@ Partial Public Class frmGENKA_JIKKO
             Font_making(sData9, "ＭＳ Ｐ明朝", 9, S_DATA_POS + _intK, 23, False,
                         -4131, Microsoft.Office.Interop.Excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
-            ' Rows from _intK 41 on (sheet row 53 onward) are past the copied template block. They
+            ' Rows from _intK 40 on (sheet row 52 onward) are past the copied template block. They
             ' get their merges and borders one by one, using the same groups as row 12.
-            If _intK > 40 Then
+            If _intK >= 40 Then
                 strENT = _ExcelApp.Cells(S_DATA_POS + _intK, 2).address & ":" & _
                          _ExcelApp.Cells(S_DATA_POS + _intK, 4).address
                 FormatRange(strENT, -4108, -4108)
@@ -535,6 +527,8 @@ Partial Public Class frmGENKA_JIKKO
         '集計
         Font_making("集　計", "ＭＳ Ｐ明朝", 9, S_DATA_POS + _intK, 2, True,
                     -4108, Microsoft.Office.Interop.Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+        strENT = _ExcelApp.Cells(S_DATA_POS + _intK, 1).address & ":" & _
+                 _ExcelApp.Cells(S_DATA_POS + _intK, 26).address
         Draw_line(strENT, frmGENKA_JIKKO.XlBordersIndex.xlEdgeBottom,
                     frmGENKA_JIKKO.XlLineStyle.xlContinuous,
                     frmGENKA_JIKKO.XlBorderWeight.xlMedium)
@@ -559,10 +553,10 @@ Partial Public Class frmGENKA_JIKKO
         '外注先
 
         i = 52
-        ' The subcontractor table starts at row 52 unless the totals sit lower. In that case it
-        ' starts two rows below them. With 40 records the totals are on row 53, so the table
-        ' starts at row 55.
-        If S_DATA_POS + _intK > i Then i = S_DATA_POS + _intK + 2
+        ' The subcontractor table starts at row 52 unless the totals sit on that row or lower. In
+        ' that case it starts two rows below them. With 40 records the totals are on row 53, so
+        ' the table starts at row 55.
+        If S_DATA_POS + _intK >= i Then i = S_DATA_POS + _intK + 2
 
         intR = i
 
