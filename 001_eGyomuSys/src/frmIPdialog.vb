@@ -65,7 +65,7 @@ Public Class frmIPdialog
 
                 _regEnc = PTS.RetCrypt(CType(regAppKey.GetValue("UID" & _PGID), Byte()), True)
                 Dim tCNCD As String = ""
-                If _regEnc Is Nothing = False Or _regEnc <> "" Then
+                If _regEnc IsNot Nothing AndAlso _regEnc.Split(CType("?", Char)).Length >= 3 Then
                     _userid = _regEnc.Split(CType("?", Char)).GetValue(0)
                     _userpass = _regEnc.Split(CType("?", Char)).GetValue(1)
                     tCNCD = _regEnc.Split(CType("?", Char)).GetValue(2)
@@ -111,11 +111,11 @@ Public Class frmIPdialog
             If RetJSH <> "OK" Then ErrF = True
             If dtADMIN.Rows.Count > 0 Then
                 strSQL = "UPDATE SHAIN (IID,NAMAE,KANA,PASSWORD,YUBIN,JUSHO,TEL,KEITAI,EMAIL,MKENGEN,DKENGEN,BIKOU,INDATE,UDATE) VALUES ("
-                strSQL = strSQL & "'000','管理者','かんりしゃ','" & txtAdminPass.Text & "','0000000','--','--','--','--','99','99','','2009/08/28 12:00:00','')"
+                strSQL = strSQL & "'000','管理者','かんりしゃ','" & txtAdminPass.Text.Replace("'", "''") & "','0000000','--','--','--','--','99','99','','2009/08/28 12:00:00','')"
                 strSQL = strSQL & " WHERE IID='000'"
             Else
                 strSQL = "INSERT SHAIN (IID,NAMAE,KANA,PASSWORD,YUBIN,JUSHO,TEL,KEITAI,EMAIL,MKENGEN,DKENGEN,BIKOU,INDATE,UDATE) VALUES ("
-                strSQL = strSQL & "'000','管理者','かんりしゃ','" & txtAdminPass.Text & "','0000000','--','--','--','--','99','99','','2009/08/28 12:00:00','')"
+                strSQL = strSQL & "'000','管理者','かんりしゃ','" & txtAdminPass.Text.Replace("'", "''") & "','0000000','--','--','--','--','99','99','','2009/08/28 12:00:00','')"
             End If
             dt = QueryDTData(strSQL, RetJSH)
             If RetJSH <> "OK" Then ErrF = True
