@@ -217,7 +217,9 @@ Public Class frmIchiran
                 ' For LINE, colW and colH are the end point (x2, y2) of the line, not its width
                 ' and height.
                 Case "LINE"
-                    e.Graphics.DrawLine(New Pen(Color.Black, 0.5F), colX, colY, colW, colH)
+                    Using linePen As New Pen(Color.Black, 0.5F)
+                        e.Graphics.DrawLine(linePen, colX, colY, colW, colH)
+                    End Using
                 ' For BACK, colW and colH are the rectangle's width and height, filled before
                 ' later rows draw over it; layout row order decides what lies on top.
                 Case "BACK"
@@ -225,9 +227,11 @@ Public Class frmIchiran
                     e.Graphics.FillRectangle(myBrush, New Rectangle(colX, colY, colW, colH))
                     myBrush.Dispose()
                 Case Else
-                    If moji.Length > 2 AndAlso moji.Substring(0, 3) = "IMG" Then
+                    If moji.Length > 2 AndAlso moji.Substring(0, 3) = "IMG" AndAlso moji.IndexOf("/"c) >= 0 Then
                         '画像印刷
-                        e.Graphics.DrawImage(Image.FromFile(moji.Split("/"c).GetValue(1)), colX, colY, colW, colH)
+                        Using img As Image = Image.FromFile(moji.Substring(moji.IndexOf("/"c) + 1))
+                            e.Graphics.DrawImage(img, colX, colY, colW, colH)
+                        End Using
                     Else
                         '文字列印刷、
                         pubModule.PrintString(e, moji, PrintY, PrintX, _
@@ -372,15 +376,19 @@ Public Class frmIchiran
             '明細印刷（罫線）
             Select Case moji
                 Case "LINE"
-                    e.Graphics.DrawLine(New Pen(Color.Black, 0.5F), colX, colY, colW, colH)
+                    Using linePen As New Pen(Color.Black, 0.5F)
+                        e.Graphics.DrawLine(linePen, colX, colY, colW, colH)
+                    End Using
                 Case "BACK"
                     Dim myBrush As New SolidBrush(Color.WhiteSmoke)
                     e.Graphics.FillRectangle(myBrush, New Rectangle(colX, colY, colW, colH))
                     myBrush.Dispose()
                 Case Else
-                    If moji.Length > 2 AndAlso moji.Substring(0, 3) = "IMG" Then
+                    If moji.Length > 2 AndAlso moji.Substring(0, 3) = "IMG" AndAlso moji.IndexOf("/"c) >= 0 Then
                         '画像印刷
-                        e.Graphics.DrawImage(Image.FromFile(moji.Split("/"c).GetValue(1)), colX, colY, colW, colH)
+                        Using img As Image = Image.FromFile(moji.Substring(moji.IndexOf("/"c) + 1))
+                            e.Graphics.DrawImage(img, colX, colY, colW, colH)
+                        End Using
                     Else
                         '文字列印刷、
                         pubModule.PrintString(e, moji, PrintY, PrintX, _
@@ -517,15 +525,19 @@ Public Class frmIchiran
             '明細印刷（罫線）
             Select Case moji
                 Case "LINE"
-                    e.Graphics.DrawLine(New Pen(Color.Black, 0.5F), colX, colY, colW, colH)
+                    Using linePen As New Pen(Color.Black, 0.5F)
+                        e.Graphics.DrawLine(linePen, colX, colY, colW, colH)
+                    End Using
                 Case "BACK"
                     Dim myBrush As New SolidBrush(Color.WhiteSmoke)
                     e.Graphics.FillRectangle(myBrush, New Rectangle(colX, colY, colW, colH))
                     myBrush.Dispose()
                 Case Else
-                    If moji.Length > 2 AndAlso moji.Substring(0, 3) = "IMG" Then
+                    If moji.Length > 2 AndAlso moji.Substring(0, 3) = "IMG" AndAlso moji.IndexOf("/"c) >= 0 Then
                         '画像印刷
-                        e.Graphics.DrawImage(Image.FromFile(moji.Split("/"c).GetValue(1)), colX, colY, colW, colH)
+                        Using img As Image = Image.FromFile(moji.Substring(moji.IndexOf("/"c) + 1))
+                            e.Graphics.DrawImage(img, colX, colY, colW, colH)
+                        End Using
                     Else
                         '文字列印刷、
                         pubModule.PrintString(e, moji, PrintY, PrintX, _
@@ -539,10 +551,10 @@ Public Class frmIchiran
 
         '明細表示
         For LoopNo As Integer = 0 To RoopCnt
-            ' rowCnt indexes _dtHYOSHI with no bounds test; the loop exits on the last row, and
-            ' btnKenmei never starts a job with zero cover rows.
-            Dim colIID As String = _dtHYOSHI.Rows(Me.rowCnt).Item("KENMEIID").ToString 'IID
-            Dim colEDA As String = _dtHYOSHI.Rows(Me.rowCnt).Item("KENMEIEDA").ToString
+            ' rowCnt indexes _viewDT with no bounds test; the loop exits on the last row, and
+            ' prtIchiran never starts a job with zero rows.
+            Dim colIID As String = Me._viewDT.Rows(Me.rowCnt).Item("KENMEIID").ToString 'IID
+            Dim colEDA As String = Me._viewDT.Rows(Me.rowCnt).Item("KENMEIEDA").ToString
             ' Finds the master row for this cover sheet by ID and branch; if none is found, name
             ' and amount print blank.
             Dim retRows() As DataRow = _dtKENMEI.Select(String.Concat("IID='", colIID, _
@@ -555,10 +567,10 @@ Public Class frmIchiran
                 colKINGAKU = "\" & pubModule.PTS.CKanmaI(retRows(0).Item("KINGAKU").ToString)
                 colTANKA = ""
             End If
-            Dim colTSAKI As String = _dtHYOSHI.Rows(Me.rowCnt).Item("TSAKI").ToString
-            Dim colDATE As String = _dtHYOSHI.Rows(Me.rowCnt).Item("MDATE").ToString
-            Dim colTANTO As String = _dtHYOSHI.Rows(Me.rowCnt).Item("MTANTO").ToString
-            Dim colNO As String = _dtHYOSHI.Rows(Me.rowCnt).Item("HYOUSHINO").ToString
+            Dim colTSAKI As String = Me._viewDT.Rows(Me.rowCnt).Item("TSAKI").ToString
+            Dim colDATE As String = Me._viewDT.Rows(Me.rowCnt).Item("MDATE").ToString
+            Dim colTANTO As String = Me._viewDT.Rows(Me.rowCnt).Item("MTANTO").ToString
+            Dim colNO As String = Me._viewDT.Rows(Me.rowCnt).Item("HYOUSHINO").ToString
             ' A person value of the form "code:name" prints only the part after the first colon; a
             ' value without a colon prints as it is.
             If colTANTO.Split(":"c).Length > 1 Then _
@@ -602,10 +614,9 @@ Public Class frmIchiran
             row_Top += 25
 
             Me.rowCnt += 1
-            ' Detail rows come from _dtHYOSHI in query order (MDATE, KENMEIID), so the page end is
-            ' tested against _dtHYOSHI; _viewDT only decides in prtIchiran whether the job starts
-            ' at all.
-            If Me.rowCnt > Me._dtHYOSHI.Rows.Count - 1 Then
+            ' Detail rows come from _viewDT in its sorted order (HYOUSHINO, MDATE, KENMEIID), so
+            ' the page end is tested against _viewDT.
+            If Me.rowCnt > Me._viewDT.Rows.Count - 1 Then
                 e.HasMorePages = False
                 Exit For
             End If
