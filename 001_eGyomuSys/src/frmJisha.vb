@@ -132,10 +132,14 @@ Public Class frmJisha
 
         End If
         If System.IO.File.Exists(txtImgPath1.Text) Then
-            PictureBox1.Image = Image.FromFile(txtImgPath1.Text)
+            Using img As Image = Image.FromFile(txtImgPath1.Text)
+                PictureBox1.Image = New Bitmap(img)
+            End Using
         End If
         If System.IO.File.Exists(txtImgPath2.Text) Then
-            PictureBox2.Image = Image.FromFile(txtImgPath2.Text)
+            Using img As Image = Image.FromFile(txtImgPath2.Text)
+                PictureBox2.Image = New Bitmap(img)
+            End Using
         End If
 
         Me.Refresh()
@@ -231,6 +235,7 @@ Public Class frmJisha
         End If
 
         sSqlCmd = "SELECT KINMUTIME WHERE IID='001'"
+        SQL_W = ""
         dt = pubModule.QueryDTData(sSqlCmd, sMsg)
 
             If dt.Rows.Count > 0 Then
@@ -268,9 +273,9 @@ Public Class frmJisha
 
         If sMsg <> "OK" Then
             pubModule.PTS.ShowMsg(0, sMsg, "", "", "")
+        Else
+            pubModule.PTS.ShowMsg(6, "データ登録完了です。", "", "", "")
         End If
-
-        pubModule.PTS.ShowMsg(6, "データ登録完了です。", "", "", "")
 
         sSqlCmd = "SELECT JISHAM WHERE IID='001'"
         pubModule._dtJISHA = pubModule.QueryDTData(sSqlCmd, sMsg)
