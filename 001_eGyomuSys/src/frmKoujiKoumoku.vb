@@ -341,13 +341,17 @@ Public Class frmKoujiKoumoku
         Else
         End If
 
-        ' An overwrite keeps the original INDATE. The record is found by the AUTONO that the SEL
-        ' button left in lblAUTONO.
+        ' An overwrite keeps the original INDATE, AUTONO and parent ID. The record is found by the
+        ' selected item ID.
         If EXEC_BOOL = True Then
             '更新の場合
             '元の発注日を取得
-            drr = _dtKoumoku.Select("AUTONO=" & AUTONO)
+            drr = _dtKoumoku.Select("IID='" & iID.Replace("'", "''") & "'")
+            AUTONO = drr(0)("AUTONO").ToString
             INDATE = drr(0)("INDATE").ToString
+            sOYAID = drr(0)("OYAID").ToString
+        Else
+            AUTONO = ""
         End If
 
         Dim sql As String = ""
@@ -834,8 +838,7 @@ Public Class frmKoujiKoumoku
     End Sub
    
     Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
-        ' Only button columns react, and header clicks (row -1) are ignored. AUTONO is kept in
-        ' lblAUTONO for a later overwrite.
+        ' Only button columns react, and header clicks (row -1) are ignored.
         If (TypeOf DataGridView1.Columns(e.ColumnIndex) Is DataGridViewButtonColumn) AndAlso e.RowIndex <> -1 Then
             Call clsCTrl()
             Dim AUTONO As String = ""
