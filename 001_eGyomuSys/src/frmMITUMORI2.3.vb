@@ -397,9 +397,9 @@ Partial Public Class frmMITUMORI2
     End Sub
 
     Private Sub btnListAdd_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnListAdd.Click
-        ' With nothing selected the ID stays "-", so the empty check below stops only an item
-        ' whose ID part is blank.
-        Dim taniKojiKoumokuID As String = "-"
+        ' With nothing selected the ID stays empty, so the empty check below stops the add, as it
+        ' does for an item whose ID part is blank.
+        Dim taniKojiKoumokuID As String = ""
         If ComboBox1.SelectedIndex >= 0 Then
             taniKojiKoumokuID = ComboBox1.SelectedItem.ToString().Split(":"c).GetValue(0)
         End If
