@@ -139,6 +139,7 @@ Partial Public Class frmMITUMORI2
 
         lblROOTNO.Text = ROOTNO
         lblBUNRUICD.Text = BUNRUICD
+        cmbTANI.SelectedIndex = 0
 
         '単位
 		For Idx = 0 To cmbTANI.Items.Count - 1
@@ -219,7 +220,7 @@ Partial Public Class frmMITUMORI2
                 ROOT = cmbBunrui1.SelectedItem.ToString.Split(CType(":", Char())).GetValue(0).ToString
             End If
 
-            If cmbBunrui1.SelectedIndex >= 0 Then
+            If cmbBUNRUI2.SelectedIndex >= 0 Then
                 ' The code is built as "sub(root)", for example "12(3)". The label fallback below
                 ' holds the bare code without the root part.
                 BUNRUICD = cmbBUNRUI2.SelectedItem.ToString.Split(CType(":", Char())).GetValue(0).ToString + "(" + ROOT + ")"
@@ -499,7 +500,7 @@ Partial Public Class frmMITUMORI2
             fs.ZMASTER_RNAME = DR(0).Item("OYANAME").ToString
         End If
 
-        DR = _dtBUNRUI.Select("BUNRUICD='" & lblBUNRUICD.Text & "'", "")
+        DR = _dtBUNRUI.Select("OYAID='" & lblROOTNO.Text.Replace("'", "''") & "' AND BUNRUICD='" & lblBUNRUICD.Text & "'", "")
         If DR.Length > 0 Then
             fs.ZMASTER_BNAME = DR(0).Item("NAMAE").ToString
         End If
