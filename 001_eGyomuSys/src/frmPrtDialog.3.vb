@@ -421,7 +421,9 @@ Partial Public Class frmPrtDialog
                         If fontSIZE <= 0 Then
                             fontSIZE = 0.5
                         End If
-                        e.Graphics.DrawLine(New Pen(System.Drawing.Color.Black, fontSIZE), x, y, w, h)     '線
+                        Using linePen As New Pen(System.Drawing.Color.Black, fontSIZE)
+                            e.Graphics.DrawLine(linePen, x, y, w, h)     '線
+                        End Using
                     Case Else
 
                         ' The length check guards Substring(0, 3). Any text beginning with "IMG"
@@ -431,8 +433,10 @@ Partial Public Class frmPrtDialog
 
                                 ' The path is the part after "IMG/", resolved against the current
                                 ' directory. A missing file draws nothing and raises no error.
-                                If IO.File.Exists(CStr(MOJI.Split("/"c).GetValue(1))) Then
-                                    e.Graphics.DrawImage(System.Drawing.Image.FromFile(CStr(MOJI.Split("/"c).GetValue(1))), x, y, w, h)    '印影
+                                If IO.File.Exists(MOJI.Substring(MOJI.IndexOf("/"c) + 1)) Then
+                                    Using sealImg As System.Drawing.Image = System.Drawing.Image.FromFile(MOJI.Substring(MOJI.IndexOf("/"c) + 1))
+                                        e.Graphics.DrawImage(sealImg, x, y, w, h)    '印影
+                                    End Using
                                 End If
 
                             Else
