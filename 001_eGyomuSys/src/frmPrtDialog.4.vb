@@ -98,14 +98,18 @@ Partial Public Class frmPrtDialog
 
                 Case "LINE"
                     ' W and H are the end point of the line here, not a size.
-                    e.Graphics.DrawLine(New Pen(Color.Black, 0.5), Sx, Sy, W, H)
+                    Using linePen As New Pen(Color.Black, 0.5)
+                        e.Graphics.DrawLine(linePen, Sx, Sy, W, H)
+                    End Using
 
                 Case Else
                     If strMOJI.Length > 2 Then
-                        If strMOJI.Substring(0, 3) = "IMG" Then
+                        If strMOJI.Substring(0, 3) = "IMG" AndAlso strMOJI.IndexOf("/"c) >= 0 Then
                             ' The path is the text after the first "/": "IMG/a.png" draws a.png
                             ' scaled to W×H.
-                            e.Graphics.DrawImage(Image.FromFile(CStr(strMOJI.Split("/"c).GetValue(1))), Sx, Sy, W, H)
+                            Using img As Image = Image.FromFile(strMOJI.Substring(strMOJI.IndexOf("/"c) + 1))
+                                e.Graphics.DrawImage(img, Sx, Sy, W, H)
+                            End Using
                         Else
                             PrintString(e, strMOJI, tate, yoko, Sx, Sy, W, H, FS, FT, False, "ＭＳ Ｐ明朝")
                         End If
