@@ -94,15 +94,18 @@ Partial Public Class frmPrtDialog
             Select Case MOJI
                 Case "LINE"
                     ' For LINE, W and H are the end point of the line, not a width and height.
-                    e.Graphics.DrawLine(New Pen(Color.Black, 0.5), X, Y, W, H) '印刷実行
+                    Using linePen As New Pen(Color.Black, 0.5)
+                        e.Graphics.DrawLine(linePen, X, Y, W, H) '印刷実行
+                    End Using
                 Case Else
                     ' Text shorter than three characters goes straight to text, because
                     ' Substring(0, 3) needs at least three.
                     If MOJI.Length > 2 Then
-                        If MOJI.Substring(0, 3) = "IMG" Then
-                            ' The image path is the part after the first "/", so the path itself
-                            ' cannot contain "/".
-                            e.Graphics.DrawImage(System.Drawing.Image.FromFile(MOJI.Split("/").GetValue(1)), X, Y, W, H)  '印刷実行
+                        If MOJI.Substring(0, 3) = "IMG" AndAlso MOJI.IndexOf("/"c) >= 0 Then
+                            ' The image path is the part after the first "/".
+                            Using img As System.Drawing.Image = System.Drawing.Image.FromFile(MOJI.Substring(MOJI.IndexOf("/"c) + 1))
+                                e.Graphics.DrawImage(img, X, Y, W, H)  '印刷実行
+                            End Using
                         Else
                             PrintString(e, MOJI, PY, PX, X, Y, W, H, FontSize, Style, False, "ＭＳ Ｐ明朝") '印刷実行
                         End If
@@ -152,7 +155,10 @@ Partial Public Class frmPrtDialog
 
                         SetName = ""
                         Setsubi = ""
-                        If _dtKoujiKoumoku.Rows.Count = 0 Then Exit Select
+                        If _dtKoujiKoumoku.Rows.Count = 0 Then
+                            e.HasMorePages = False
+                            Exit Sub
+                        End If
 
 
                         ' A row with OYAID is a sub-item. It is numbered by KN2 under the current
@@ -420,7 +426,7 @@ Partial Public Class frmPrtDialog
                                 fsChange = -4
                             End If
 
-                            PrintString(e, SetKIKAKU2, StringAlignment.Near, StringAlignment.Near, 342, Wx + fsChange, 230, 25, 9, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
+                            PrintString(e, SetKIKAKU2, StringAlignment.Near, StringAlignment.Near, 342, Wx + fsChange, 230, 25, setFS, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
 
                             PrintString(e, SetSURYO2, StringAlignment.Center, StringAlignment.Far, 562, Wx, 98, 20, 10, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
                             PrintString(e, SetTANI2, StringAlignment.Center, StringAlignment.Center, 662, Wx, 80, 20, 10, FontStyle.Regular, False, "ＭＳ Ｐ明朝")
