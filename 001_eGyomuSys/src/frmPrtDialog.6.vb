@@ -93,14 +93,11 @@ Partial Public Class frmPrtDialog
                 .CenterHorizontally = True  '水平方向の位置をページの中央位置に
             End With
 
-            ' Stops at the first zero height, so a column width whose index is past the last row
-            ' height is never applied.
             For i = 0 To 99
-                If RowHeights(i) = 0 Then
-                    Exit For
+                If RowHeights(i) > 0 Then
+                    '行指定
+                    sheet.Rows(i + 1).Rowheight = RowHeights(i)
                 End If
-                '行指定
-                sheet.Rows(i + 1).Rowheight = RowHeights(i)
 
                 If ColWidths(i) > 0 Then
                     '列指定
@@ -247,6 +244,13 @@ Partial Public Class frmPrtDialog
 
                 ' BETU rows take no sheet row and are left out of the total.
                 If MODE = "BETU" Then
+                    If r >= _dtKoujiKoumoku.Rows.Count() - 1 Then
+                        If (iRowLast - 22) Mod 26 = 0 Then
+                            iRowLast = iRowLast + 5
+                        End If
+                        Font_making("合    　 計", "ＭＳ Ｐ明朝", 12, iRowLast + 2, 2, True, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                        Font_making(" " & pubModule.PTS.CKanmaI(Gokei), "ＭＳ Ｐゴシック", 12, iRowLast + 2, 6, True, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+                    End If
                 Else
                     ' CDbl throws on an empty or non-numeric KINGAKU.
                     Gokei = Gokei + CDbl(KINGAKU)
@@ -286,7 +290,7 @@ Partial Public Class frmPrtDialog
                         ' With the last item on row 21, the total would land on row 24 and clash
                         ' with the company name. Moving 5 rows puts it on row 29, the third row of
                         ' the next page.
-                        If iRowLast = 22 Then
+                        If (iRowLast - 22) Mod 26 = 0 Then
                             iRowLast = iRowLast + 5
                         End If
                         Font_making("合    　 計", "ＭＳ Ｐ明朝", 12, iRowLast + 2, 2, True, Excel.Constants.xlCenter, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
@@ -295,7 +299,7 @@ Partial Public Class frmPrtDialog
                     Else
                         ' Row 23 means the item area of page 1 is full. Adding 6 gives 29, the
                         ' first item row of the second page block.
-                        If iRowLast Mod 23 = 0 Then
+                        If (iRowLast - 23) Mod 26 = 0 Then
                             iRowLast = iRowLast + 6
                         End If
                     End If
