@@ -37,10 +37,11 @@ Partial Public Class frmPrtDialog
         Dim wSumRow As Integer
         Dim wMod As Integer
 
-        ' Each item row is budgeted at two sheet rows and each detail row at one, against 20 data
-        ' rows per page. For example, 5 items and 35 details give 45 rows, which is 2 full pages
-        ' with a remainder of 5, so 3 pages.
-        wSumRow = _dtShosai.Rows.Count + _dtKoujiKoumoku.Rows.Count * 2
+        ' Each item row is budgeted at three sheet rows (a blank line, its name and its subtotal),
+        ' a sub-item row, which has no blank line, at two, each detail row at one, and two more for
+        ' the closing total, against 20 data rows per page. For example, 5 items and 35 details give
+        ' 52 rows, which is 2 full pages with a remainder of 12, so 3 pages.
+        wSumRow = _dtShosai.Rows.Count + _dtKoujiKoumoku.Rows.Count * 3 - _dtKoujiKoumoku.Select("OYAID<>''").Length + 2
         wMod = wSumRow Mod 20
         TANI_COUNT = CInt((wSumRow - wMod) / 20)
 
@@ -53,8 +54,8 @@ Partial Public Class frmPrtDialog
         End If
 
         ' A remainder of exactly 19 adds one more page on top of the rounding up. For example, 39
-        ' rows give 1 + 1 + 1 = 3 pages. With no rows at all, TANI_COUNT stays 0 and no page is
-        ' copied.
+        ' rows give 1 + 1 + 1 = 3 pages. With no rows at all, only the closing total rows count,
+        ' so TANI_COUNT is 1 and no page is copied.
         If wMod = 19 Then
             TANI_COUNT = TANI_COUNT + 1
         End If
@@ -100,11 +101,8 @@ Partial Public Class frmPrtDialog
             End With
             ' 20060301 18768 金抜設計書を作成する時のチェックを追加 -------------------- START --------------------------
             For i = 0 To 99
-                ' Sizing stops at the first zero row height. Column widths at or after that index
-                ' are never applied, even when they are set.
-                If TANI_Height(i) = 0 Then
-                    Exit For
-                Else
+                ' Zero row heights and zero column widths are skipped; the others are applied.
+                If TANI_Height(i) > 0 Then
                     SetDT.Rows(i + 1, ).Rowheight = TANI_Height(i)
                 End If
 
