@@ -38,6 +38,7 @@ Public Class frmSS
 
     Private Sub frmSS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Me.txtNAME.Text = _pStrExpr
+        Me.txtKIKAKU.Text = _pstrKIKAKU
         Me.Button1.PerformClick()
 
     End Sub
@@ -48,6 +49,7 @@ Public Class frmSS
 
                 Case "SEL"
                     '選択クリック
+                    dtRET.Rows.Clear()
                     dtRET.Columns.Clear()
                     dtRET.Columns.Add("IID")
                     dtRET.Columns.Add("NAMAE")
@@ -219,6 +221,7 @@ Public Class frmSS
             PTS.GridBind(dt_grid, Me.DataGridView1, strHeader, True, True, strHeaderNo, False, False, True)
 
         Catch ex As Exception
+            PTS.ShowMsg(5, ex.Message, "検索処理エラー", "", "")
         End Try
 
     End Sub
