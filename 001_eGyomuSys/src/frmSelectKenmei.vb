@@ -231,6 +231,7 @@ Public Class frmSelectKenmei
             End If
             '見積担当者選択時の検査処理
             If tanto <> "-" Then
+                Dim tantoOK As Boolean = True
                 ' As above, an empty cover table leaves the estimator filter unapplied.
                 If _dtHyoshi.Rows.Count > 0 Then
                     hDr = _dtHyoshi.Select("KENMEIID='" & dID &
@@ -238,14 +239,15 @@ Public Class frmSelectKenmei
                                        "' AND MTANTO='" & tanto & "'")
                     If hDr.Length > 0 Then
                         '引き続き候補として検査する
-                        isOK = True
+                        tantoOK = True
                     Else
-                        isOK = False
+                        tantoOK = False
                         '該当無し
                     End If
                 End If
                 '上記表示（見積書）データで検査しても該当ならば、件名担当者にも該当はある
-                If tanto = _dtKenmei.Rows(j).Item("SHAIN").ToString Then isOK = True
+                If tanto = _dtKenmei.Rows(j).Item("SHAIN").ToString Then tantoOK = True
+                If Not tantoOK Then isOK = False
             End If
             '物件名称ﾌﾘｶﾞﾅ入力選択時の検査処理
             If furi <> "" Then
@@ -253,7 +255,6 @@ Public Class frmSelectKenmei
                 ' half-width katakana.
                 If _dtKenmei.Rows(j).Item("FURIGANA").ToString.StartsWith(furi) Then
                     '引き続き候補として検査する
-                    isOK = True
                 Else
                     isOK = False
                     '該当無し
