@@ -244,11 +244,11 @@ Public Class frmTanka
             End If
 
             SQL &= " TANKATBL (ZID,NAMAE,KIKAKU,TANKA,SETUMEI) VALUES ("
-            SQL &= "'" & ZID & "',"
-            SQL &= "'" & NAMAE & "',"
-            SQL &= "'" & KIKAKU & "',"
-            SQL &= "'" & TANKA & "',"
-            SQL &= "'" & SETUMEI & "')"
+            SQL &= "'" & ZID.Replace("'", "''") & "',"
+            SQL &= "'" & NAMAE.Replace("'", "''") & "',"
+            SQL &= "'" & KIKAKU.Replace("'", "''") & "',"
+            SQL &= "'" & TANKA.Replace("'", "''") & "',"
+            SQL &= "'" & SETUMEI.Replace("'", "''") & "')"
             If SystemID > 0 Then SQL &= " WHERE AUTONO=" & SystemID
             dtWork = QueryDTData(SQL, ErrMsg)
             If ErrMsg <> "OK" Then
