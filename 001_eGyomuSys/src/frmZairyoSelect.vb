@@ -81,8 +81,8 @@ Public Class frmZairyoSelect
         Dim frmADDDAIBUNRUI As New frmAdd_OYA
         '小分類リストの選択行をフォームに渡す
         If dgLAST.Rows.Count > 0 AndAlso dgLAST.SelectedRows.Count > 0 Then
-            frmADDDAIBUNRUI.BUNRUINO = dgBUNRUI2.Rows(0).Cells("SID").Value
-            frmADDDAIBUNRUI.ROOTNO = dgLAST.Rows(dgLAST.SelectedRows(0).Index).Cells("ROOTNO").Value
+            frmADDDAIBUNRUI.BUNRUINO = txtBUNRUINO.Text
+            frmADDDAIBUNRUI.ROOTNO = txtROOTNO.Text
             frmADDDAIBUNRUI.SHOSAINO = ""
         Else
             If dgBUNRUI2.Rows.Count > 0 Then
@@ -93,6 +93,7 @@ Public Class frmZairyoSelect
         End If
         'フォームを表示
         frmADDDAIBUNRUI.ShowDialog()
+        frmADDDAIBUNRUI.Dispose()
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBUNRUI2.Click
@@ -110,6 +111,7 @@ Public Class frmZairyoSelect
         End If
         'フォームを表示
         frmADDDAIBUNRUI.ShowDialog()
+        frmADDDAIBUNRUI.Dispose()
 
     End Sub
     Private Sub BindSBUNRUI(ByVal OYAID As String)
@@ -221,6 +223,7 @@ Public Class frmZairyoSelect
         frmADDDAIBUNRUI.SHOSAINO = ""
         'フォームを表示
         frmADDDAIBUNRUI.ShowDialog()
+        frmADDDAIBUNRUI.Dispose()
     End Sub
 
     Private Sub DataGridView1_CellContentClick(ByVal sender As System.Object, ByVal e As System.Windows.Forms.DataGridViewCellEventArgs) Handles DataGridView1.CellContentClick
