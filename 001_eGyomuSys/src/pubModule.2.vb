@@ -178,7 +178,7 @@ Partial Module pubModule
                     strTmpKingaku = GetTuikaTanka_Mitumori(MainDT, drHOJOMOTO(i), hMode, SURYOKETA, TANKAKETA)
                     ' Rows with the same name are merged into one summary row. For example, two
                     ' rows of 1200 and 300 show as 1500.
-                    dr2 = dtSYUKEI.Select("NAMAE='" & drHOJOMOTO(i)("NAMAE").ToString & "'")
+                    dr2 = dtSYUKEI.Select("NAMAE='" & drHOJOMOTO(i)("NAMAE").ToString.Replace("'", "''") & "'")
                     If dr2.Length = 0 Then
                         drADD = dtSYUKEI.NewRow
                         drADD("NAMAE") = drHOJOMOTO(i)("NAMAE").ToString
@@ -224,8 +224,8 @@ Partial Module pubModule
         End If
 
         If bUpdate = True Then
-            ' An existing row is matched by TMPNO, not by AUTONO, and the first match wins.
-            Dim drU() As DataRow = MainDT.Select("TMPNO='" & TMPNO & "'")
+            ' An existing row is matched by AUTONO.
+            Dim drU() As DataRow = MainDT.Select("AUTONO=" & CInt(AUTONO))
             If drU.Length = 0 Then
                 dr = MainDT.NewRow
             Else
