@@ -211,6 +211,7 @@ Partial Friend Module pubModule
         Dim RTN As Boolean = False
 
         RTN = SubmitHojoTBL(dt)
+        Return RTN
     End Function
 
     '*****************************************************************************
@@ -485,6 +486,9 @@ Partial Friend Module pubModule
 
         strSQL = "SELECT " & _HOJO_DB & " WHERE " & strExpr & " ORDER BY AUTONO"
         WDt = QueryDTData(strSQL, ErrMSg)
+        If ErrMSg <> "OK" Then
+            Exit Sub
+        End If
 
         Dim drs() As DataRow
         If WDt.Columns.Count > 3 Then
