@@ -85,7 +85,7 @@ Partial Module pubModule
 
         'それぞれのモードにより　dtに移し変え
         '-------------------------------
-        dr = _dtHOJO.Select(WC & " AND (DELMARK IS NULL OR DELMARK<>'')", "AUTONO")
+        dr = _dtHOJO.Select("(" & WC & ") AND (DELMARK IS NULL OR DELMARK='')", "AUTONO")
 
         For i = 0 To dr.Length - 1
 
