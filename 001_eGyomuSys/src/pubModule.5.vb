@@ -62,7 +62,7 @@ Partial Module pubModule
         Dim rows() As DataRow
         Dim No As Integer
         Dim Cd As String
-        rows = dtKOUMOKU.Select("OYAID IS NULL OR OYAID ='' AND (DELMARK IS NULL OR DELMARK='')", "VIEWNO")
+        rows = dtKOUMOKU.Select("(OYAID IS NULL OR OYAID ='') AND (DELMARK IS NULL OR DELMARK='')", "VIEWNO")
         ' Roots must be added before children, because SetTreeView looks up a child's parent among
         ' the nodes already in the tree.
         Call SetTreeView(TreeView1, rows)
@@ -675,7 +675,7 @@ Partial Module pubModule
                             ' lump-sum line. For example, 3000 and 2000 become VIEWKINGAKU 5000,
                             ' VIEWTANKA 5000, SURYO 1.0, TANI 式. A name seen only once keeps its
                             ' own values.
-                            Dim rows2() As DataRow = _dtRet.Select("NAMAE='" & NAMAE & "' AND HOJOMODE<>'M' AND KID='" & CtlKID & "'")
+                            Dim rows2() As DataRow = _dtRet.Select("NAMAE='" & NAMAE.Replace("'", "''") & "' AND HOJOMODE<>'M' AND KID='" & CtlKID & "'")
                             If rows2.Length > 0 Then
                                 rows2(0).BeginEdit()
                                 rows2(0)("VIEWKINGAKU") = CDec(rows2(0)("VIEWKINGAKU").ToString()) + CDec(KINGAKU)
