@@ -98,6 +98,7 @@ Partial Module pubModule
                 If Not (aryKidList Is Nothing) AndAlso aryKidList.Length > 0 Then
 
                     VIEWNO = 1
+                    Dim doneRows As New ArrayList
 
                     For i = 0 To aryKidList.Length - 1
                         Dim bunjo As String = aryKidList(i)
@@ -111,14 +112,13 @@ Partial Module pubModule
                             ' Deleted rows match nothing here, so their place in the saved order
                             ' is skipped without using up a VIEWNO.
                             BukaRowList = dtMitu.Select(strWHERE & " AND (DELMARK IS NULL OR DELMARK='')")
-                            If BukaRowList.Length > 0 Then
+                            If BukaRowList.Length > 0 AndAlso Not doneRows.Contains(BukaRowList(0)) Then
                                 BukaRowList(0).Item("VIEWNO") = VIEWNO
                                 BukaRowList(0).Item("ROWNO") = VIEWNO
                                 newMitu.ImportRow(BukaRowList(0))
-                                ' Taking each ordered row out of dtMitu keeps the leftover query
-                                ' below from listing it again. When dtMitu was passed in, it is
-                                ' the caller's table, so the caller also sees these rows removed.
-                                dtMitu.Rows.Remove(BukaRowList(0))
+                                ' Remembering each ordered row keeps the leftover loop
+                                ' below from listing it again, without changing dtMitu's rows.
+                                doneRows.Add(BukaRowList(0))
                                 VIEWNO = VIEWNO + 1
                             End If
                         End If
@@ -128,6 +128,7 @@ Partial Module pubModule
                     BukaRowList = dtMitu.Select("KID='" & KID & "' AND (DELMARK IS NULL OR DELMARK='') AND ROWNO<>'99999'")
                     For i = 0 To BukaRowList.Length - 1
                         'DELされている物は対象外とする
+                        If doneRows.Contains(BukaRowList(i)) Then Continue For
                         BukaRowList(i).Item("VIEWNO") = VIEWNO
                         BukaRowList(i).Item("ROWNO") = VIEWNO
                         newMitu.ImportRow(BukaRowList(i))
@@ -244,7 +245,7 @@ Partial Module pubModule
 
         '工事の時
         If (bunruiCD.Substring(0, 2) = "90" Or _
-            bunruiCD.Substring(0, 2) = "99") And _
+            bunruiCD.Substring(0, 2) = "99") AndAlso rootNo.Length >= 2 AndAlso _
            (rootNo.Substring(0, 2) = "90" Or _
             rootNo.Substring(0, 2) = "99") Then
 
