@@ -222,8 +222,8 @@ Partial Friend Module pubModule
             If U_Total IsNot Nothing Then U_Total = du.ToString("#,##0")
             If G_Total IsNot Nothing Then G_Total = dh.ToString("#,##0")
 
-            ' BunruiCD lives outside the loops and is set only in the major pass. The minor pass
-            ' for the same row therefore falls back to that row's major code when naming.
+            ' BunruiCD lives outside the loops and is set in each pass: the major code in the
+            ' major pass and the class code in the minor pass, for naming.
             Dim BunruiCD As String = "", BunruiNM As String = ""
 
             For j As Integer = 0 To dtGroup.Rows.Count - 1
@@ -268,6 +268,7 @@ Partial Friend Module pubModule
                             W_key2 = "ROOTNO='" & strWJ & "' AND BUNRUICD='" & strWB & "'"
                             dtWork = dtSub
                             strNM = "NAMAE"
+                            BunruiCD = strWB
                     End Select
                     ' _dtBUNRUI must be loaded before this is called. If it is Nothing, Select
                     ' throws and the Catch ends the grouping.
