@@ -161,9 +161,12 @@ Partial Module pubModule
         Dim dt As New DataTable
         Dim WRDR As DataRow
         Dim wds2() As DataRow
-        ' The refresh first drops cached rows for this ROOTNO and BUNRUICD, so rows deleted on the
-        ' server leave the cache. Without it, only returned rows are replaced.
-        If isRefre Then
+        ' Unlike GetMasterDATA_ID, this always queries the server.
+        strWF1 = "SELECT " & _Master_DB & " WHERE ROOTNO='" & ROOTNO.Replace("'", "''") & "' AND BUNRUICD='" & BUNRUICD.Replace("'", "''") & "' ORDER BY MID"
+        dt = QueryDTData(strWF1, strMes)
+        ' A successful refresh first drops cached rows for this ROOTNO and BUNRUICD, so rows deleted
+        ' on the server leave the cache. Without it, only returned rows are replaced.
+        If isRefre AndAlso strMes = "OK" Then
             If _dtMASTER IsNot Nothing AndAlso _dtMASTER.Rows.Count > 0 Then
                 wds2 = _dtMASTER.Select("ROOTNO='" & ROOTNO.Replace("'", "''") & "' AND BUNRUICD='" & BUNRUICD.Replace("'", "''") & "'")
                 For i = 0 To wds2.Length - 1
@@ -171,10 +174,6 @@ Partial Module pubModule
                 Next
             End If
         End If
-
-        ' Unlike GetMasterDATA_ID, this always queries the server.
-        strWF1 = "SELECT " & _Master_DB & " WHERE ROOTNO='" & ROOTNO.Replace("'", "''") & "' AND BUNRUICD='" & BUNRUICD.Replace("'", "''") & "' ORDER BY MID"
-        dt = QueryDTData(strWF1, strMes)
 
         For i = 0 To dt.Rows.Count - 1
             If _dtMASTER.Rows.Count > 0 Then
@@ -311,8 +310,7 @@ Partial Module pubModule
                     dt.Rows.Remove(wDr(0))
                 Else
                     If strWORKS(0) = "SELECT" Then
-                        errMes = wDr(0)("SYSMES").ToString
-                        dt.Rows.Remove(wDr(0))
+                        errMes = ""
                     End If
                 End If
             End If
@@ -374,13 +372,13 @@ Partial Module pubModule
     Public Sub PrintString(ByVal e As System.Drawing.Printing.PrintPageEventArgs, ByVal str As String, ByVal pointX As StringAlignment, ByVal pointY As StringAlignment, ByVal x As Integer, ByVal y As Integer, ByVal Px As Integer, ByVal Py As Integer, ByVal FontSize As Integer, Optional ByVal FontType As FontStyle = FontStyle.Regular, Optional ByVal isWARI As Boolean = False, Optional ByVal FontName As String = "ＭＳ Ｐ明朝")
         Dim rectangleTest As RectangleF = New System.Drawing.RectangleF(x, y, Px, Py)
 
+        If str Is Nothing Then Exit Sub
         Dim stringFormatTest As StringFormat = New System.Drawing.StringFormat()
         Dim blackBrushTest As SolidBrush = New System.Drawing.SolidBrush(System.Drawing.Color.Black)
         Dim FontTest As New System.Drawing.Font(FontName, FontSize, FontType)
         ' pointX sets the vertical alignment and pointY the horizontal one.
         stringFormatTest.LineAlignment = pointX
         stringFormatTest.Alignment = pointY
-        If str Is Nothing Then Exit Sub
 
         ' Each character gets an equal slot. For example, Px=100 with 4 characters gives 25 each.
         ' Character i starts at x+25*i and may use the remaining width. An empty string draws
