@@ -99,6 +99,9 @@ Public Class IO_Class
                     Rcv_Data = CByte(rcvPort.ReadByte())
                     ' End bytes are stored before they are checked, so they appear in RcvData;
                     ' start bytes do not.
+                    If BUFIDX > RcvBUFF.Length - 1 Then
+                        ReDim Preserve RcvBUFF(RcvBUFF.Length * 2 - 1)
+                    End If
                     RcvBUFF(BUFIDX) = Rcv_Data
                     BUFIDX += 1
 
@@ -128,9 +131,9 @@ Public Class IO_Class
                     End If
 
                 End While
-                ' Trim the 1025-slot buffer to the bytes actually read.
+                ' Trim the buffer to the bytes actually read.
                 ReDim Preserve RcvBUFF(BUFIDX - 1)
-                strDATA = System.Text.Encoding.ASCII.GetString(RcvBUFF)
+                strDATA = System.Text.Encoding.GetEncoding("Shift_JIS").GetString(RcvBUFF)
                 _RCVDATA = strDATA
             End If
 
