@@ -252,9 +252,9 @@ Partial Public Class PTSClass
                         For Each child As Object In xmlDoc.ChildNodes
                             Try
                                 ' A child of the root that is not an element, such as a comment,
-                                ' fails the cast here. The empty Catch then drops the remaining
-                                ' groups of that node.
-                                For Each child2 As XmlElement In child.ChildNodes
+                                ' is skipped.
+                                For Each child2 As XmlNode In child.ChildNodes
+                                    If Not TypeOf child2 Is XmlElement Then Continue For
                                     For Each child3 As Object In child2.ChildNodes
                                         ' Text and comment nodes inside a group are skipped, so
                                         ' they do not become rows.
@@ -314,7 +314,8 @@ Partial Public Class PTSClass
         Dim oldUpdateProPatch As String = appPath & "\patchupdate.exetmp"
         Dim tmpMirolixCls As String = appPath & "\valnorix.tmp"
 
-        ' Default result code. It stays at 100 unless the updater runs or starting it throws.
+        ' Default result code. It is replaced by the updater's exit code, or by 10 when the
+        ' updater is missing or cannot be started.
         Dim pErLev As Integer = 100
 
         Dim cmdLine As String = aUpdateProPatch
@@ -440,6 +441,8 @@ PG_Update:
 
                 ps.Close()
                 ps.Dispose()
+            Else
+                pErLev = 10
             End If
         Catch ex As System.Exception
             aErrFlg = "ERR"
@@ -833,11 +836,11 @@ PG_Update:
         Else
             YMD = YMD.Replace("/", "")
             If IsNumeric(YMD) Then
-                ' CInt drops leading zeros, and the result is padded back to four digits. "12/5"
-                ' becomes 0125, that is month 01 day 25. "010315" becomes 10315 and takes only
-                ' three leading digits from today.
+                ' CInt drops leading zeros, and the result is padded back to four digits, or to
+                ' the number of digits typed when longer. "12/5" becomes 0125, that is month 01
+                ' day 25. "010315" keeps all six digits and takes two leading digits from today.
                 Dim tmpI As Integer = CInt(YMD)
-                YearMonth = tmpI.ToString("0000")
+                YearMonth = tmpI.ToString(New String("0"c, Math.Max(4, YMD.Length)))
             Else
                 YearMonth = YMD
             End If
@@ -1092,8 +1095,8 @@ PG_Update:
     End Sub
 
     ''' <summary>
-    ''' Replaces the file with an empty SETTEI root, removing every setting. Errors are dropped
-    ''' without a message. When the file is neither cached nor on disk, nothing is written.
+    ''' Replaces the file with an empty SETTEI root, removing every setting. Errors are shown
+    ''' in a message. When the file is neither cached nor on disk, nothing is written.
     ''' </summary>
     Public Sub DelPARAM(Optional ByVal XmlFile As String = "")
 
@@ -1151,6 +1154,7 @@ PG_Update:
             System.IO.File.Copy(tmpXmlFile, XmlFile, True)
 
         Catch ex As Exception
+            ShowMsg(MsgType.FreeError, "XMLファイルを保存出来ませんでした。内容が最新でない可能性があります。確認して下さい。" & vbCrLf & ex.ToString, "設定ファイル保存エラー")
         Finally
 
             If settingWriter Is Nothing OrElse settingWriter.WriteState = WriteState.Closed Then
@@ -1425,7 +1429,7 @@ PG_Update:
 
 
                     ' Without DataPName, the source column is taken by position Jcnt in dt.
-                    If Jcnt <= dt.Columns.Count Then
+                    If Jcnt < dt.Columns.Count OrElse (Jcnt = dt.Columns.Count AndAlso DataPName IsNot Nothing AndAlso DataPName(Jcnt) IsNot Nothing) Then
 
                         If DataPName Is Nothing OrElse DataPName(Jcnt) Is Nothing Then
 
@@ -1740,7 +1744,7 @@ PG_Update:
             End If
 
             InitCtrl()
-            GET_Settei = True
+            GET_Settei = (Mes = "")
 
         Catch ex As Exception
             AppendText("設定ファイル読み込みエラーです！" & vbCrLf & ex.Message)
@@ -2007,11 +2011,12 @@ PG_Update:
 
                 For Each child As Object In xmlDoc.ChildNodes
                     Try
-                        For Each child2 As XmlElement In child.ChildNodes
-                            ' Unlike Init, every node inside a group is cast to XmlElement. A
-                            ' group holding text or a comment throws here, and the empty Catch
-                            ' drops the remaining groups of the root.
-                            For Each child3 As XmlElement In child2.ChildNodes
+                        ' As in Init, nodes that are not elements, such as text or comments,
+                        ' are skipped.
+                        For Each child2 As XmlNode In child.ChildNodes
+                            If Not TypeOf child2 Is XmlElement Then Continue For
+                            For Each child3 As XmlNode In child2.ChildNodes
+                                If Not TypeOf child3 Is XmlElement Then Continue For
 
                                 Wrow = DT.NewRow
                                 Wrow("OYA") = child2.Name
@@ -2448,8 +2453,8 @@ PG_Update:
 
     ''' <summary>
     ''' Sets a text box from any thread. A box whose Name equals the log box's Name is appended to
-    ''' through AppendText instead of replaced. Does nothing without a form. All errors, including
-    ''' an unset log box, are dropped.
+    ''' through AppendText instead of replaced. Does nothing without a form. All errors are
+    ''' dropped.
     ''' </summary>
     Public Sub SetText999(ByVal [text] As String, ByVal txtBOX As TextBox)
         If _frm Is Nothing Then Exit Sub
@@ -2457,7 +2462,7 @@ PG_Update:
             If txtBOX.InvokeRequired Then
                 _frm.Invoke(TextBox999, New Object() {[text], txtBOX})
             Else
-                If txtBOX.Name = txtLog.Name Then
+                If txtLog IsNot Nothing AndAlso txtBOX.Name = txtLog.Name Then
                     AppendText([text])
                 Else
                     txtBOX.Text = [text]
@@ -2652,10 +2657,9 @@ PG_Update:
 
             For i = 0 To Name.Length - 1
 
-                ' A container whose name does not start with the current prefix is searched with
-                ' all prefixes. The remaining prefixes are not then tested on the container
-                ' itself.
-                If wc.Controls.Count > 0 AndAlso Not wc.Name.ToLower.StartsWith(Name(i).ToLower, StringComparison.Ordinal) Then
+                ' A container whose name starts with none of the prefixes is searched with all
+                ' prefixes.
+                If wc.Controls.Count > 0 AndAlso Not StartsWithAnyPrefix(wc.Name, Name) Then
                     Rcntrol = InitSetteiData(ctrlName, wc)
                     Exit For
                 End If
@@ -2673,6 +2677,13 @@ PG_Update:
         Next
         Return Rcntrol
 
+    End Function
+
+    Private Function StartsWithAnyPrefix(ByVal ctrlName As String, ByVal prefixes() As String) As Boolean
+        For Each p As String In prefixes
+            If ctrlName.ToLower.StartsWith(p.ToLower, StringComparison.Ordinal) Then Return True
+        Next
+        Return False
     End Function
 
 End Class
