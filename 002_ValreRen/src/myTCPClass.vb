@@ -131,12 +131,16 @@ Public Class myTCPClass
     Public Sub ListenStart()
         If ListnerBlock Then Exit Sub
         ListnerBlock = True
-        Dim addr As System.Net.IPAddress = System.Net.IPAddress.Parse(SVRIP)
-        If Listener Is Nothing Then
-            Listener = New System.Net.Sockets.TcpListener(addr, SVRPORT)
-            Listener.Start()
-        End If
-        ListnerBlock = False
+        Try
+            Dim addr As System.Net.IPAddress = System.Net.IPAddress.Parse(SVRIP)
+            If Listener Is Nothing Then
+                Dim lsn As New System.Net.Sockets.TcpListener(addr, SVRPORT)
+                lsn.Start()
+                Listener = lsn
+            End If
+        Finally
+            ListnerBlock = False
+        End Try
     End Sub
     ''' <summary>
     ''' Listener_Stop
@@ -219,6 +223,7 @@ Public Class myTCPClass
 
                 'CPU使用率１００％を避けるため
                 Thread.Sleep(10)
+                If Session(id).Client.Poll(0, SelectMode.SelectRead) AndAlso ns.DataAvailable = False Then Return "-1"
             End While
             isDataFind = True
 
@@ -295,7 +300,7 @@ Public Class myTCPClass
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function Send(ByVal [int] As Integer, ByVal data() As Byte) As Short
-        If Session([int]).Connected = False Then Return -1
+        If Session([int]) Is Nothing OrElse Session([int]).Connected = False Then Return -1
         __SendLock.AcquireWriterLock(-1)
         Dim ns As System.Net.Sockets.NetworkStream = Nothing
         Dim bw As System.IO.BinaryWriter = Nothing
@@ -370,7 +375,7 @@ Public Class myTCPClass
         Dim dt As New DataTable
         Dim par As Integer
 
-        If Session(id).Connected = False Then Return Nothing
+        If Session(id) Is Nothing OrElse Session(id).Connected = False Then Return Nothing
 
         __dtRecvLock.AcquireReaderLock(-1)
         Try
@@ -442,7 +447,7 @@ Public Class myTCPClass
                 Else
                     Dim ENF As Boolean = True
                     For rt As Integer = 0 To mem.Length - 1
-                        If mem(rt) <> resBytes(i - mem.Length + rt) Then
+                        If i < mem.Length OrElse mem(rt) <> resBytes(i - mem.Length + rt) Then
                             ENF = False
                             Exit For
                         End If
