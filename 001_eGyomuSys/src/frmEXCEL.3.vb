@@ -311,7 +311,7 @@ Partial Public Class frmEXCEL
             .Range("D7").Select()
             .Selection.NumberFormatLocal = "#,##0"
 
-            .Range("J16:J21").Select()
+            .Range("I16:I21").Select()
             .Selection.NumberFormatLocal = "#,##0"
 
 
