@@ -96,12 +96,9 @@ Partial Public Class frmEXCEL
 
             '■■■行高さ・幅セット
             For i = 0 To 99
-                ' A zero height ends the loop. Any widths listed after that point are never
-                ' applied.
-                If wKOUMOKU_HEIGHT(i) = 0 Then Exit For
-
                 ' Excel rows and columns are 1-based, so index i maps to row or column i+1.
-                oWorkSheet.Rows(i + 1).Rowheight = wKOUMOKU_HEIGHT(i)
+                ' A zero height leaves the row unchanged.
+                If wKOUMOKU_HEIGHT(i) > 0 Then oWorkSheet.Rows(i + 1).Rowheight = wKOUMOKU_HEIGHT(i)
 
                 '幅がゼロ以上ならばセット
                 If wKOUMOKU_WIDTH(i) > 0 Then
@@ -364,10 +361,9 @@ Partial Public Class frmEXCEL
                         Call Font_making(PTS.CKanmaDEC(suryos, tanka, PTSClass.MARUMEKETA.NORMAL, PTSClass.MARUME.UP),
                                         "ＭＳ Ｐゴシック", 14, currentRowShosai_S, 6, False, -4152, excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
-                        ' CInt rounds each amount to a whole number before adding it. 1234.5
-                        ' becomes 1234 and 1235.5 becomes 1236. A sum beyond the Integer range
-                        ' throws an OverflowException.
-                        sumKingaku = CInt(sumKingaku) + CInt(PTS.CKanmaDEC(suryos, tanka, PTSClass.MARUMEKETA.NORMAL, PTSClass.MARUME.UP))
+                        ' CLng rounds each amount to a whole number before adding it. 1234.5
+                        ' becomes 1234 and 1235.5 becomes 1236.
+                        sumKingaku = CLng(sumKingaku) + CLng(PTS.CKanmaDEC(suryos, tanka, PTSClass.MARUMEKETA.NORMAL, PTSClass.MARUME.UP))
                     Else
                         Call Font_making("-----", "ＭＳ Ｐゴシック", 14, currentRowShosai_S, 6, False, -4152, excel.XlUnderlineStyle.xlUnderlineStyleNone)
                     End If
@@ -391,7 +387,7 @@ Partial Public Class frmEXCEL
                     Call Font_making(" " & PTS.CKanmaI(sumKingaku), "ＭＳ Ｐゴシック", 14, currentRowShosai_S, 6, True, -4152, excel.XlUnderlineStyle.xlUnderlineStyleNone)
 
                     ' The grand total is the sum of the subtotals written on the sheet.
-                    CoujitotalA = CoujitotalA + CInt(sumKingaku)
+                    CoujitotalA = CoujitotalA + CLng(sumKingaku)
                 End If
             Next
 
