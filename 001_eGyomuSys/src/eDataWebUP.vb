@@ -148,7 +148,7 @@ Public Class eDataWebUP
         'レジストリのユーザー情報
         Dim regkey As Microsoft.Win32.RegistryKey = Microsoft.Win32.Registry.LocalMachine.OpenSubKey("SOFTWARE\ixvemex\patchUpdate")
         Dim val As Byte() = Nothing
-        If regkey IsNot Nothing Then val = DirectCast(regkey.GetValue("UID" & _PGID), Byte())
+        If regkey IsNot Nothing Then val = DirectCast(regkey.GetValue("UID" & _PGID), Byte()) : regkey.Close()
         If val Is Nothing Then
             PTS.ShowMsg(PTSClass.MsgType.FreeError, "ユーザー情報が登録されていません。", "処理エラー", "", "")
             Exit Sub
