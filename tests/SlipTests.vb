@@ -195,4 +195,48 @@ Public Class SlipTests
         End Try
     End Sub
 
+    '作業内容に ' があっても登録でき、更新の確認で「いいえ」なら登録完了と言わない
+    <Fact>
+    Public Sub GaichuNippo_RegistersQuotedName_CancelledUpdateIsNotReportedDone()
+        Dim frm = OpenGaichuNippo()
+        frm.txtNAME.Text = "O'Neil 配管" : frm.txtKINGAKU.Text = "5000"
+        Shown.Clear()
+        CallPrivate(frm, "btnADD_Click")
+        Dim dt As DataTable = Nothing
+        Exec("SELECT GNIPPO WHERE KENMEIID='G10'", dt)
+        Assert.Equal({"O'Neil 配管"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("NAMAE").ToString))
+        Assert.Contains("データ登録完了です。", Shown)
+
+        frm.lblAUTONO.Text = dt.Rows(0)("AUTONO").ToString : frm.chkUPDATE.Checked = True
+        Shown.Clear()
+        Answer = DialogResult.No
+        CallPrivate(frm, "btnADD_Click")
+        Answer = DialogResult.OK
+        Assert.DoesNotContain("データ登録完了です。", Shown)
+        Exec("DELETE GNIPPO WHERE KENMEIID='G10'")
+        frm.Close()
+    End Sub
+
+    '件名 ID を入れ直して Enter：分類の一覧はその件名の見積りから
+    <Fact>
+    Public Sub GaichuNippo_EnteredProjectLoadsItsCategories()
+        StartServer()
+        Exec("DELETE KENMEIM WHERE IID='G12'")
+        Exec("INSERT KENMEIM (IID,EDA,NAMAE) VALUES ('G12','01','別件名')")
+        GetMainDT("G12", "01")
+        Dim k As New MainData(AddMode.KOUJI, "G12", "01")
+        k.ZID = "K1" : k.NAMAE = "基礎工事" : k.KINGAKU = "3000" : k.TMPNO = "C"
+        Assert.Equal("OK", SetMainData(k, ""))
+        Dim m As New MainData(AddMode.MITUMORI, "G12", "01")
+        m.KID = "K1" : m.ZID = "Z1" : m.BUNRUICD = "0101" : m.ROOTNO = "01" : m.HOJOMODE = "M"
+        m.NAMAE = "PIPE-A" : m.SURYO = "2" : m.TANI = "m" : m.TANKA = "1500" : m.VIEWNO = "1" : m.ROWNO = "1" : m.SURYOR = "1" : m.URINER = "1"
+        Assert.Equal("OK", SetMainData(m, ""))
+        Exec("SELECT BUNRUI WHERE AUTONO>0", _dtBUNRUI)
+        Dim frm = OpenGaichuNippo()
+        frm.txtKenmeiID.Text = "G12"
+        PressEnter(frm.txtKenmeiID)
+        Assert.Contains(frm.cmbBUNRUI.Items.Cast(Of Object), Function(o) o.ToString.StartsWith("01:"))
+        frm.Close()
+    End Sub
+
 End Class
