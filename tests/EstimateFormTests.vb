@@ -165,4 +165,18 @@ Public Class EstimateFormTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub Mitumori_ReorderKeepsLinesInMainTable()
+        WriteEstimate("K18")
+        Dim m As New MainData(AddMode.MITUMORI, "K18", "01")
+        m.KID = "00" : m.ZID = "Z2" : m.BUNRUICD = "0101" : m.ROOTNO = "01" : m.HOJOMODE = "M"
+        m.NAMAE = "VVF 3C" : m.VIEWNO = "2" : m.ROWNO = "2"
+        Assert.Equal("OK", SetMainData(m, ""))
+        '上下移動と同じ呼び方：並べ替えた AUTONO の順で、画面の表をそのまま渡す
+        Dim dtMain As DataTable = BindMitumori("K18", "01", "00", Nothing, Nothing)
+        Dim junjo As New ArrayList(dtMain.Rows.Cast(Of DataRow).Select(Function(r) r("AUTONO").ToString).Reverse().ToArray())
+        BindMitumori("K18", "01", "00", junjo, dtMain)
+        Assert.Equal({"Z2", "Z1"}, dtMain.Select("KID='00'", "VIEWNO").Select(Function(r) r("ZID").ToString).ToArray())
+    End Sub
+
 End Class
