@@ -62,4 +62,53 @@ Public Class RuleTests
         Assert.Equal("1,000", gen.lblGTOTAL.Text)
     End Sub
 
+    <Fact>
+    Public Sub CostCheck_QuotedItemName_AndEmptySmallCategory_Load()
+        StartServer()
+        OpenGridBind(PTS)
+        Dim tbl As String = "MITU_R03-1"
+        Exec("CREATE " & tbl & " KID,ROOTNO,BUNRUICD,ZID,NAMAE,KIKAKU,SURYO,TANI,TANKA,KINGAKU,VIEWTANKA,VIEWKINGAKU,VIEWNO,BIKOU,HOJOMODE,TMPNO,RITSU,GENKA,GENKAR,URINE,URINER,SSURYO,SURYOR,PLUSTANKA,SHAIN,DELMARK,YOBI1,YOBI2,CHG,INDATE,UDATE,RO,BU,HO,H1,H2,H3,ROWNO")
+        Exec("INSERT " & tbl & " (KID,ROOTNO,BUNRUICD,ZID,NAMAE,SURYO,TANI,TANKA,KINGAKU,VIEWTANKA,VIEWKINGAKU,VIEWNO,HOJOMODE,GENKA,GENKAR,URINE,URINER,SSURYO,SURYOR,ROWNO) " &
+             "VALUES ('001','100','10001','Z1','材料''A','2','m','500','1000','500','1000','1','M','500','1','500','1','2','1','1')")
+        Exec("SELECT BUNRUI WHERE AUTONO>0", _dtBUNRUI)
+        _SagyoKenmeiID = "R03" : _SagyoKenmeiEDA = "1" : _SagyoKenmei = "原価確認邸"
+        Shown.Clear()
+        Dim gen As New frmGENKA_JIKKO
+        CallPrivate(gen, "frmGENKA_Load")
+        Assert.NotEmpty(gen.chkDAIBUNRUI.Items)   '名称に ' があっても読込が最後まで進む
+        gen.rbGroup1.Checked = False : gen.rbGroup3.Checked = True
+        CallPrivate(gen, "btnSTART_Click")
+        Assert.Equal("材料'A", gen.DataGridView1.Rows(0).Cells("NAMAE").Value)
+        '名前の部分が空の小分類だけにチェック：条件なしで全部の行
+        gen.chkSHOBUNRUI.SetItemChecked(gen.chkSHOBUNRUI.Items.Add("*"), True)
+        CallPrivate(gen, "btnSTART_Click")
+        Assert.Empty(Shown)
+    End Sub
+
+    <Fact>
+    Public Sub CostSheetExport_With39Records_KeepsTotalsRow_AndDatesInCurrentEra()
+        StartServer()
+        Dim gen As New frmGENKA_JIKKO
+        GetType(frmGENKA_JIKKO).GetField("ExcelRC_File", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic) _
+            .SetValue(gen, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "excel_KK.txt"))
+        Dim dt As New DataTable
+        For Each c As String In {"NO", "NAMAE", "GENKA", "JIKKO1", "GAICHUKINGAKU", "JIKKO2", "SA", "NIPPO", "BIKOU", "ZOGEN", "GAICHU"}
+            dt.Columns.Add(c)
+        Next
+        For i As Integer = 1 To 39
+            dt.Rows.Add(i, "項目" & i, "100", "", "", "", "", "", "", "", "")
+        Next
+        gen.DataGridView1.DataSource = dt
+        Dim f As String = Path.Combine(DataDir, "genka39.xls")
+        Shown.Clear()
+        gen.To_Excel(f)
+        Assert.Contains("出力完了です ！", Shown)
+        Dim rows() As String = File.ReadAllLines(f)   '先頭はシート名、rows(n) がシートの n 行目
+        Assert.Contains("作成　", rows(6))
+        Assert.DoesNotContain("平成", rows(6))
+        '39 件なら集計は 52 行目、外注先の表はその 2 行下から
+        Assert.Equal("集　計", rows(52).Split(CChar(vbTab))(1))
+        Assert.Equal("外注先", rows(54).Split(CChar(vbTab))(0))
+    End Sub
+
 End Class
