@@ -318,12 +318,11 @@ Partial Public Class frmEXCEL
             '不要シート削除
             .Application.DisplayAlerts = False
             '最初の3枚を削除
-            .Worksheets("Sheet1").Delete()
-            ' Deleting these default sheets relies on the new workbook having sheets with exactly
-            ' these names. At least one output checkbox must be checked, because a workbook cannot
-            ' lose its last sheet.
-            .Worksheets("Sheet2").Delete()
-            .Worksheets("Sheet3").Delete()
+            ' Only the new workbook's default sheets that exist are deleted. At least one output
+            ' checkbox must be checked, because a workbook cannot lose its last sheet.
+            For i As Integer = .Worksheets.Count To 1 Step -1
+                If .Worksheets(i).Name Like "Sheet[123]" Then .Worksheets(i).Delete()
+            Next
             .Application.DisplayAlerts = True
             'SAVE & CLOSE()
             'Workbookを閉じる
