@@ -308,7 +308,9 @@ Partial Public Class frmPrtDialog
                 If chkHYOSHI.Checked Then .Add().Name = "表紙2" : hyoushi2()
                 If CHKKOUJI.Checked Then .Add().Name = "工事項目内訳" : Koumoku()
                 If CHKSHOSAI.Checked Then .Add().Name = "明細" : meisai()
-                .Item("Sheet1").Delete() : .Item("Sheet2").Delete() : .Item("Sheet3").Delete()
+                For i As Integer = .Count To 1 Step -1
+                    If .Item(i).Name Like "Sheet[123]" Then .Item(i).Delete()
+                Next
             End With
             SaveAs(SaveFileDialog1.FileName)
         Finally
