@@ -98,4 +98,37 @@ Public Class ExportPrintTests
         frm.Dispose()
     End Sub
 
+    <Fact>
+    Public Sub ExcelSheets_TotalAfterLastBetuItem_PagesForSubtotals()
+        '工事項目 K1〜K6（明細 1 行ずつ）と最後に別紙扱いの K7
+        Dim frm = OpenDialog("E7M")
+        For n = 2 To 7
+            Dim k As New MainData(AddMode.KOUJI, "E7M", "01")
+            k.ZID = "K" & n : k.NAMAE = "項目" & n : k.KINGAKU = "3000" : k.TMPNO = If(n = 7, "BETU", "C")
+            Assert.Equal("OK", SetMainData(k, ""))
+            If n = 7 Then Exit For
+            Dim m As New MainData(AddMode.MITUMORI, "E7M", "01")
+            m.KID = "K" & n : m.ZID = "Z1" : m.BUNRUICD = "0101" : m.ROOTNO = "01" : m.HOJOMODE = "M"
+            m.NAMAE = "PIPE-A" : m.KIKAKU = "20A" : m.SURYO = "2" : m.TANI = "m" : m.TANKA = "1500"
+            m.VIEWNO = "1" : m.ROWNO = CStr(n) : m.SURYOR = "1" : m.URINER = "1"
+            Assert.Equal("OK", SetMainData(m, ""))
+        Next
+        Dim dtMain = GetMainDT("E7M", "01")
+        frm.dtKoujiKoumoku = BindKK(dtMain, "E7M", "01", Nothing, Nothing, HOJOMODE.MOTONE, MARUMEKETA.S1, MARUMEKETA.S1)
+        frm.dtShosai = GetMainData(AddMode.MITUMORI, "E7M", "01", dtMain)
+        frm.Show()
+        CallPrivate(frm, "SetViewDT")
+        frm.OpenExcel()
+        Dim xl = GetType(frmPrtDialog).GetField("_ExcelApp", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm)
+        '工事項目内訳：項目は 3〜8 行、総合計はその 2 行下
+        CallPrivate(frm, "Koumoku")
+        Assert.Equal("合    　 計", xl.ActiveSheet.Cells(11, 2).Value)
+        '明細：項目・明細・小計で 1 ページの 20 行を超えるので、2 ページ目の枠と番号がある
+        xl.ActiveWorkbook.Worksheets.Add()
+        CallPrivate(frm, "meisai")
+        Assert.Equal("No.(E7M-01__2)", xl.ActiveSheet.Cells(27, 6).Value)
+        frm.CloseExcel()
+        frm.Dispose()
+    End Sub
+
 End Class
