@@ -179,4 +179,29 @@ Public Class EstimateFormTests
         Assert.Equal({"Z2", "Z1"}, dtMain.Select("KID='00'", "VIEWNO").Select(Function(r) r("ZID").ToString).ToArray())
     End Sub
 
+    <Fact>
+    Public Sub MaterialSearch_PresetSpecFilters_ReselectReturnsNewRow()
+        StartServer()
+        OpenGridBind(PTS)
+        Exec("DELETE ZMASTER WHERE ROOTNO='T7'")
+        Exec("INSERT ZMASTER (ROOTNO,BUNRUICD,IID,NAMAE,KIKAKU) VALUES ('T7','T71','T7001','ＳＳ材料','２０Ａ')")
+        Exec("INSERT ZMASTER (ROOTNO,BUNRUICD,IID,NAMAE,KIKAKU) VALUES ('T7','T71','T7002','ＳＳ材料','２０Ａ')")
+        Exec("INSERT ZMASTER (ROOTNO,BUNRUICD,IID,NAMAE,KIKAKU) VALUES ('T7','T71','T7003','ＳＳ材料','２５Ａ')")
+        Exec("SELECT BUNRUI WHERE AUTONO>0", _dtBUNRUI)
+        Dim frm As New frmSS
+        frm.strEXpr = "ＳＳ材料"
+        frm.strEXprKIKAKU = "２０Ａ"
+        frm.dtBUNRUI = _dtBUNRUI
+        frm.Show()
+        Dim dg As DataGridView = frm.DataGridView1
+        Assert.Equal({"T7001", "T7002"}, dg.Rows.Cast(Of DataGridViewRow).Select(Function(r) r.Cells("IID").Value.ToString).ToArray())
+        '1 行目を選んで「閉じない」と答え、2 行目を選び直す
+        Answer = DialogResult.No
+        CallPrivate(frm, "DataGridView1_CellContentClick", dg, New DataGridViewCellEventArgs(dg.Columns("SEL").Index, 0))
+        CallPrivate(frm, "DataGridView1_CellContentClick", dg, New DataGridViewCellEventArgs(dg.Columns("SEL").Index, 1))
+        Answer = DialogResult.OK
+        Assert.Equal("T7002", frm.dtRET.Rows.Cast(Of DataRow).Single()("IID"))
+        frm.Close()
+    End Sub
+
 End Class
