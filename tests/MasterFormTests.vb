@@ -159,4 +159,78 @@ Public Class MasterFormTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub SelectKenmei_FiltersAllApply()
+        StartServer()
+        For Each id In {"K71", "K72"}
+            Exec("DELETE KENMEIM WHERE IID='" & id & "'")
+            Exec("DELETE HYOUSHIM WHERE KENMEIID='" & id & "'")
+        Next
+        '担当者は同じ、提出先は K71 だけが T71
+        Exec("INSERT KENMEIM (IID,EDA,NAMAE,SHAIN,FURIGANA) VALUES ('K71','1','甲工事','S71','ｺｳ')")
+        Exec("INSERT KENMEIM (IID,EDA,NAMAE,SHAIN,FURIGANA) VALUES ('K72','1','乙工事','S71','ｺｳ')")
+        Exec("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,TSAKI,MTANTO) VALUES ('K71','1','T71','S71')")
+        Exec("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,TSAKI,MTANTO) VALUES ('K72','1','T72','S71')")
+        Dim sel As New frmSelectKenmei
+        sel.chkTanto.Checked = False
+        CallPrivate(sel, "frmSelectKenmei_Load")
+        sel.cmbTSAKI.SelectedIndex = sel.cmbTSAKI.Items.Add("T71:提出先")
+        sel.cmbTANTO.SelectedIndex = sel.cmbTANTO.Items.Add("S71:担当")
+        Assert.Equal({"K71-1:甲工事"}, sel.ListBox1.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray())
+        sel.txtFURIGANA.Text = "ｺｳ"
+        CallPrivate(sel, "BindKenmei")
+        Assert.Equal({"K71-1:甲工事"}, sel.ListBox1.Items.Cast(Of Object).Select(Function(o) o.ToString).ToArray())
+    End Sub
+
+    <Fact>
+    Public Sub Tanka_SavesNameWithQuote()
+        StartServer()
+        Dim frm As New frmTanka
+        frm.ZID = "Z7T"
+        frm.ZNAME = "1/2' 配管"
+        frm.ZTANKA = "1200"
+        frm.Show()
+        Exec("DELETE TANKATBL WHERE ZID='Z7T'")
+        CallPrivate(frm, "CallExec")
+        Dim dt As DataTable = Nothing
+        Exec("SELECT TANKATBL WHERE ZID='Z7T'", dt)
+        Assert.Equal("1/2' 配管", dt.Rows.Cast(Of DataRow).Single()("NAMAE"))
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub ZairyoSelect_DetailButtonOpensLoadedSubcategory()
+        StartServer()
+        OpenGridBind(PTS)
+        Exec("DELETE BUNRUI WHERE ROOTNO='T6'")
+        Exec("DELETE BUNRUI WHERE OYAID='T6'")
+        Exec("INSERT BUNRUI (ROOTNO,OYANAME,YOBI1) VALUES ('T6','資材','')")
+        Exec("INSERT BUNRUI (OYAID,BUNRUICD,NAMAE) VALUES ('T6','T61','小分類1')")
+        Exec("INSERT BUNRUI (OYAID,BUNRUICD,NAMAE) VALUES ('T6','T62','小分類2')")
+        Exec("DELETE ZMASTER WHERE ROOTNO='T6'")
+        Exec("INSERT ZMASTER (ROOTNO,BUNRUICD,IID,MID,NAMAE) VALUES ('T6','T62','T6201','1','材料乙')")
+        Exec("SELECT BUNRUI WHERE AUTONO>0", _dtBUNRUI)
+        Dim frm As New frmZairyoSelect
+        frm.Show()
+        '2 つ目の小分類の材料を読み込み、その行を選んで「詳細」
+        CallPrivate(frm, "BindSBUNRUI", "T6")
+        CallPrivate(frm, "getZMASTER", 1)
+        frm.dgLAST.Rows(0).Selected = True
+        Dim picked As String = Nothing
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each f In Application.OpenForms.OfType(Of frmAdd_OYA)().ToArray()
+                                    '開き終わって（Load の後）から読む
+                                    If f.lstROOT.Items.Count = 0 Then Continue For
+                                    picked = f.lblROOTNO.Text & "/" & f.txtBUNRUIID.Text
+                                    f.Close()
+                                Next
+                            End Sub
+        tm.Start()
+        CallPrivate(frm, "Button2_Click", frm, EventArgs.Empty)
+        tm.Stop()
+        Assert.Equal("T6/T62", picked)
+        frm.Close()
+    End Sub
+
 End Class
