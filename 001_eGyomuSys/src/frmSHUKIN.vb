@@ -663,14 +663,17 @@ NEXTLINE:
                 Case "LINE"
                     ' For LINE rows, colW and colH are the end point of the line, not a width and
                     ' height.
-                    e.Graphics.DrawLine(New Pen(Drawing.Color.Black, 0.5), tXPOS, tYPOS, tW, tH)
+                    Using linePen As New Pen(Drawing.Color.Black, 0.5)
+                        e.Graphics.DrawLine(linePen, tXPOS, tYPOS, tW, tH)
+                    End Using
                 Case Else
                     ' The length check guards Substring(0, 3). An image row holds "IMG/" followed
-                    ' by the file path; the path is the part after the first slash, up to any next
-                    ' slash.
+                    ' by the file path; the path is the part after the first slash.
                     If tTitle.Length > 2 Then
-                        If tTitle.Substring(0, 3) = "IMG" Then
-                            e.Graphics.DrawImage(System.Drawing.Image.FromFile(tTitle.Split("/").GetValue(1)), tXPOS, tYPOS, tW, tH)
+                        If tTitle.Substring(0, 3) = "IMG" AndAlso tTitle.IndexOf("/"c) >= 0 Then
+                            Using img As System.Drawing.Image = System.Drawing.Image.FromFile(tTitle.Substring(tTitle.IndexOf("/"c) + 1))
+                                e.Graphics.DrawImage(img, tXPOS, tYPOS, tW, tH)
+                            End Using
                         Else
                             PrintString(e, tTitle, myvAlign, myhAlign, tXPOS, tYPOS, tW, tH, tSIZE, ChrFont, False, "ＭＳ Ｐ明朝")
                         End If
