@@ -33,6 +33,9 @@ Public Module DataServer
         Dim cl As New myTCPClass
         cl(0) = tcp
         Do
+            ' 届いた要求があるときだけ読む（dtReceive の待ちは DoEvents を呼び、テストでは画面のスレッドと競合する）
+            If Not cl(0).Client.Poll(1000000, SelectMode.SelectRead) Then Continue Do
+            If cl(0).Available = 0 Then Exit Do
             Dim isErr As String = ""
             Dim dt As DataTable = cl.dtReceive(0, isErr)
             If dt Is Nothing Then
