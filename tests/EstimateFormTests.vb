@@ -204,4 +204,28 @@ Public Class EstimateFormTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub KoujiKoumoku_AddAfterSelKeepsOldItemAndOverwriteKeepsParent()
+        WriteEstimate("K15")
+        Dim frm As New frmKoujiKoumoku
+        frm.Show()
+        Dim dg As DataGridView = frm.DataGridView1
+        Dim rowOf = Function(iid As String) dg.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("IID").Value.ToString = iid).Index
+        '選択（SEL）の後の追加は新しい項目になり、選んだ項目は残る
+        dg.Rows(rowOf("00")).Selected = True
+        CallPrivate(frm, "DataGridView1_CellContentClick", dg, New DataGridViewCellEventArgs(dg.Columns("SEL").Index, rowOf("00")))
+        frm.txtKOUMOKU1.Text = ""
+        frm.txtKOUMOKU2.Text = "足場"
+        CallPrivate(frm, "btnListAdd_Click")
+        '中項目の上書きは親を保つ
+        dg.Rows(rowOf("0000")).Selected = True
+        CallPrivate(frm, "DataGridView1_CellContentClick", dg, New DataGridViewCellEventArgs(dg.Columns("SEL").Index, rowOf("0000")))
+        frm.txtKOUMOKU2.Text = "足場２"
+        CallPrivate(frm, "Button1_Click_1")
+        Dim dt As DataTable = Nothing
+        Exec("SELECT MITU_K15-01 WHERE KID='KK' AND ZID<>'999' ORDER BY ZID", dt)
+        Assert.Equal({"00:仮設工事:", "0000:足場２:00"}, dt.Rows.Cast(Of DataRow).Select(Function(r) r("ZID") & ":" & r("NAMAE") & ":" & r("ROOTNO")).ToArray())
+        frm.Close()
+    End Sub
+
 End Class
