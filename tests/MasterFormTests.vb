@@ -233,4 +233,31 @@ Public Class MasterFormTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub Ichiran_KenmeiListPrintsOnlyCoverSheetsWithALiveSubject()
+        StartServer()
+        Exec("INSERT KENMEIM (IID,EDA,NAMAE,KINGAKU,YKIGEN) VALUES ('I61','01','一覧の件名','1000','20300105')")
+        Exec("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,MDATE) VALUES ('I61','01','1','20300105')")
+        Exec("INSERT HYOUSHIM (KENMEIID,KENMEIEDA,HYOUSHINO,MDATE) VALUES ('I62','01','1','20300105')")   '件名の無い表紙
+        Dim ichi As New frmIchiran
+        ichi.dtpSTART.Value = New Date(2030, 1, 1)
+        ichi.dtpEND.Value = New Date(2030, 1, 31)
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                                    If f.Modal AndAlso f.GetType().Name <> "MessageBoxForm" Then f.DialogResult = DialogResult.Cancel
+                                Next
+                            End Sub
+        tm.Start()
+        CallPrivate(ichi, "btnKenmei_Click")
+        tm.Stop()
+        GetType(frmIchiran).GetField("File_KENMEI", BindingFlags.Instance Or BindingFlags.NonPublic) _
+            .SetValue(ichi, Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "I_KENMEI.txt"))
+        ichi.PrintDocument1.PrintController = New Drawing.Printing.PreviewPrintController
+        ichi.PrintDocument1.Print()
+        '印刷した明細行の数
+        Assert.Equal(1, CInt(GetType(frmIchiran).GetField("rowCnt", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(ichi)))
+        ichi.Dispose()
+    End Sub
+
 End Class
