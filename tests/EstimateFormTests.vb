@@ -180,6 +180,24 @@ Public Class EstimateFormTests
     End Sub
 
     <Fact>
+    Public Sub Mitumori_OverwriteChangesTheLineOfItsAutono()
+        WriteEstimate("K21")
+        For Each z As String In {"Z2", "Z3"}
+            Dim m As New MainData(AddMode.MITUMORI, "K21", "01")
+            m.KID = "00" : m.ZID = z : m.BUNRUICD = "0101" : m.ROOTNO = "01" : m.HOJOMODE = "M" : m.TMPNO = "H"
+            m.NAMAE = "付属" & z : m.VIEWNO = "2" : m.ROWNO = "2"
+            Assert.Equal("OK", SetMainData(m, ""))
+        Next
+        '付属の行（TMPNO が同じ H）のうち Z3 の行を上書きする
+        Dim dtMain As DataTable = BindMitumori("K21", "01", "00", Nothing, Nothing)
+        Dim z3 As String = dtMain.Select("ZID='Z3'")(0)("AUTONO").ToString
+        SubmitMitumori(dtMain, z3, "01", "00", "Z3", "0101", "付属Z3改", "", "1", "m", "100", "", "M", "H", "1",
+                       "0", "1", "0", "1", "1", "1", "2", "2", False, 0, 0, 0, 0, 0, 0, "")
+        Assert.Equal("付属Z2", dtMain.Select("ZID='Z2'")(0)("NAMAE"))
+        Assert.Equal("付属Z3改", dtMain.Select("ZID='Z3'")(0)("NAMAE"))
+    End Sub
+
+    <Fact>
     Public Sub MaterialSearch_PresetSpecFilters_ReselectReturnsNewRow()
         StartServer()
         OpenGridBind(PTS)
