@@ -64,10 +64,7 @@ Partial Public Class frmGENKA_JIKKO
                 ' This relies on the new book's default sheet names. Only those that exist are
                 ' deleted.
                 For i As Integer = .Worksheets.Count To 1 Step -1
-                    Dim ws As Excel.Worksheet = .Worksheets(i)
-                    If ws.Name = "Sheet1" OrElse ws.Name = "Sheet2" OrElse ws.Name = "Sheet3" Then
-                        ws.Delete()
-                    End If
+                    If .Worksheets(i).Name Like "Sheet[123]" Then .Worksheets(i).Delete()
                 Next
                 .Application.DisplayAlerts = True
 
