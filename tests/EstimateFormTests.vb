@@ -166,6 +166,57 @@ Public Class EstimateFormTests
     End Sub
 
     <Fact>
+    Public Sub Kakeritsu_EveryEditIsKept_OtherProjectReplacesTheLines()
+        WriteEstimate("K23")
+        WriteEstimate("K22")
+        Exec("SELECT BUNRUI WHERE AUTONO>0", _dtBUNRUI)
+        Dim frm As New frmKakeritsu
+        frm.Show()
+        Dim view = Function() CType(GetType(frmKakeritsu).GetField("_dtView", BindingFlags.Instance Or BindingFlags.NonPublic).GetValue(frm), DataTable)
+        Dim rowOf = Function(zid As String) frm.DataGridView1.Rows.Cast(Of DataGridViewRow).First(Function(r) r.Cells("ZID").Value.ToString = zid)
+        Dim z1 = Function() view().Select("ZID='Z1'")(0)
+        '2 度目の編集も表に入る
+        rowOf("Z1").Cells("GENKAR").Value = "0.9"
+        rowOf("Z1").Cells("URINER").Value = "1.2"
+        Assert.Equal("1.2", z1()("URINER"))
+
+        '件名選択で K23 を選ぶと、その件名の明細に入れ替わる
+        Dim tm As New Timer With {.Interval = 100}
+        AddHandler tm.Tick, Sub()
+                                For Each f In Application.OpenForms.OfType(Of frmSelectKenmei)().ToArray()
+                                    f.ListBox1.SelectedIndex = f.ListBox1.Items.Add("K23-01:見積りK23")
+                                    CallPrivate(f, "btnNext_Click")
+                                Next
+                            End Sub
+        tm.Start()
+        CallPrivate(frm, "btnKenmei_Click")
+        tm.Stop()
+        Assert.Equal("", z1()("CHG").ToString)
+        'サーバーに無い行は名称ごと足す（' を含む名称）
+        rowOf("Z1").Cells("NAMAE").Value = "5' 足場"
+        Exec("DELETE MITU_K23-01 WHERE ZID='Z1'")
+        CallPrivate(frm, "btnADD_Click")
+        Dim dt As DataTable = Nothing
+        Exec("SELECT MITU_K23-01 WHERE ZID='Z1'", dt)
+        Assert.Equal("5' 足場", dt.Rows(0)("NAMAE"))
+        frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub Mitumori_OrderSaveReportsAServerError()
+        WriteEstimate("K24")
+        Dim frm As New frmMITUMORI2
+        Dim setF = Sub(n As String, v As Object) GetType(frmMITUMORI2).GetField(n, BindingFlags.Instance Or BindingFlags.NonPublic).SetValue(frm, v)
+        setF("_dtMain", BindMitumori("K24", "01", "00", Nothing, Nothing))
+        frm.ComboBox1.Items.Add("00:仮設工事")
+        '並び順を書く見積り表がサーバーに無い
+        setF("_KENMEIID", "K24X") : setF("_KENMEIEDA", "01")
+        Shown.Clear()
+        CallPrivate(frm, "SetJUNJO")
+        Assert.Single(Shown)
+    End Sub
+
+    <Fact>
     Public Sub Mitumori_ReorderKeepsLinesInMainTable()
         WriteEstimate("K18")
         Dim m As New MainData(AddMode.MITUMORI, "K18", "01")

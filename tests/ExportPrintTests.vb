@@ -38,15 +38,10 @@ Public Class ExportPrintTests
         Return frm
     End Function
 
-    <Fact>
-    Public Sub Export_WritesEstimateToCsvAndExcel()
-        Dim frm = OpenDialog("E7X")
-        _Run_mode = RunMode.FULL   '試用版ではエクスポートが押せない：テストだけがその後ろから始める
-        frm.Show()
-        Dim SaveTo = Path.Combine(DataDir, "export")
+    '保存ダイアログ：ファイル名の欄に保存先（拡張子はダイアログのまま）を入れて「Save」を押すタイマー
+    Private Function SaveDialogTimer(ByVal frm As frmPrtDialog, ByVal SaveTo As String) As System.Windows.Forms.Timer
         Dim t As New System.Windows.Forms.Timer With {.Interval = 50}
         AddHandler t.Tick, Sub()
-                               '保存ダイアログ：ファイル名の欄に保存先を入れて「Save」を押す
                                For Each f As Form In Application.OpenForms.Cast(Of Form).ToArray()
                                    If f.GetType().Name = "DialogForm" Then
                                        Dim cb = f.Controls.OfType(Of ComboBox)().First(Function(c) c.Text = frm.SaveFileDialog1.FileName)
@@ -56,6 +51,16 @@ Public Class ExportPrintTests
                                Next
                            End Sub
         t.Start()
+        Return t
+    End Function
+
+    <Fact>
+    Public Sub Export_WritesEstimateToCsvAndExcel()
+        Dim frm = OpenDialog("E7X")
+        _Run_mode = RunMode.FULL   '試用版ではエクスポートが押せない：テストだけがその後ろから始める
+        frm.Show()
+        Dim SaveTo = Path.Combine(DataDir, "export")
+        Dim t = SaveDialogTimer(frm, SaveTo)
 
         frm.rbCSV.Checked = True
         frm.Button1.PerformClick()
@@ -69,6 +74,65 @@ Public Class ExportPrintTests
         Dim xls = File.ReadAllLines(SaveTo & ".xls")
         Assert.Contains("明細", xls)
         Assert.Contains(String.Join(vbTab, "", "PIPE-A 20A", "2.0", "m", "1,500.0", "3,000"), xls)
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub Csv_EmptyCoverTotal_LastBetuItem_DetailTextWithCommaAndBreak()
+        '表紙の金額が空、最後の工事項目が別紙扱いで、その明細の名称に , と改行の印 <> がある
+        Dim frm = OpenDialog("E7C")
+        Dim k As New MainData(AddMode.KOUJI, "E7C", "01")
+        k.ZID = "K2" : k.NAMAE = "項目2" : k.KINGAKU = "3000" : k.TMPNO = "BETU"
+        Assert.Equal("OK", SetMainData(k, ""))
+        Dim m As New MainData(AddMode.MITUMORI, "E7C", "01")
+        m.KID = "K2" : m.ZID = "Z2" : m.BUNRUICD = "0101" : m.ROOTNO = "01" : m.HOJOMODE = "M"
+        m.NAMAE = "PIPE, 25A<>継手" : m.SURYO = "2" : m.TANI = "m" : m.TANKA = "1500"
+        m.VIEWNO = "1" : m.ROWNO = "2" : m.SURYOR = "1" : m.URINER = "1"
+        Assert.Equal("OK", SetMainData(m, ""))
+        Dim dtMain = GetMainDT("E7C", "01")
+        frm.dtKoujiKoumoku = BindKK(dtMain, "E7C", "01", Nothing, Nothing, HOJOMODE.MOTONE, MARUMEKETA.S1, MARUMEKETA.S1)
+        frm.dtShosai = GetMainData(AddMode.MITUMORI, "E7C", "01", dtMain)
+        Dim hs As New DataTable
+        For Each c In {"KENMEIJUSHO", "KBIKOU1", "TSAKI", "AITETANTO", "NEBIKI", "KINGAKU", "MDATE", "YUKOKGN", "TANKAKETA", "SURYOKETA"}
+            hs.Columns.Add(c)
+        Next
+        hs.Rows.Add()
+        frm.dtHYOUSHI = hs
+        _Run_mode = RunMode.FULL
+        frm.Show()
+        frm.CHKKOUJI.Checked = True : frm.CHKSHOSAI.Checked = True : frm.rbCSV.Checked = True
+        Dim SaveTo = Path.Combine(DataDir, "exportC")
+        Dim t = SaveDialogTimer(frm, SaveTo)
+        frm.Button1.PerformClick()
+        t.Stop()
+        Dim csv = File.ReadAllText(SaveTo & ".csv", Text.Encoding.Default)
+        Assert.Contains("別紙内訳書通り,,,""0""", csv)
+        Assert.Contains("合計,,1,式,""3,000""", csv)
+        Assert.Contains("""PIPE, 25A" & vbCrLf & "継手"",,""2.0""", csv)
+        Assert.Contains("項目2,合 計(別紙扱い),""( 3,000 )""", csv)
+        frm.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub PrintDialog_UnreadCompanyTable_OpensWithDefaults()
+        Dim frm = OpenDialog("E7J")
+        '起動時に自社の表が読めなかった（列の無い表）
+        Dim keep = _dtJISHA
+        _dtJISHA = New DataTable
+        Shown.Clear()
+        'Mono は Load から出た例外を ThreadException に回す
+        Dim escaped As Exception = Nothing
+        Dim h As Threading.ThreadExceptionEventHandler = Sub(s, e) escaped = e.Exception
+        AddHandler Application.ThreadException, h
+        Try
+            frm.Show()
+        Finally
+            RemoveHandler Application.ThreadException, h
+            _dtJISHA = keep
+        End Try
+        Assert.Null(escaped)
+        Assert.Equal({"印刷設定読み込みエラーです。初期状態に戻します。"}, Shown)
+        Assert.True(frm.rbLastKadd.Checked)
         frm.Dispose()
     End Sub
 

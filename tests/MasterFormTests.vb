@@ -199,6 +199,30 @@ Public Class MasterFormTests
     End Sub
 
     <Fact>
+    Public Sub AddOya_QuotedIdsAndNames_RegisterThroughTheListsAndDelete()
+        StartServer()
+        Answer = DialogResult.Yes
+        Dim frm As New frmAdd_OYA
+        frm.Show()
+        '大分類・小分類・詳細を ' を含む ID と名称で登録し、一覧から選んで次へ進む
+        frm.txtROOTNO.Text = "Q'1" : frm.txtROOTNAME.Text = "O'Brien"
+        CallPrivate(frm, "btnROOTADD_Click")
+        frm.lstROOT.SelectedItem = "Q'1:O'Brien"
+        CallPrivate(frm, "lstROOT_DoubleClick")
+        frm.txtBUNRUIID.Text = "Q'11" : frm.txtBUNRUINAME.Text = "D'Arcy"
+        CallPrivate(frm, "btnBUNRUIADD_Click")
+        frm.lstBUNRUI.SelectedItem = "Q'11:D'Arcy"
+        CallPrivate(frm, "lstBUNRUI_DoubleClick")
+        frm.txtSHOSAIID.Text = "Q'110001" : frm.txtSNAME.Text = "5' 脚立" : frm.txtSKIKAKU.Text = "6'" : frm.txtSTANI.Text = "台" : frm.txtSTANKA.Text = "100"
+        CallPrivate(frm, "btnSADD_Click")
+        Assert.Equal("5' 脚立", CType(frm.dgLAST.DataSource, DataTable).Rows(0)("NAMAE"))
+        frm.txtSHOSAIID.Text = "Q'110001"
+        CallPrivate(frm, "btnDEL_Click")
+        Assert.Equal(0, CType(frm.dgLAST.DataSource, DataTable).Rows.Count)
+        frm.Close()
+    End Sub
+
+    <Fact>
     Public Sub ZairyoSelect_DetailButtonOpensLoadedSubcategory()
         StartServer()
         OpenGridBind(PTS)

@@ -53,6 +53,41 @@ Public Class NippoFormTests
     End Sub
 
     <Fact>
+    Public Sub Shukin_OneDayFromNoon_AndNamesWithQuote()
+        Prepare("N82")
+        If _dtSHAIN.Select("IID='N82'").Length = 0 Then
+            Exec("INSERT SHAIN (IID,NAMAE) VALUES ('N82','O''Neil')")
+            Exec("INSERT TSAKIM (IID,NAMAE,SHIIRE,GAICHU) VALUES ('S82','Smith''s 商店','1','')")
+            Exec("SELECT SHAIN WHERE AUTONO>0 ORDER BY IID", _dtSHAIN)
+            Exec("SELECT TSAKIM WHERE AUTONO>0 ORDER BY IID", _dtTSAKIM)
+        End If
+        _SagyoKenmei = "King's 邸"
+        Dim frm As New frmNIPPO
+        CallPrivate(frm, "frm_Load")
+        frm.dtimeSAGYO.Value = New Date(2031, 6, 10)
+        frm.cmbShain.SelectedItem = "N82:O'Neil"
+        frm.cmbSAGYOS.SelectedItem = "8:00"
+        frm.cmbSAGYOE.SelectedItem = "17:00"
+        frm.txtKINGAKU.Text = "18000"
+        frm.cmbSHIIRE.SelectedItem = "S82:Smith's 商店"
+        CType(frm.DataGridView2.DataSource, DataTable).Rows.Add("", "", "", "", "砂", "", "1", "m3", "5000")
+        CallPrivate(frm, "btnADD_Click")
+
+        '開始がその日の正午、終了が同じ日の朝でも 1 日の範囲として集計する。日・仕入先ごと
+        Dim shu As New frmSHUKIN
+        CallPrivate(shu, "frm_Load")
+        shu.dtpEND.Value = New Date(2031, 6, 10, 9, 0, 0)
+        shu.dtpSTART.Value = New Date(2031, 6, 10, 12, 0, 0)
+        Shown.Clear()
+        CallPrivate(shu, "btnSTART_Click")
+        Assert.Empty(Shown)
+        Assert.Equal("20310610", shu.dgSHUKEI2.Rows(0).Cells("KEY").Value)
+        shu.rbSHIIRE.Checked = True
+        CallPrivate(shu, "btnSTART_Click")
+        Assert.Contains(shu.dgSHUKEI2.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells("KEY").Value.ToString.Contains("Smith's"))
+    End Sub
+
+    <Fact>
     Public Sub SubcontractBudget_IsReadBackByCostCheck()
         Prepare("G81")
         Dim frm As New frmGAICHU_MITU

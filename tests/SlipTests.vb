@@ -24,6 +24,18 @@ Public Class SlipTests
         frm.Close()
     End Sub
 
+    <Fact>
+    Public Sub Jisha_SavesNameAndAddressWithQuote()
+        StartServer()
+        Dim frm As New frmJisha
+        frm.Show()
+        frm.txtSHAMEI.Text = "O'Hara 建設" : frm.txtJUSHO.Text = "St John's 1-2"
+        CallPrivate(frm, "btnADD_Click")
+        Assert.Equal("O'Hara 建設", _dtJISHA.Rows(0)("NAMAE"))
+        Assert.Equal("St John's 1-2", _dtJISHA.Rows(0)("JUSHO"))
+        frm.Close()
+    End Sub
+
     '外注実績登録を件名 G10-01 で開く
     Private Function OpenGaichuNippo() As frmGAICHU_NIPPO
         StartServer()

@@ -48,7 +48,16 @@ Public Class UpdaterTests
             Dim local As String = Path.Combine(OutDir, "blk" & i & ".bin")
             Assert.Equal(File.ReadAllBytes(Path.Combine(dir, "blk" & i & ".bin")), File.ReadAllBytes(local))
             File.Delete(local)
+            File.Delete(Path.Combine(dir, "blk" & i & ".bin"))
         Next
+        'サーバーの一覧にはあるがダウンロードで 404 になる（# から後は URL に載らない）新しいファイル：手元の古いファイルは残る
+        File.WriteAllText(Path.Combine(dir, "old#.bin"), "new")
+        Dim old As String = Path.Combine(OutDir, "old#.bin")
+        File.WriteAllText(old, "old")
+        File.SetLastWriteTime(old, New Date(2000, 1, 1))
+        Host("tst none.exe")
+        Assert.Equal("old", File.ReadAllText(old))
+        File.Delete(old)
     End Sub
 
     <Fact>

@@ -87,22 +87,22 @@ Public Class frmAdd_OYA
         ROOTNO = txtROOTNO.Text
         ROOTNAME = txtROOTNAME.Text
         '重複データチェック
-        sSQL = "SELECT " & _Bunrui_DB & " WHERE ROOTNO='" & ROOTNO & "'"
+        sSQL = "SELECT " & _Bunrui_DB & " WHERE ROOTNO='" & ROOTNO.Replace("'", "''") & "'"
         dt = QueryDTData(sSQL, ERRMsg)
         If dt.Rows.Count > 0 Then
             If MessageBox.Show("登録済みデータの「" & ROOTNO & " " & dt.Rows.Item(0).Item("OYANAME").ToString() _
                                 & "」を「" & ROOTNAME & "」で上書きします。よろしいですか？", "データ更新確認", _
                                  MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 sSQL = "UPDATE " & _Bunrui_DB & " (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE,YOBI1,YOBI2,INDATE,UDATE) VALUES ("
-                sSQL = sSQL & "'" & ROOTNO & "',"
+                sSQL = sSQL & "'" & ROOTNO.Replace("'", "''") & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & "" & "',"
-                sSQL = sSQL & "'" & ROOTNAME & "',"
+                sSQL = sSQL & "'" & ROOTNAME.Replace("'", "''") & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & "" & "',"
-                sSQL = sSQL & "'" & Now.ToString & "') WHERE ROOTNO='" & ROOTNO & "'"
+                sSQL = sSQL & "'" & Now.ToString & "') WHERE ROOTNO='" & ROOTNO.Replace("'", "''") & "'"
             Else
                 Exit Sub
             End If
@@ -110,10 +110,10 @@ Public Class frmAdd_OYA
             If MessageBox.Show("データ「" & ROOTNAME & "」を新規追加します。よろしいですか？", "データ更新確認", _
                                                              MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 sSQL = "INSERT " & _Bunrui_DB & " (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE,YOBI1,YOBI2,INDATE,UDATE) VALUES ("
-                sSQL = sSQL & "'" & ROOTNO & "',"
+                sSQL = sSQL & "'" & ROOTNO.Replace("'", "''") & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & "" & "',"
-                sSQL = sSQL & "'" & ROOTNAME & "',"
+                sSQL = sSQL & "'" & ROOTNAME.Replace("'", "''") & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & "" & "',"
@@ -184,7 +184,7 @@ Public Class frmAdd_OYA
                 Dim ERRMsg As String = ""
                 Dim dt As New DataTable
 
-                SQL = "DELETE " & _Bunrui_DB & " WHERE ROOTNO='" & hin.Split(":").GetValue(0) & "'"
+                SQL = "DELETE " & _Bunrui_DB & " WHERE ROOTNO='" & CStr(hin.Split(":").GetValue(0)).Replace("'", "''") & "'"
                 dt = QueryDTData(SQL, ERRMsg)
                 '大分類リスト更新
                 BindMasterData()
@@ -208,7 +208,7 @@ Public Class frmAdd_OYA
             _dtBUNRUI = QueryDTData(sSQL, ERRMsg)
         End If
 
-        Result = _dtBUNRUI.Select("OYAID='" & KEYS & "'", "BUNRUICD")
+        Result = _dtBUNRUI.Select("OYAID='" & KEYS.Replace("'", "''") & "'", "BUNRUICD")
         For i = 0 To Result.Length - 1
             lstBUNRUI.Items.Add(Result(i).Item("BUNRUICD").ToString & ":" & Result(i).Item("NAMAE").ToString)
         Next
@@ -240,7 +240,7 @@ Public Class frmAdd_OYA
 
         KEYNAME = txtBUNRUINAME.Text
         '重複データチェック
-        sSQL = "SELECT " & _Bunrui_DB & " WHERE OYAID='" & lblROOTNO.Text & "' AND BUNRUICD='" & KEYS & "'"
+        sSQL = "SELECT " & _Bunrui_DB & " WHERE OYAID='" & lblROOTNO.Text.Replace("'", "''") & "' AND BUNRUICD='" & KEYS.Replace("'", "''") & "'"
         dt = QueryDTData(sSQL, ERRMsg)
         If dt.Rows.Count > 0 Then
             If MessageBox.Show("登録済みデータの「" & KEYS & " " & dt.Rows.Item(0).Item("NAMAE").ToString() _
@@ -248,14 +248,14 @@ Public Class frmAdd_OYA
                                  MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 sSQL = "UPDATE " & _Bunrui_DB & " (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE,YOBI1,YOBI2,INDATE,UDATE) VALUES ("
                 sSQL = sSQL & "'" & "" & "',"
-                sSQL = sSQL & "'" & lblROOTNO.Text & "',"
-                sSQL = sSQL & "'" & KEYS & "',"
+                sSQL = sSQL & "'" & lblROOTNO.Text.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & KEYS.Replace("'", "''") & "',"
                 sSQL = sSQL & "'" & "" & "',"
-                sSQL = sSQL & "'" & KEYNAME & "',"
+                sSQL = sSQL & "'" & KEYNAME.Replace("'", "''") & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & "" & "',"
-                sSQL = sSQL & "'" & Now.ToString & "') WHERE OYAID='" & lblROOTNO.Text & "' AND BUNRUICD='" & KEYS & "'"
+                sSQL = sSQL & "'" & Now.ToString & "') WHERE OYAID='" & lblROOTNO.Text.Replace("'", "''") & "' AND BUNRUICD='" & KEYS.Replace("'", "''") & "'"
             Else
                 Exit Sub
             End If
@@ -264,10 +264,10 @@ Public Class frmAdd_OYA
                                                              MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 sSQL = "INSERT " & _Bunrui_DB & " (ROOTNO,OYAID,BUNRUICD,OYANAME,NAMAE,YOBI1,YOBI2,INDATE,UDATE) VALUES ("
                 sSQL = sSQL & "'" & "" & "',"
-                sSQL = sSQL & "'" & lblROOTNO.Text & "',"
-                sSQL = sSQL & "'" & KEYS & "',"
+                sSQL = sSQL & "'" & lblROOTNO.Text.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & KEYS.Replace("'", "''") & "',"
                 sSQL = sSQL & "'" & "" & "',"
-                sSQL = sSQL & "'" & KEYNAME & "',"
+                sSQL = sSQL & "'" & KEYNAME.Replace("'", "''") & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & "" & "',"
                 sSQL = sSQL & "'" & Now.ToString & "',"
@@ -310,7 +310,7 @@ Public Class frmAdd_OYA
                 Dim ERRMsg As String = ""
                 Dim dt As New DataTable
 
-                SQL = "DELETE " & _Bunrui_DB & " WHERE OYAID='" & lblROOTNO.Text & "' AND BUNRUICD='" & hin.Split(":").GetValue(0) & "'"
+                SQL = "DELETE " & _Bunrui_DB & " WHERE OYAID='" & lblROOTNO.Text.Replace("'", "''") & "' AND BUNRUICD='" & CStr(hin.Split(":").GetValue(0)).Replace("'", "''") & "'"
                 dt = QueryDTData(SQL, ERRMsg)
                 BindSBUNRUI(lblROOTNO.Text, txtROOTNAME.Text, True)
 
@@ -375,7 +375,7 @@ Public Class frmAdd_OYA
     Private Sub setCtrl(ByVal MID As String, ByVal OYAID As String)
         Dim RSLT As DataRow()
         '　ここで該当行を取得
-        RSLT = _dtMASTER.Select("IID='" & MID & "'")
+        RSLT = _dtMASTER.Select("IID='" & MID.Replace("'", "''") & "'")
         If RSLT.Length > 0 Then
             lblROOTMASTER.Text = RSLT(0).Item("ROOTNO").ToString
             lblBUNRUIMASTER.Text = RSLT(0).Item("BUNRUICD").ToString
@@ -427,7 +427,7 @@ Public Class frmAdd_OYA
 
 
         '重複データチェック
-        sSQL = "SELECT " & _Master_DB & " " & "WHERE " & "IID='" & KEYS & "' AND ROOTNO='" & ROOTID & "' AND BUNRUICD='" & BUNRUIID & "'"
+        sSQL = "SELECT " & _Master_DB & " " & "WHERE " & "IID='" & KEYS.Replace("'", "''") & "' AND ROOTNO='" & ROOTID.Replace("'", "''") & "' AND BUNRUICD='" & BUNRUIID.Replace("'", "''") & "'"
         dt = QueryDTData(sSQL, ERRMsg)
         If dt.Rows.Count > 0 Then
             If MessageBox.Show("登録済みデータの「" & KEYS & " " & dt.Rows.Item(0).Item("NAMAE").ToString() _
@@ -435,7 +435,7 @@ Public Class frmAdd_OYA
                                  MessageBoxButtons.YesNo, MessageBoxIcon.Question) = Windows.Forms.DialogResult.Yes Then
                 sSQL = "UPDATE " & _Master_DB & " (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,KIKAKU,TANI,TANKA,YOBI1,YOBI2,UDATE) VALUES ("
 
-                sSQL = sSQL & "'" & lblROOTMASTER.Text & "',"
+                sSQL = sSQL & "'" & lblROOTMASTER.Text.Replace("'", "''") & "',"
 
                 Dim i As Integer
                 Dim fHIN As String = ""
@@ -449,15 +449,15 @@ Public Class frmAdd_OYA
                     End If
                 Next i
 
-                sSQL = sSQL & "'" & fHIN & "',"
+                sSQL = sSQL & "'" & fHIN.Replace("'", "''") & "',"
 
-                sSQL = sSQL & "'" & lblBUNRUIMASTER.Text & "',"
-                sSQL = sSQL & "'" & KEYS & "',"
-                sSQL = sSQL & "'" & KEYS.Substring(KEYS.Length - 4, 4) & "',"
-                sSQL = sSQL & "'" & KEYNAME & "',"
-                sSQL = sSQL & "'" & txtSKIKAKU.Text & "',"
-                sSQL = sSQL & "'" & txtSTANI.Text & "',"
-                sSQL = sSQL & "'" & txtSTANKA.Text & "','','','" & Now.ToString & "') WHERE IID='" & KEYS & "' AND ROOTNO='" & ROOTID & "' AND BUNRUICD='" & BUNRUIID & "'"
+                sSQL = sSQL & "'" & lblBUNRUIMASTER.Text.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & KEYS.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & KEYS.Substring(KEYS.Length - 4, 4).Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & KEYNAME.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & txtSKIKAKU.Text.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & txtSTANI.Text.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & txtSTANKA.Text.Replace("'", "''") & "','','','" & Now.ToString & "') WHERE IID='" & KEYS.Replace("'", "''") & "' AND ROOTNO='" & ROOTID.Replace("'", "''") & "' AND BUNRUICD='" & BUNRUIID.Replace("'", "''") & "'"
             Else
                 Exit Sub
             End If
@@ -467,7 +467,7 @@ Public Class frmAdd_OYA
 
                 sSQL = "INSERT " & _Master_DB & " (ROOTNO,OYANAME,BUNRUICD,IID,MID,NAMAE,KIKAKU,TANI,TANKA,YOBI1,YOBI2,INDATE,UDATE) VALUES ("
 
-                sSQL = sSQL & "'" & lblROOTMASTER.Text & "',"
+                sSQL = sSQL & "'" & lblROOTMASTER.Text.Replace("'", "''") & "',"
 
                 Dim i As Integer
                 Dim fHIN As String = ""
@@ -481,15 +481,15 @@ Public Class frmAdd_OYA
                     End If
                 Next i
 
-                sSQL = sSQL & "'" & fHIN & "',"
+                sSQL = sSQL & "'" & fHIN.Replace("'", "''") & "',"
 
-                sSQL = sSQL & "'" & lblBUNRUIMASTER.Text & "',"
-                sSQL = sSQL & "'" & KEYS & "',"
-                sSQL = sSQL & "'" & KEYS.Substring(KEYS.Length - 4, 4) & "',"
-                sSQL = sSQL & "'" & KEYNAME & "',"
-                sSQL = sSQL & "'" & txtSKIKAKU.Text & "',"
-                sSQL = sSQL & "'" & txtSTANI.Text & "',"
-                sSQL = sSQL & "'" & txtSTANKA.Text & "','','','" & Now.ToString & "','')"
+                sSQL = sSQL & "'" & lblBUNRUIMASTER.Text.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & KEYS.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & KEYS.Substring(KEYS.Length - 4, 4).Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & KEYNAME.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & txtSKIKAKU.Text.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & txtSTANI.Text.Replace("'", "''") & "',"
+                sSQL = sSQL & "'" & txtSTANKA.Text.Replace("'", "''") & "','','','" & Now.ToString & "','')"
             Else
                 Exit Sub
             End If
@@ -563,7 +563,7 @@ Public Class frmAdd_OYA
                                                           MessageBoxButtons.YesNo, MessageBoxIcon.Question)
         If res = Windows.Forms.DialogResult.Yes Then
 
-            sSQL = "DELETE " & _Master_DB & " WHERE IID='" & KEYS & "' AND ROOTNO='" & ROOTID & "' AND BUNRUICD='" & BUNRUIID & "'"
+            sSQL = "DELETE " & _Master_DB & " WHERE IID='" & KEYS.Replace("'", "''") & "' AND ROOTNO='" & ROOTID.Replace("'", "''") & "' AND BUNRUICD='" & BUNRUIID.Replace("'", "''") & "'"
             dt = QueryDTData(sSQL, ERRMsg)
 
             '詳細リスト更新

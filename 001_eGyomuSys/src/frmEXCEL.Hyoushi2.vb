@@ -215,6 +215,7 @@ Partial Public Class frmEXCEL
         Font_making("別　紙　内　訳　書　通　り　", "ＭＳ Ｐ明朝", 12, j1, 4, False, Excel.Constants.xlLeft, XlUnderlineStyle.xlUnderlineStyleNone)
         ' A leading space is added before each amount in the table.
         Call Font_making(" " & MITU.SHOKEI, "ＭＳ Ｐゴシック", 12, j1, 9, False, Excel.Constants.xlRight, XlUnderlineStyle.xlUnderlineStyleNone)
+        If IsNumeric(MITU.SHOKEI) = False Then MITU.SHOKEI = "0"
         j1 += 1
 
         ' The discount row is written only for a value above 0, and CDbl throws on a non-numeric

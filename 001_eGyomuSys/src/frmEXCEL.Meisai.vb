@@ -10,7 +10,7 @@ Partial Public Class frmEXCEL
     ''' <summary>
     ''' This is added to 26 times the page number to find the first row written after a page break.
     ''' </summary>
-    Private StartRow As Integer             '各ページの見出し行数
+    Private StartRow As Integer = 3         '各ページの見出し行数
     Private NowPage As Integer
 
 #Region " 明 細 "
@@ -36,16 +36,15 @@ Partial Public Class frmEXCEL
         ' This estimates the rows needed. Each item counts twice, once for its heading and once
         ' for its subtotal, and each detail row counts once. Twenty data rows fit on one page.
         wCnt = _dtSHOSAI.Rows.Count + dtKOUJIKOUMOKU.Rows.Count * 2
-        ' The page count is the whole pages plus one for any remainder. For example, 45 rows
-        ' leaves a remainder of 5, giving 2 full pages plus 1, so 3 pages.
+        ' The k-th row lands on page k \ 20 + 1, and the grand total, two rows below the last
+        ' one, goes to the next page when the remainder is 18 or more. For example, 45 rows
+        ' leaves a remainder of 5, giving 2 full pages plus 1, so 3 pages; 38 rows give 3.
         wCNTAMARI = wCnt Mod 20
         wCNTKAISU = (wCnt - wCNTAMARI) / 20
 
         If wCNTKAISU < 0 Then wCNTKAISU = 0
-        If wCNTAMARI > 0 Then wCNTKAISU = wCNTKAISU + 1
-        ' A remainder of exactly 19 adds a second extra page. For example, 39 counted rows gives 1
-        ' full page, plus 1 for the remainder, plus 1 more, so 3 templates are made.
-        If wCNTAMARI = 19 Then wCNTKAISU = wCNTKAISU + 1
+        wCNTKAISU = wCNTKAISU + 1
+        If wCNTAMARI >= 18 Then wCNTKAISU = wCNTKAISU + 1
 
         '用紙フォーマットパターン
         ReDim wKOUMOKU_HEIGHT(100)

@@ -56,7 +56,7 @@ Partial Public Class frmGENKA_JIKKO
                 Dim WK_KIJI As New DataTable
                 Dim WK_TNAME As String = "NIPPO_" & WK_STM.ToString("yyMM")
                 wk_sql = "SELECT " & WK_TNAME & ""
-                wk_sql &= " WHERE KENMEIID='" & txtKenmeiID.Text & "' AND KENMEIEDA='" & txtKENMEIEDA.Text & "'"
+                wk_sql &= " WHERE KENMEIID='" & txtKenmeiID.Text.Replace("'", "''") & "' AND KENMEIEDA='" & txtKENMEIEDA.Text.Replace("'", "''") & "'"
                 wk_sql &= " ORDER BY YMD"
 
                 WK_KIJI = QueryDTData(wk_sql, wk_Err)
@@ -185,7 +185,7 @@ Partial Public Class frmGENKA_JIKKO
             Case GETMODES.GAICHU
 
                 wk_sql = "SELECT GAICHU"
-                wk_sql &= " WHERE ROOTNO<>'0' AND KENMEIID='" & txtKenmeiID.Text & "' AND EDA='" & txtKENMEIEDA.Text & "' AND (DELMARK IS NULL OR DELMARK='')"
+                wk_sql &= " WHERE ROOTNO<>'0' AND KENMEIID='" & txtKenmeiID.Text.Replace("'", "''") & "' AND EDA='" & txtKENMEIEDA.Text.Replace("'", "''") & "' AND (DELMARK IS NULL OR DELMARK='')"
                 Wresult = QueryDTData(wk_sql, wk_Err)
                 If Wresult.Rows.Count = 0 Then
                     Exit Sub
@@ -345,7 +345,7 @@ Partial Public Class frmGENKA_JIKKO
         Dim wk_Err As String = ""
 
         Dim Wresult As DataTable = New DataTable
-        wk_sql = "SELECT KENMEIM WHERE IID='" & Me._KENMEIID & "' AND EDA='" & Me._KENMEIEDA & "' ORDER BY IID"
+        wk_sql = "SELECT KENMEIM WHERE IID='" & Me._KENMEIID.Replace("'", "''") & "' AND EDA='" & Me._KENMEIEDA.Replace("'", "''") & "' ORDER BY IID"
         Wresult = QueryDTData(wk_sql, wk_Err)
         If Wresult.Rows.Count > 0 Then
             Me.txtKOUKIS.Text = Wresult.Rows(0).Item("KOUKIS").ToString
@@ -379,7 +379,7 @@ Partial Public Class frmGENKA_JIKKO
         lblGAICHUTOTAL.Text = "0"
 
         '基本の原価基本マスター
-        wk_sql = "SELECT JK_KIJI WHERE KENMEIID='" & Me._KENMEIID & "' AND KENMEIEDA='" & Me._KENMEIEDA & "'"
+        wk_sql = "SELECT JK_KIJI WHERE KENMEIID='" & Me._KENMEIID.Replace("'", "''") & "' AND KENMEIEDA='" & Me._KENMEIEDA.Replace("'", "''") & "'"
         Me._dtKIJI = QueryDTData(wk_sql, wk_Err)
         If wk_Err.IndexOf("ERR051") > -1 Then
             Dim dtTMP As New DataTable

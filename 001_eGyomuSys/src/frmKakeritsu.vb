@@ -107,6 +107,7 @@ Public Class frmKakeritsu
 
                         End If
 
+                        SqlstrCommand = "DELETE MITU_" & _KENMEIID & "-" & _KENMEIEDA & " WHERE AUTONO=" & AUTONO
                         dt = QueryDTData(SqlstrCommand, ErrMsg)
                         If ErrMsg = "OK" Then
                             DataGridView1.Rows.RemoveAt(e.RowIndex)
@@ -398,8 +399,8 @@ Public Class frmKakeritsu
                         SqlstrCommand &= "'" & ROOTNO & "',"
                         SqlstrCommand &= "'" & BUNRUICD & "',"
                         SqlstrCommand &= "'" & ZID & "',"
-                        SqlstrCommand &= "'" & NAMAE & "',"
-                        SqlstrCommand &= "'" & KIKAKU & "',"
+                        SqlstrCommand &= "'" & NAMAE.Replace("'", "''") & "',"
+                        SqlstrCommand &= "'" & KIKAKU.Replace("'", "''") & "',"
                         SqlstrCommand &= "'" & SURYO & "',"
                         SqlstrCommand &= "'" & TANI & "',"
                         SqlstrCommand &= "'" & TANKA & "',"
@@ -407,7 +408,7 @@ Public Class frmKakeritsu
 
                         SqlstrCommand &= "'" & TANKA & "','" & KINGAKU & "',"
                         SqlstrCommand &= "'" & SAGYOID & "',"
-                        SqlstrCommand &= "'" & MEMO & "',"
+                        SqlstrCommand &= "'" & MEMO.Replace("'", "''") & "',"
                         SqlstrCommand &= "'" & GENKA & "','" & GENKAR & "','" & URINE & "','" & URINER & "','" & JSURYO & "','" & JTANKA & "',"
                         SqlstrCommand &= "'','" & _TANTOCD & "','','" & ROWSEQ & "','',''"
                         SqlstrCommand &= ",'" & Now.ToString & "','','M')"
@@ -1060,6 +1061,7 @@ Public Class frmKakeritsu
             Next
             If cmbKOJIKOUMOKU.Items.Count > 0 Then cmbKOJIKOUMOKU.SelectedIndex = 0
 
+            Call InitOriginal()
         End If
 
     End Sub
@@ -1745,6 +1747,7 @@ Public Class frmKakeritsu
 
         _isValueChg = False
         DataGridView1.Rows(e.RowIndex).Cells("CHG").Value = "1"
+        _isValueChg = True
     End Sub
 
 End Class

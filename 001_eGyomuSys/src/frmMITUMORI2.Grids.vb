@@ -462,6 +462,10 @@ Partial Public Class frmMITUMORI2
                     sSQL &= " MITU_" & _KENMEIID & "-" & _KENMEIEDA
                     sSQL &= " WHERE KID='" & sKID & "' AND ROWNO='99999' AND (DELMARK IS NULL OR DELMARK='')"
                     dts = QueryDTData(sSQL, sERRMsg)
+                    If sERRMsg <> "OK" Then
+                        PTS.ShowMsg(PTSClass.MsgType.FreeError, sERRMsg, Me.Text, "", "")
+                        Exit Sub
+                    End If
                     isUpdate = False
                     If dts.Rows.Count > 0 Then
                         isUpdate = True
@@ -481,6 +485,10 @@ Partial Public Class frmMITUMORI2
                         sSQL &= " WHERE KID='" & sKID & "' AND ROWNO='99999' AND (DELMARK IS NULL OR DELMARK='')"
                     End If
                     dts = QueryDTData(sSQL, sERRMsg)
+                    If sERRMsg <> "OK" Then
+                        PTS.ShowMsg(PTSClass.MsgType.FreeError, sERRMsg, Me.Text, "", "")
+                        Exit Sub
+                    End If
 
                 End If
             End If

@@ -229,6 +229,7 @@ Partial Public Class frmPrtDialog
             gyo = 16
             Font_making("別　紙　内　訳　書　通　り　", "ＭＳ Ｐ明朝", 12, gyo, 4, False, Excel.Constants.xlLeft, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
             Font_making(" " & MITU.SHOKEI, "ＭＳ Ｐゴシック", 12, gyo, 9, False, Excel.Constants.xlRight, Excel.XlUnderlineStyle.xlUnderlineStyleNone)
+            If IsNumeric(MITU.SHOKEI) = False Then MITU.SHOKEI = "0"
             gyo += 1
             ' The discount line appears only for a number above zero. CInt throws
             ' OverflowException beyond the Integer range.

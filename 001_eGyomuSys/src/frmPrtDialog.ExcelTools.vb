@@ -280,10 +280,12 @@ Partial Public Class frmPrtDialog
             Dim avec As String = ""
             Dim Vkin As String = "0"
 
-            ' A non-numeric discount becomes "0" so the CDec calls below can run. SHOKEI gets no
-            ' such default, and it is converted on both branches.
+            ' A non-numeric discount or total becomes "0" so the CDec calls below can run.
             If IsNumeric(MITU.NEBIKI) = False Then
                 MITU.NEBIKI = "0"
+            End If
+            If IsNumeric(MITU.SHOKEI) = False Then
+                MITU.SHOKEI = "0"
             End If
             If IsNumeric(MITU.SHOKEI) And IsNumeric(MITU.NEBIKI) Then
                 ' Tax is a fixed 5% of the total after discount. For example, 100,000 - 10,000 =
@@ -383,11 +385,11 @@ Partial Public Class frmPrtDialog
                             OyaCT += 1
                             out_a.Add(GetNo(OyaCT, 1) & "．," & NAMAE & KKAKU & ",," & "1" & "," & "式" & ",""" & KINGAKU & """")
                         End If
-                        '大項目
-                        If index >= _dtKoujiKoumoku.Rows.Count - 1 Then
-                            out_a.Add("合計,,1,式,""" & PTS.CKanmaI(CStr(KOUJIZENTAIHIYOU)) & """")
-                        End If
                 End Select
+                '大項目
+                If index >= _dtKoujiKoumoku.Rows.Count - 1 Then
+                    out_a.Add("合計,,1,式,""" & PTS.CKanmaI(CStr(KOUJIZENTAIHIYOU)) & """")
+                End If
             Next
             out_a.Add("")
         End If
@@ -466,13 +468,13 @@ Partial Public Class frmPrtDialog
                     ' If the quantity or unit price is not numeric, the amount prints as "-----"
                     ' and adds nothing to the subtotal.
                     If IsNumeric(suryo) And IsNumeric(utikin) Then
-                        out_a.Add(NAMAE2 & "," & KIKAKU & ",""" & suryo & """,""" & utikin & """,""" & PTS.CKanmaDEC(suryo, utikin, PTSClass.MARUMEKETA.NORMAL, PTSClass.MARUME.DOWN) & """," & BIKOU)
+                        out_a.Add(CsvText(NAMAE2) & "," & CsvText(KIKAKU) & ",""" & suryo & """,""" & utikin & """,""" & PTS.CKanmaDEC(suryo, utikin, PTSClass.MARUMEKETA.NORMAL, PTSClass.MARUME.DOWN) & """," & CsvText(BIKOU))
                         ' CInt rounds each line amount and the running subtotal to whole numbers
                         ' using banker's rounding, so 2.5 becomes 2 and 3.5 becomes 4. The
                         ' subtotal can therefore differ from the sum of the printed line amounts.
                         shokei = CInt(shokei) + CInt(PTS.CKanmaDEC(suryo, utikin, PTSClass.MARUMEKETA.NORMAL, PTSClass.MARUME.DOWN))
                     Else
-                        out_a.Add(NAMAE2 & "," & KIKAKU & ",""" & suryo & """,""" & utikin & """,-----," & BIKOU)
+                        out_a.Add(CsvText(NAMAE2) & "," & CsvText(KIKAKU) & ",""" & suryo & """,""" & utikin & """,-----," & CsvText(BIKOU))
                     End If
                 Next
                 ' A parent row whose subtotal is zero gets no subtotal line. Child rows always get
@@ -482,7 +484,7 @@ Partial Public Class frmPrtDialog
                 Else
                     '小計
                     If HINMOKUMODE = "BETU" Then
-                        out_a.Add(NAMAE & ",合 計(別紙扱い),( """ & PTS.CKanmaI(CStr(shokei)) & """"" )")
+                        out_a.Add(NAMAE & ",合 計(別紙扱い),""( " & PTS.CKanmaI(CStr(shokei)) & " )""")
                     Else
                         out_a.Add(NAMAE & ",合 計,""" & PTS.CKanmaI(CStr(shokei)) & """")
                         DAIKEI = DAIKEI + CInt(shokei)
@@ -529,6 +531,15 @@ Partial Public Class frmPrtDialog
         Call PTS.ShowMsg(PTSClass.MsgType.FreeInfomation, "出力完了です ！", "", "エクスポート処理", "")
         Me.Cursor = Cursors.Default
     End Sub
+
+    ''' <summary>
+    ''' A text field of the CSV. One with a comma, quote or line break goes in quotes, its own quotes
+    ''' doubled, so that it stays one field.
+    ''' </summary>
+    Private Function CsvText(ByVal s As String) As String
+        If s.IndexOfAny({","c, """"c, ControlChars.Cr, ControlChars.Lf}) < 0 Then Return s
+        Return """" & s.Replace("""", """""") & """"
+    End Function
 #End Region
 
     '印刷モード(旧)

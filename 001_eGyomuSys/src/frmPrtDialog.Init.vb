@@ -258,7 +258,10 @@ Partial Public Class frmPrtDialog
 
         Catch ex As Exception
             PTS.ShowMsg(ValreRen.PTSClass.MsgType.FreeError, "印刷設定読み込みエラーです。初期状態に戻します。", "設定読み込みエラー", "", "")
-            Init()
+            Try
+                Init()
+            Catch
+            End Try
 
         End Try
 

@@ -187,8 +187,8 @@ Public Class frmSHUKIN
 
     Private Sub btnSTART_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnSTART.Click
 
-        ' Compares the full values, including time of day.
-        If dtpSTART.Value > dtpEND.Value Then
+        ' Compares the days alone; the time of day is ignored.
+        If dtpSTART.Value.Date > dtpEND.Value.Date Then
             PTS.ShowMsg(PTSClass.MsgType.FreeError, "日付の範囲を確認してください。", "集計エラー", "", "")
             Exit Sub
         End If
@@ -261,7 +261,7 @@ Public Class frmSHUKIN
             ' and time are summed. For example, costs 1000 and 500 with times 2 and 1.5 give one
             ' row of 1500 and 3.5.
             If rbDay.Checked = True Then
-                s_WHERE = "YMD='" & w_YMD & "' AND SHAIN='" & w_SHAIN & "' AND KENMEI='" & w_KENMEI & "'"
+                s_WHERE = "YMD='" & w_YMD & "' AND SHAIN='" & w_SHAIN.Replace("'", "''") & "' AND KENMEI='" & w_KENMEI.Replace("'", "''") & "'"
                 drsEXIST = ssTMP.Select(s_WHERE)
                 If drsEXIST.Length > 0 Then
                     w_SAGYO = drsEXIST(0).Item("SAGYO").ToString & "," & w_SAGYO
@@ -306,7 +306,7 @@ Public Class frmSHUKIN
                     End If
                 End If
 
-                s_WHERE = "YMD='" & w_YMD & "' AND SHAIN='" & w_SHAIN & "' AND KENMEI='" & w_KENMEI & "'"
+                s_WHERE = "YMD='" & w_YMD & "' AND SHAIN='" & w_SHAIN.Replace("'", "''") & "' AND KENMEI='" & w_KENMEI.Replace("'", "''") & "'"
                 drsEXIST = ssTMP.Select(s_WHERE)
                 If drsEXIST.Length > 0 Then
                     w_SAGYO = drsEXIST(0).Item("SAGYO").ToString & "," & w_SAGYO
@@ -351,7 +351,7 @@ Public Class frmSHUKIN
                     End If
                 End If
 
-                s_WHERE = "SHIIRE='" & w_SHIIRE & "' AND YMD='" & w_YMD & "' AND SHAIN='" & w_SHAIN & "' AND KENMEI='" & w_KENMEI & "'"
+                s_WHERE = "SHIIRE='" & w_SHIIRE.Replace("'", "''") & "' AND YMD='" & w_YMD & "' AND SHAIN='" & w_SHAIN.Replace("'", "''") & "' AND KENMEI='" & w_KENMEI.Replace("'", "''") & "'"
                 drsEXIST = ssTMP.Select(s_WHERE)
                 If drsEXIST.Length > 0 Then
                     w_SAGYO = drsEXIST(0).Item("SAGYO").ToString & "," & w_SAGYO
@@ -396,7 +396,7 @@ Public Class frmSHUKIN
                     End If
                 End If
 
-                s_WHERE = "YMD='" & w_YMD & "' AND SHAIN='" & w_SHAIN & "' AND KENMEI='" & w_KENMEI & "'"
+                s_WHERE = "YMD='" & w_YMD & "' AND SHAIN='" & w_SHAIN.Replace("'", "''") & "' AND KENMEI='" & w_KENMEI.Replace("'", "''") & "'"
                 drsEXIST = ssTMP.Select(s_WHERE)
                 If drsEXIST.Length > 0 Then
                     w_SAGYO = drsEXIST(0).Item("SAGYO").ToString & "," & w_SAGYO
@@ -439,7 +439,7 @@ Public Class frmSHUKIN
             ' The summary grid has one row per key, which is the day, the project key, the
             ' supplier or the employee depending on mode. Rows skipped by a filter never reach
             ' this total.
-            drsSHUKEI = ssSHUKEI.Select("KEY='" & s_KEY & "'")
+            drsSHUKEI = ssSHUKEI.Select("KEY='" & s_KEY.Replace("'", "''") & "'")
             If drsSHUKEI.Length > 0 Then
                 If IsNumeric(drsSHUKEI(0).Item("TOTAL").ToString) Then
                     w_TANKA_EXIST = drsSHUKEI(0).Item("TOTAL").ToString
@@ -731,7 +731,7 @@ NEXTLINE:
 
                 ' YMD is compared as 8-digit text. The month comes from the start picker and the
                 ' day is padded to two digits.
-                s_WHERE = "YMD='" & w_HDAY & (d + 1).ToString("00") & "' AND TANTO='" & w_Tantou & "'"
+                s_WHERE = "YMD='" & w_HDAY & (d + 1).ToString("00") & "' AND TANTO='" & w_Tantou.Replace("'", "''") & "'"
                 Dim res() As DataRow = _dtNIPPO.Select(s_WHERE)
                 If res.Length = 0 Then
                     GoTo NX

@@ -385,8 +385,6 @@ Public Class Patch
                 'downloads url
                 Dim url As String = tmpFilePath & ".pt2"
                 Dim dlUri As New Uri(url)
-                fs = New FileStream(localFilePath, FileMode.Create)
-                writer = New BinaryWriter(fs)
                 Dim keyCrpt As String = ""
                 keyCrpt = "DATA"
                 If keyCrpt = "STREAM" Then
@@ -394,6 +392,8 @@ Public Class Patch
                     ProgressBar1.Value = 0
                     strm = _WebClient.OpenRead(url)
                     reader = New BinaryReader(strm)
+                    fs = New FileStream(localFilePath, FileMode.Create)
+                    writer = New BinaryWriter(fs)
                     Dim dat As Byte()
                     ReDim dat(40960 - 1)
                     Dim readLen As Long = 0
@@ -422,6 +422,8 @@ Public Class Patch
                     _WebClient.DownloadData(dlUri)
                     Dim dat As Byte()
                     dat = _WebClient.DownloadData(dlUri)
+                    fs = New FileStream(localFilePath, FileMode.Create)
+                    writer = New BinaryWriter(fs)
                     Dim readLen As Long = 0
                     Dim cntI As Integer
                     cntI = (dat.Length - 1) \ 40960
@@ -463,6 +465,8 @@ Public Class Patch
                         Dim dat As Byte()
                         strm = File.OpenRead(localFilePath & "tmp")
                         reader = New BinaryReader(strm)
+                        fs = New FileStream(localFilePath, FileMode.Create)
+                        writer = New BinaryWriter(fs)
                         ReDim dat(40960 - 1)
                         Dim readLen As Long = 0
                         dat = reader.ReadBytes(40960)
