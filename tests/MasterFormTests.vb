@@ -219,6 +219,10 @@ Public Class MasterFormTests
         frm.txtSHOSAIID.Text = "Q'110001"
         CallPrivate(frm, "btnDEL_Click")
         Assert.Equal(0, CType(frm.dgLAST.DataSource, DataTable).Rows.Count)
+        '自動採番は末尾4桁が数字のときだけ進める（そうでなければ登録だけ）
+        frm.chkAUTO.Checked = True : frm.txtSHOSAIID.Text = "Q'11-ABC"
+        CallPrivate(frm, "btnSADD_Click")
+        Assert.Equal("Q'11-ABC", CType(frm.dgLAST.DataSource, DataTable).Rows(0)("IID"))
         frm.Close()
     End Sub
 
@@ -242,11 +246,15 @@ Public Class MasterFormTests
         frm.dgLAST.Rows(0).Selected = True
         Dim picked As String = Nothing
         Dim tm As New Timer With {.Interval = 100}
+        Answer = DialogResult.Yes
         AddHandler tm.Tick, Sub()
                                 For Each f In Application.OpenForms.OfType(Of frmAdd_OYA)().ToArray()
-                                    '開き終わって（Load の後）から読む
+                                    '開き終わって（Load の後）から読み、開いた分類のまま詳細を登録する
                                     If f.lstROOT.Items.Count = 0 Then Continue For
+                                    tm.Stop()
                                     picked = f.lblROOTNO.Text & "/" & f.txtBUNRUIID.Text
+                                    f.txtSHOSAIID.Text = "T620002" : f.txtSNAME.Text = "材料丙"
+                                    CallPrivate(f, "btnSADD_Click")
                                     f.Close()
                                 Next
                             End Sub
@@ -254,6 +262,9 @@ Public Class MasterFormTests
         CallPrivate(frm, "Button2_Click", frm, EventArgs.Empty)
         tm.Stop()
         Assert.Equal("T6/T62", picked)
+        Dim dt As DataTable = Nothing
+        Exec("SELECT ZMASTER WHERE IID='T620002'", dt)
+        Assert.Equal("T6/T62", dt.Rows(0)("ROOTNO").ToString & "/" & dt.Rows(0)("BUNRUICD").ToString)
         frm.Close()
     End Sub
 

@@ -1,3 +1,4 @@
+Imports System.Drawing
 Imports eGyomuSys
 
 ''' <summary>
@@ -85,6 +86,45 @@ Public Class NippoFormTests
         shu.rbSHIIRE.Checked = True
         CallPrivate(shu, "btnSTART_Click")
         Assert.Contains(shu.dgSHUKEI2.Rows.Cast(Of DataGridViewRow), Function(r) r.Cells("KEY").Value.ToString.Contains("Smith's"))
+    End Sub
+
+    <Fact>
+    Public Sub Shukin_AttendanceSheet_JoinsTheDaysProjects()
+        Prepare("N83")
+        '同じ日に 2 件の件名で 8:00-12:00 と 13:00-17:00 に 4 時間ずつ
+        For Each k As String In {"N83", "N84"}
+            _SagyoKenmeiID = k
+            Dim frm As New frmNIPPO
+            CallPrivate(frm, "frm_Load")
+            frm.dtimeSAGYO.Value = New Date(2031, 7, 10)
+            frm.cmbShain.SelectedItem = "N81:日報一郎"
+            frm.cmbSAGYOS.SelectedItem = If(k = "N83", "8:00", "13:00")
+            frm.cmbSAGYOE.SelectedItem = If(k = "N83", "12:00", "17:00")
+            frm.numTIME.Value = 4
+            frm.txtKINGAKU.Text = "10000"
+            CallPrivate(frm, "btnADD_Click")
+        Next
+        Dim shu As New frmSHUKIN
+        CallPrivate(shu, "frm_Load")
+        shu.dtpEND.Value = New Date(2031, 7, 31)
+        shu.dtpSTART.Value = New Date(2031, 7, 1)
+        For Each f As String In {"STIME=8", "ETIME=17"}
+            GetType(frmSHUKIN).GetField(f.Split("="c)(0), Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).SetValue(shu, f.Split("="c)(1))
+        Next
+        Dim page = Function() As Byte()
+                       Using bmp As New Bitmap(1169, 827), g As Graphics = Graphics.FromImage(bmp), ms As New MemoryStream
+                           Dim r As New Rectangle(0, 0, 1169, 827)
+                           CallPrivate(shu, "PrintDocument1_PrintPage", shu.PrintDocument1, New Drawing.Printing.PrintPageEventArgs(g, r, r, New Drawing.Printing.PageSettings))
+                           bmp.Save(ms, Drawing.Imaging.ImageFormat.Png)
+                           Return ms.ToArray()
+                       End Using
+                   End Function
+        Dim joined() As Byte = page()
+        '同じ日を 8:00-17:00 の 8 時間 1 行にした出勤リストと同じになる
+        Dim rows() As DataRow = CType(GetType(frmSHUKIN).GetField("_dtNIPPO", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(shu), DataTable).Select("TANTO='N81:日報一郎' AND YMD='20310710'", "AUTONO")
+        rows(0)("SAGYOE") = "17:00" : rows(0)("SAGYOT") = CStr(CDec(rows(0)("SAGYOT")) + CDec(rows(1)("SAGYOT")))
+        rows(1).Delete()
+        Assert.Equal(page(), joined)
     End Sub
 
     <Fact>

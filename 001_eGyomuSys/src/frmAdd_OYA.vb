@@ -39,6 +39,7 @@ Public Class frmAdd_OYA
                     lstROOT.SelectedIndex = i
                     txtROOTNO.Text = LHIN.Split(":").GetValue(0)
                     txtROOTNAME.Text = LHIN.Split(":").GetValue(1)
+                    lblROOTMASTER.Text = LHIN.Split(":").GetValue(0)
                     BindSBUNRUI(txtROOTNO.Text, txtROOTNAME.Text, False)
                     Exit For
                 End If
@@ -55,6 +56,7 @@ Public Class frmAdd_OYA
                     lstBUNRUI.SelectedIndex = i
                     txtBUNRUIID.Text = LBI.Split(":").GetValue(0)
                     txtBUNRUINAME.Text = LBI.Split(":").GetValue(1)
+                    lblBUNRUIMASTER.Text = LBI.Split(":").GetValue(0)
                     BindMaster(txtBUNRUIID.Text, lblROOTNO.Text, True)
                     _pBUNRUINO = ""
                     Exit For
@@ -503,8 +505,8 @@ Public Class frmAdd_OYA
             '詳細リスト更新
             BindMaster(lblBUNRUIMASTER.Text, lblROOTMASTER.Text, True)
 
-            If chkAUTO.Checked = True Then
-                'ここでID加算する
+            If chkAUTO.Checked = True AndAlso KEYS.Substring(KEYS.Length - 4, 4) Like "####" Then
+                'ここでID加算する（末尾4桁が数字のとき）
                 Dim autonum As String
                 Dim txtautonum As String
                 autonum = KEYS.Substring(KEYS.Length - 4, 4)

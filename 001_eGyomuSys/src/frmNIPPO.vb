@@ -150,7 +150,7 @@ Public Class frmNIPPO
             dt = QueryDTData("CREATE " & tName & " " & NIPPO_COLS & ",INDATE,UDATE", Errmsg)
         End If
 
-        '作業の行は作業日・担当者・件名ごとに1行（出勤リストは日ごとの最初の行を読む）。登録済みなら使用部材だけ追加する
+        '作業の行は作業日・担当者・件名ごとに1行（出勤リストは日ごとに件名の行を合わせて読む）。登録済みなら使用部材だけ追加する
         Dim hasSAGYO As Boolean = Not UPDATE AndAlso dt.Columns.Contains("MODE") AndAlso dt.Select("MODE='作業' AND YMD='" & ymd & "' AND TANTO='" & tanto.Replace("'", "''") & _
                                    "' AND KENMEIID='" & iid.Replace("'", "''") & "' AND KENMEIEDA='" & eda.Replace("'", "''") & "'").Length > 0
         If hasSAGYO AndAlso _dtZAI.Select("NAMAE<>''").Length = 0 Then

@@ -738,11 +738,15 @@ NEXTLINE:
                 End If
 
 
-                ' Only the first row found for the day is read. Further rows for that employee on
-                ' that day add nothing to this sheet.
-                Dim ts As String = res(0).Item("SAGYOS").ToString
-                Dim te As String = res(0).Item("SAGYOE").ToString
-                Dim tt As String = res(0).Item("SAGYOT").ToString
+                ' The day's rows may cover several projects: the earliest start, the latest end and
+                ' the sum of the hours are read. "H:MM" is padded to 5 so that text order is time
+                ' order. Material rows hold no times.
+                Dim ts As String = "", te As String = "", tt As String = ""
+                For Each r As DataRow In res
+                    If r.Item("SAGYOS").ToString <> "" AndAlso (ts = "" OrElse r.Item("SAGYOS").ToString.PadLeft(5) < ts.PadLeft(5)) Then ts = r.Item("SAGYOS").ToString
+                    If r.Item("SAGYOE").ToString.PadLeft(5) > te.PadLeft(5) Then te = r.Item("SAGYOE").ToString
+                    If IsNumeric(r.Item("SAGYOT").ToString) Then tt = CStr(If(tt = "", 0D, CDec(tt)) + CDec(r.Item("SAGYOT").ToString))
+                Next
 
 
                 w_Kenmei = res(0).Item("KENMEI").ToString
